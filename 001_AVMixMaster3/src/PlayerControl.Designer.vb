@@ -1,0 +1,60 @@
+Partial Class PlayerControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents lblSongInfo As System.Windows.Forms.Label
+    Friend WithEvents panelSongInfo As System.Windows.Forms.Panel
+    Friend WithEvents panelLinks As System.Windows.Forms.Panel
+    Friend WithEvents panelSearchInfo_General As System.Windows.Forms.LinkLabel
+    Friend WithEvents panelSearchInfo_Genre As System.Windows.Forms.LinkLabel
+    Friend WithEvents panelSearchInfo_Year As System.Windows.Forms.LinkLabel
+    Friend WithEvents panelSearchInfo_Artist As System.Windows.Forms.LinkLabel
+    Friend WithEvents panelSearchInfo_linkTitle As System.Windows.Forms.LinkLabel
+    Friend WithEvents panelSearchInfo_linkAlbumName As System.Windows.Forms.LinkLabel
+    Friend WithEvents panelSearchInfo_picAlbum As System.Windows.Forms.PictureBox
+    Friend WithEvents ratEffectiveRating As AV_Mix_Master_3.UserRatings
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Friend WithEvents panelBass As System.Windows.Forms.Panel
+    Friend WithEvents btnPlay As System.Windows.Forms.Button
+    Friend WithEvents PictureBoxWave As System.Windows.Forms.PictureBox
+    Friend WithEvents btnEject As System.Windows.Forms.Button
+    Friend WithEvents btnCue As System.Windows.Forms.Button
+    Friend WithEvents tbVolume As EConTech.Windows.MACUI.MACTrackBar
+    Friend WithEvents lblBPM As System.Windows.Forms.Label
+    Friend WithEvents panelSearchInfo_bpm As System.Windows.Forms.LinkLabel
+    Friend WithEvents contextPlayer As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MusicEffectsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DynamicGainToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SoftGainToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MediumGainToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HardGainToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GainOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents panelFX As System.Windows.Forms.Panel
+    Friend WithEvents chkFlanger As System.Windows.Forms.CheckBox
+    Friend WithEvents btnExit As System.Windows.Forms.Button
+    Friend WithEvents chkRotate As System.Windows.Forms.CheckBox
+    Friend WithEvents picBusy As System.Windows.Forms.PictureBox
+    Friend WithEvents chkEcho As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSwap As System.Windows.Forms.CheckBox
+    Friend WithEvents btnFX As System.Windows.Forms.Button
+    Friend WithEvents tbPitch As EConTech.Windows.MACUI.MACTrackBar
+    Friend WithEvents btnTempoReset As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents tbTempo As EConTech.Windows.MACUI.MACTrackBar
+    Friend WithEvents btnPitchReset As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents picPlayPauseBusy As System.Windows.Forms.PictureBox
+    Friend WithEvents picCueAnimated As System.Windows.Forms.PictureBox
+    Friend WithEvents btnSetMarker As System.Windows.Forms.Button
+    Friend WithEvents cmbMarkers As System.Windows.Forms.ComboBox
+    Friend WithEvents btnMarkerGoTo As System.Windows.Forms.Button
+    Friend WithEvents btnMarkerRemove As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents panelSearchInfo_Suggest As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents btnSoundMin As System.Windows.Forms.Button
+    Friend WithEvents btnSoundPlus As System.Windows.Forms.Button
+    Friend WithEvents btnHeadset As System.Windows.Forms.Button
+    Friend WithEvents ledBeat As LEDMeterLIB.VuMeter
+    Friend WithEvents ledRight As LEDMeterLIB.VuMeter
+
+End Class

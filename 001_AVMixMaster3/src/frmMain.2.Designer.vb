@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits GradientForm
+
+    Friend WithEvents tsContainerPlaylist As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents colArtist As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colTitle As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colDuration As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colRating As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colAlbumTitle As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colTrackNumber As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colPlayCount As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colExtraInfo As System.Windows.Forms.ColumnHeader
+    Friend WithEvents tsPlaylistCommands As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsPLPlayAsNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txPLPlayNow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsPLQueueAsNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsPlaylistGeneralCommands As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsPLShuffle As System.Windows.Forms.ToolStripButton
+    Friend WithEvents splitPlayersAndViews As SplitContainerWithCustomGradient
+    Friend WithEvents splitPlaylistAndSearch As SplitContainerWithCustomGradient
+    Friend WithEvents splitterTrackInfoSearch As SplitContainerWithCustomGradient
+    Friend WithEvents PanelWithCustomGradient1 As PanelWithCustomGradient
+    Friend WithEvents tsPLRemoveItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsPLAddToPlaylist As System.Windows.Forms.ToolStripButton
+    Friend WithEvents contextListViews As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents contextQueue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents contextQueueAsNext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents contextPlayNext As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents contextPlayNow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents contextRating As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RemoveRatingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditTagsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents contextPreListen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FindToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FromSameArtistToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WithSameTitleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FromSameAlbumToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FromSameYearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WithSameGenreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SameTitleWithSameDurationsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bgFader As System.ComponentModel.BackgroundWorker
+    Friend WithEvents timerGeneral As System.Windows.Forms.Timer
+    Friend WithEvents WMP2 As PlayerControl
+End Class

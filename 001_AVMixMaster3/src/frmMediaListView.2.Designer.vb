@@ -1,0 +1,57 @@
+Partial Class frmMediaListView
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents SearchSuggestStars3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchSuggestStars2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchSuggestStars1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SearchSuggestStarsAtLeast As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchSuggestStarsEffective As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InternetSuggestionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsRandom As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents RandomOnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnArtistToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnTitleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnDurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnRatingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnAlbumNameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnLastPlayedDateateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnPlayCountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortOnDateAdded As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SortDescendingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsExtendedSearch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsSelectAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DuplicatesArtistTitleDurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicatesArtistTitleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SelectFileInExplorerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsSearchAlbumView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lvAlbums As TransparentListView
+    Friend WithEvents colAlbum As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlbumImageList As System.Windows.Forms.ImageList
+    Friend WithEvents AlbumImageListSmall As System.Windows.Forms.ImageList
+    Friend WithEvents lvSuggestions As TransparentListView
+    Friend WithEvents colArtist As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colTitle As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colLength As System.Windows.Forms.ColumnHeader
+    Friend WithEvents colRating As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents panelMedia As System.Windows.Forms.Panel
+    Friend WithEvents tsSearchShowMediaLib As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsMediaLibDropDown As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ArtistsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlbumsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlayListsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents YearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tvMedia As System.Windows.Forms.TreeView
+    Friend WithEvents lvSearch As TransparentListView
+    Friend WithEvents tsSearch_YouTubeSearch As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,7 @@
+Partial Class usersDataSet
+
+    Partial Class UsersDataTable
+
+    End Class
+
+End Class
