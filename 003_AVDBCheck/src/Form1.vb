@@ -30,7 +30,7 @@ Public Class Form1
 
             mydbase = New DBEngine
 
-            mydbase.CompactDatabase(DbCopyName, DBpath & "\" & BaseName)
+            mydbase.CompactDatabase(DbCopyName, DBpath & "\" & BaseName & ".mdb")
         Catch ex As System.Exception
             txtInfo.Text &= "Error: " & ex.Message
         End Try
