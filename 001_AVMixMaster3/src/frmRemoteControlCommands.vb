@@ -50,7 +50,7 @@ Public Class frmRemoteControlCommands
         StartPosition = FormStartPosition.Manual
         Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
         Top = Screen.PrimaryScreen.WorkingArea.Top + 50
-        ShowWindow(Me.Handle, SW_SHOWNA)
+        Show()
         timerRemoveRCCommand.Start()
     End Sub
     Private Sub timerRemoveRCCommand_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timerRemoveRCCommand.Tick
