@@ -73,23 +73,23 @@ Partial Public Class PlayerControl
     Private iPlayMode As Integer = 1
     Private bIsActive As Boolean = False
     Private sCurMedia As WMPLib.IWMPMedia = Nothing
-    Public Event RequiresFade(ByRef Sender As System.Object, ByVal iFader As Integer, ByVal iPlayerID As Integer, ByVal strTitle As String)
-    Public Event MediaEnded(ByRef Sender As System.Object, ByVal iFader As Integer, ByVal iPlayerID As Integer, ByVal strTitle As String)
-    Public Event MediaLoaded(ByRef Sender As System.Object, ByVal iFader As Integer)
-    Public Event SearchArtist(ByVal strArtist As String)
-    Public Event SearchTitle(ByVal strTitle As String)
-    Public Event SearchAlbum(ByVal strAlbum As String)
-    Public Event SearchGenre(ByVal strGenre As String)
-    Public Event SearchYear(ByVal strYear As String)
-    Public Event SearchBPM(ByVal strGenre As String)
-    Public Event SearchSuggestEvent()
-    Public Event PlayerIsPlaying(ByVal iFader As Integer)
-    Public Event YouTubeStart(ByVal iFader As Integer, ByVal iCurPosSeconds As Integer)
-    Public Event YouTubeStop(ByVal iFader As Integer, ByVal iCurPosSeconds As Integer)
-    Public Event YouTubePause(ByVal iFader As Integer, ByVal iCurPosSeconds As Integer)
-    Public Event YouTubePlay(ByVal iFader As Integer, ByVal iCurPosSeconds As Integer)
-    Public Event YouTubePosChange(ByVal iFader As Integer, ByVal iCurPosSeconds As Integer)
-    Public Event FillNextPlayer(ByVal iCurPosSeconds As Integer)
+    Public Event RequiresFade As RequiresFadeEventHandler
+    Public Event MediaEnded As MediaEndedEventHandler
+    Public Event MediaLoaded As MediaLoadedEventHandler
+    Public Event SearchArtist As SearchArtistEventHandler
+    Public Event SearchTitle As SearchTitleEventHandler
+    Public Event SearchAlbum As SearchAlbumEventHandler
+    Public Event SearchGenre As SearchGenreEventHandler
+    Public Event SearchYear As SearchYearEventHandler
+    Public Event SearchBPM As SearchBPMEventHandler
+    Public Event SearchSuggestEvent As SearchSuggestEventEventHandler
+    Public Event PlayerIsPlaying As PlayerIsPlayingEventHandler
+    Public Event YouTubeStart As YouTubeStartEventHandler
+    Public Event YouTubeStop As YouTubeStopEventHandler
+    Public Event YouTubePause As YouTubePauseEventHandler
+    Public Event YouTubePlay As YouTubePlayEventHandler
+    Public Event YouTubePosChange As YouTubePosChangeEventHandler
+    Public Event FillNextPlayer As FillNextPlayerEventHandler
 
     Dim bMediaEnded As Boolean = False
     Dim bSoundRedirect As Boolean = False
@@ -149,8 +149,8 @@ Partial Public Class PlayerControl
 
     Dim iCurPosInSeconds As Integer = 0
 
-    Dim WithEvents fNewVideo As frmVideo
-    Dim WithEvents fNewVideo2 As frmVideo
+    Friend WithEvents fNewVideo As frmVideo
+    Friend WithEvents fNewVideo2 As frmVideo
     Dim bIsVideo As Boolean = False
 
     Dim iPanelLinksLeft As Integer
@@ -187,6 +187,8 @@ Partial Public Class PlayerControl
     ''' </summary>
     Dim _dampPrio As Integer = 3
     Dim _compPrio As Integer = 2
+    Dim ad, ae, af, ag, ah, ai, aj As Integer
+    Dim ak As Boolean = False
 
     Dim _visModified As New Visuals
     ''' <summary>

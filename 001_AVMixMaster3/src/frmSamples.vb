@@ -127,22 +127,23 @@ Public Class frmSamples
     End Sub
 
     Private Sub frmSamples_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim cSample As New SampleRecord
+        Dim cSample As SampleRecord
         Dim i As Integer
         Dim ToolStripButton1 As ToolStripButton
-        With cSample
-            .AutoStop = False
-            .LoopEnabled = True
-            ' -1 means unset: PlaySample seeks only when CuePos is above 0 and uses EndPos only
-            ' when it is above 0.
-            .CuePos = -1
-            .EndPos = -1
-            .Title = "<Empty>"
-            .URL = ""
-        End With
         ' The list is padded to at least 21 slots, indices 0 to 20. If it already holds 21 or
-        ' more, nothing is added.
+        ' more, nothing is added. Each slot gets its own record.
         For i = clsSamples.Count To 20
+            cSample = New SampleRecord
+            With cSample
+                .AutoStop = False
+                .LoopEnabled = True
+                ' -1 means unset: PlaySample seeks only when CuePos is above 0 and uses EndPos only
+                ' when it is above 0.
+                .CuePos = -1
+                .EndPos = -1
+                .Title = "<Empty>"
+                .URL = ""
+            End With
             clsSamples.Add(cSample)
         Next
         If clsSamples.Count > 0 Then
