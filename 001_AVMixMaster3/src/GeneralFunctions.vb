@@ -1761,7 +1761,7 @@ Public Module GeneralFunctions
         upd.CheckUpdate()
     End Sub
     Public Delegate Sub GetversionDelegate(ByVal sVersion As String)
-    Private Sub GetVersionNumberUpgrade(ByVal sVersion As String)
+    Friend Sub GetVersionNumberUpgrade(ByVal sVersion As String)
         Dim sCurVersion As String = My.Application.Info.Version.ToString
         sVersion = sVersion.Trim
         If sVersion.Length > sCurVersion.Length Then

@@ -17,10 +17,6 @@ Partial Public Class frmMain
 
 #Region "Delegates"
     Public Delegate Sub AlbumInfoDelegate(ByVal mTag As GeneralFunctions.AlbumTags)
-    Public Delegate Sub FileMonitorErrorDelegate(ByVal sender As Object, ByVal e As System.IO.ErrorEventArgs)
-    Public Delegate Sub FileMonitorFileAddesDelegate(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
-    Public Delegate Sub FileMonitorFileDeletedDelegate(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs)
-    Public Delegate Sub FileMonitorFileRenamedDelegate(ByVal sender As Object, ByVal e As System.IO.RenamedEventArgs)
     Public Delegate Sub ShowErrorMessageCallback(ByVal sTitle As String, ByVal sInfo As String, ByVal bTemp As Boolean)
     Public Delegate Sub ShowErrorMessageWaitAndReturnCallback(ByVal stateInfo As Object)
     Public Delegate Sub ShowGeneralInfoCallback(ByVal sTitle As String, ByVal sInfo As String, ByVal sGoText As String, ByVal sGoTag As String)

@@ -116,4 +116,28 @@ Module EncryptionTools
         End Try
     End Function
 
+    ''' <summary>
+    ''' Checks a key of the third version: its own pass phrase, salt and vector, and the decrypted
+    ''' text must be exactly the name followed by the email.
+    ''' </summary>
+    Public Function CheckKey3(ByVal sUserFullName As String, ByVal sUserEmail As String, ByVal sKey As String) As Boolean
+        Try
+            Dim passPhrase As String = "YOUR_PASSPHRASE_V3"
+            Dim saltValue As String = "YOUR_SALT_V3"
+            Dim hashAlgorithm As String = "SHA1"
+            Dim passwordIterations As Integer = 3
+            Dim initVector As String = "YOUR_16_BYTE_IV3"
+            ' must be 16 bytes
+            Dim keySize As Integer = 256
+            Dim plainText As String
+            plainText = RijndaelSimple.Decrypt(sKey, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+            If plainText Is Nothing Or sUserFullName.Length = 0 Or sUserEmail.Length = 0 Then
+                Return False
+            End If
+            Return plainText = sUserFullName & sUserEmail
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
 End Module
