@@ -243,15 +243,6 @@ Namespace EConTech.Windows.MACUI
                     Next
                 End Using
             End If
-            If _textTickStyle <> TickStyle.None Then
-                Using b As New SolidBrush(ForeColor)
-                    Dim minText As String = _minimum.ToString(), maxText As String = _maximum.ToString()
-                    Dim y As Single = If(_textTickStyle = TickStyle.BottomRight, AcrossLength - _indentHeight - Font.Height, _indentHeight)
-                    g.DrawString(minText, Font, b, first - g.MeasureString(minText, Font).Width / 2, y)
-                    g.DrawString(maxText, Font, b, last - g.MeasureString(maxText, Font).Width / 2, y)
-                End Using
-            End If
-
             ' Track line, then the tracker with its border.
             Dim lineHeight As Single = Math.Max(1, _trackLineHeight)
             Using b As New SolidBrush(_trackLineColor)
@@ -264,6 +255,27 @@ Namespace EConTech.Windows.MACUI
             Using p As New Pen(_borderColor)
                 g.DrawRectangle(p, tracker.X, tracker.Y, tracker.Width, tracker.Height)
             End Using
+
+            ' Minimum and Maximum as text beside the ends of the track, upright and inside the control.
+            If _textTickStyle <> TickStyle.None Then
+                g.ResetTransform()
+                Dim farSide As Boolean = _textTickStyle = TickStyle.BottomRight
+                Using b As New SolidBrush(ForeColor)
+                    For Each v As Integer In New Integer() {_minimum, _maximum}
+                        Dim text As String = v.ToString()
+                        Dim textSize As SizeF = g.MeasureString(text, Font)
+                        Dim x As Single, y As Single
+                        If _orientation = Orientation.Horizontal Then
+                            x = Math.Max(0, Math.Min(Width - textSize.Width, PositionOf(v) - textSize.Width / 2))
+                            y = If(farSide, Height - _indentHeight - textSize.Height, _indentHeight)
+                        Else
+                            x = If(farSide, Width - _indentHeight - textSize.Width, _indentHeight)
+                            y = Math.Max(0, Math.Min(Height - textSize.Height, Height - PositionOf(v) - textSize.Height / 2))
+                        End If
+                        g.DrawString(text, Font, b, x, y)
+                    Next
+                End Using
+            End If
         End Sub
 
         Private Sub MoveTo(ByVal location As Point)
