@@ -8,10 +8,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmMediaListView
 	Inherits System.Windows.Forms.UserControl
 
-	<DllImport("User32.dll", EntryPoint:="SendMessage")>
-	Private Shared Function SendMessage(ByVal Handle As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-	End Function
-
 #Region " Class variables "
 #End Region
 

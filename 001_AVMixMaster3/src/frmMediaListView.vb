@@ -130,6 +130,7 @@ Partial Public Class frmMediaListView
     ''' ListView message codes are offsets from this base, &amp;H1000 = 4096.
     ''' </summary>
     Private Const LVM_FIRST As Integer = &H1000
+    Private Const LVM_SETICONSPACING As Integer = LVM_FIRST + 53
 
     'Note: There are two sets of data being stored in this class.  One is the active lvSearch
     'DataSet.  The second represents the DataSet saved with Previous Search button.
