@@ -13,7 +13,7 @@ Public Module WebServerControl
     Public Sub WebServerStart()
         If WebServerThread IsNot Nothing AndAlso WebServerThread.IsAlive Then
             bStopWebServer = True
-            ws.StopServer()
+            If ws IsNot Nothing Then ws.StopServer()
             WebServerThread.Join(5000)
         End If
         If My.Settings.RunWebServer Then
