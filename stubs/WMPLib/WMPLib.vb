@@ -248,8 +248,7 @@ Namespace WMPLib
             Select Case bstrItemName.ToLowerInvariant
                 Case "mediatype" : Return "playlist"
                 Case "mediaclasssecondaryid" : Return "{D0E20D5C-CAD6-4F66-9FA1-6018830F1DCC}"
-                Case "name", "title" : Return name
-                Case "sourceurl" : Return sFile
+                Case "name" : Return name
                 Case Else : Return ""
             End Select
         End Function
@@ -299,22 +298,16 @@ Namespace WMPLib
         Private Sub ReadTags()
             If Info IsNot Nothing Then Exit Sub
             Info = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-            Info("SourceURL") = sFile
-            Info("FileType") = Path.GetExtension(sFile).TrimStart("."c).ToLowerInvariant
             Try
                 Using TagFile As TagLib.File = TagLib.File.Create(sFile)
                     Dim Tag As TagLib.Tag = TagFile.Tag
                     Info("Title") = If(Tag.Title, "")
                     Info("Artist") = If(Tag.JoinedPerformers, "")
-                    Info("Author") = Info("Artist")
                     Info("WM/AlbumTitle") = If(Tag.Album, "")
-                    Info("Album") = Info("WM/AlbumTitle")
                     Info("WM/AlbumArtist") = If(Tag.JoinedAlbumArtists, "")
                     Info("Genre") = If(Tag.JoinedGenres, "")
-                    Info("WM/Genre") = Info("Genre")
-                    Info("WM/Composer") = If(Tag.JoinedComposers, "")
-                    If Tag.Track > 0 Then Info("OriginalIndex") = Tag.Track.ToString : Info("WM/TrackNumber") = Tag.Track.ToString
-                    If Tag.Year > 0 Then Info("WM/Year") = Tag.Year.ToString : Info("ReleaseDateYear") = Tag.Year.ToString
+                    If Tag.Track > 0 Then Info("OriginalIndex") = Tag.Track.ToString
+                    If Tag.Year > 0 Then Info("WM/Year") = Tag.Year.ToString
                     ' Rating (0-99 as the player counts it) and play count where the file holds an ID3v2 popularimeter.
                     Dim Id3 As TagLib.Id3v2.Tag = TryCast(TagFile.GetTag(TagLib.TagTypes.Id3v2, False), TagLib.Id3v2.Tag)
                     If Id3 IsNot Nothing Then
@@ -331,7 +324,6 @@ Namespace WMPLib
                     If TagFile.Properties IsNot Nothing Then
                         Dim Length As TimeSpan = TagFile.Properties.Duration
                         If Length > TimeSpan.Zero Then
-                            Info("Duration") = CLng(Length.TotalSeconds).ToString
                             If Length.TotalHours >= 1 Then
                                 sDuration = String.Format("{0}:{1:00}:{2:00}", CInt(Math.Floor(Length.TotalHours)), Length.Minutes, Length.Seconds)
                             Else
