@@ -568,4 +568,33 @@ Partial Public Class frmMediaListView
         If Me.tsSearchText.Font.Italic Then SearchCueArtistOff()
     End Sub
 
+    Private Sub ChangeRating_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StarToolStripMenuItem.Click, StarsToolStripMenuItem.Click, StarsToolStripMenuItem1.Click, StarsToolStripMenuItem2.Click, StarsToolStripMenuItem3.Click, RemoveRatingToolStripMenuItem.Click
+        Dim SelectedItems1 As ListViewItem() = GetSelectedSearchItems()
+        If SelectedItems1 Is Nothing Then Exit Sub
+        ' Remove Rating stores 0, the unrated value.
+        Dim iStars As Short = 0
+        If sender Is StarToolStripMenuItem Then iStars = 1
+        If sender Is StarsToolStripMenuItem Then iStars = 2
+        If sender Is StarsToolStripMenuItem1 Then iStars = 3
+        If sender Is StarsToolStripMenuItem2 Then iStars = 4
+        If sender Is StarsToolStripMenuItem3 Then iStars = 5
+        For Each lvItem As ListViewItem In SelectedItems1
+            Dim mTag As New GeneralFunctions.Tags(CStr(lvItem.Tag))
+            mTag.UserRating = GeneralFunctions.CalculateNewRatingFromStars(iStars)
+            GeneralFunctions.SaveTagsToDB(mTag)
+        Next
+    End Sub
+
+    Private Sub Find_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FromSameArtistToolStripMenuItem.Click, WithSameTitleToolStripMenuItem.Click, FromSameAlbumToolStripMenuItem.Click, FromSameYearToolStripMenuItem.Click, WithSameGenreToolStripMenuItem.Click
+        Dim SelectedItems1 As ListViewItem() = GetSelectedSearchItems()
+        If SelectedItems1 Is Nothing Then Exit Sub
+        ' The first selected row's tags give the value searched for.
+        Dim mTag As New GeneralFunctions.Tags(CStr(SelectedItems1(0).Tag))
+        If sender Is FromSameArtistToolStripMenuItem Then SearchArtist(mTag.Artist)
+        If sender Is WithSameTitleToolStripMenuItem Then SearchTitle(mTag.Title)
+        If sender Is FromSameAlbumToolStripMenuItem Then SearchAlbum(mTag.AlbumID)
+        If sender Is FromSameYearToolStripMenuItem Then SearchYear(mTag.ReleaseYear)
+        If sender Is WithSameGenreToolStripMenuItem Then SearchGenre(mTag.Genre)
+    End Sub
+
 End Class
