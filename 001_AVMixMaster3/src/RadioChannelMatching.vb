@@ -34,19 +34,15 @@ Public Class RadioChannelMatching
         mPlayListToMake = New DataSet("Tracks")
         Try
             Dim rs As New AVMMRadio.RadioStations
-            Dim con As New OleDbConnection(GeneralFunctions.strConn)
-            con.Open()
             iPage = GetNextPageForInternetGenre(sProvider)
             ' Pages are read until enough tracks are matched or the channel's list ends.
             Do
                 Dim page As AVMMRadio.ChannelPage = rs.GetChannelTracks(sProvider, iPage)
                 iPagesRead += 1
-                MatchTracks(page.Tracks, con, mPlayListToMake)
+                MatchTracks(page.Tracks, GeneralFunctions.strConn, mPlayListToMake)
                 iPage = page.NextPage
                 SaveNextPageForInternetGenre(sProvider, iPage)
             Loop While iPage <> 0 AndAlso mPlayListToMake.Tables("Tracks").Rows.Count < iMax AndAlso iPagesRead < 100
-            con.Close()
-            con.Dispose()
         Catch ex As Exception
             Results = ex.Message
         End Try
@@ -60,9 +56,11 @@ Public Class RadioChannelMatching
     ''' title, without regard to case), each library track once, up to the maximum. Video rows
     ''' are left out unless video was asked for. Returns the number of rows added.
     ''' </summary>
-    Friend Function MatchTracks(ByVal ChannelTracks() As AVMMRadio.RadioTrack, ByVal con As OleDbConnection, ByVal ds As DataSet) As Integer
+    Friend Function MatchTracks(ByVal ChannelTracks() As AVMMRadio.RadioTrack, ByVal sConnection As String, ByVal ds As DataSet) As Integer
         Dim iAdded As Integer = 0
         If ChannelTracks Is Nothing Then Return 0
+        Dim con As New OleDbConnection(sConnection)
+        con.Open()
         For Each rt As AVMMRadio.RadioTrack In ChannelTracks
             If ds.Tables("Tracks") IsNot Nothing AndAlso ds.Tables("Tracks").Rows.Count >= iMax Then Exit For
             Dim oCommand As New OleDbCommand("SELECT * FROM [Tracks] WHERE [Artist] = ? AND [Title] = ? ORDER BY [UserEffectiveRating] DESC", con)
@@ -83,6 +81,8 @@ Public Class RadioChannelMatching
                 Exit For
             Next
         Next
+        con.Close()
+        con.Dispose()
         Return iAdded
     End Function
 End Class
