@@ -409,7 +409,8 @@ Partial Public Class frmMediaListView
 		' is masked to 16 bits, so y must stay below 32768 or the multiplication overflows
 		' Integer.
 		iLpAram = (y * 65536) + (x And 65535)
-		SendMessage(CInt(LView.Handle), LVM_SETICONSPACING, 0, iLpAram)
+		' user32 is there only on Windows; elsewhere the list keeps its own spacing.
+		If Environment.OSVersion.Platform = PlatformID.Win32NT Then SendMessage(CInt(LView.Handle), LVM_SETICONSPACING, 0, iLpAram)
 
 	End Sub
 
