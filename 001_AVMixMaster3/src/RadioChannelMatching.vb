@@ -66,9 +66,11 @@ Public Class RadioChannelMatching
             Dim oCommand As New OleDbCommand("SELECT * FROM [Tracks] WHERE [Artist] = ? AND [Title] = ? ORDER BY [UserEffectiveRating] DESC", con)
             oCommand.Parameters.AddWithValue("?", If(rt.Artist, "").Trim)
             oCommand.Parameters.AddWithValue("?", If(rt.Title, "").Trim)
-            Dim found As New DataTable("Tracks")
-            Dim daAdapter As New OleDbDataAdapter(oCommand)
-            daAdapter.Fill(found)
+            Dim foundSet As New DataSet
+            Dim daAdapter As New OleDbDataAdapter
+            daAdapter.SelectCommand = oCommand
+            daAdapter.Fill(foundSet, "Tracks")
+            Dim found As DataTable = foundSet.Tables("Tracks")
             daAdapter.Dispose()
             oCommand.Dispose()
             For Each dr As DataRow In found.Rows
