@@ -232,8 +232,9 @@ Public Class frmSamples
         txtName.Text = cSample.Title
         txtURL.Text = cSample.URL
         ' Maximum is set before Value, since a NumericUpDown throws when Value exceeds Maximum.
-        ' The designer Minimum is -1, so unset positions (-1) fit.
-        txtBegin.Maximum = cSample.EndPos
+        ' The designer Minimum is -1, so unset positions (-1) fit; an unset end (-1) still takes
+        ' a cue of 0.
+        txtBegin.Maximum = Math.Max(cSample.EndPos, cSample.CuePos)
         txtBegin.Value = cSample.CuePos
         txtEnd.Maximum = CInt(cSample.EndPos)
         txtEnd.Value = CInt(cSample.EndPos)
