@@ -1,12 +1,12 @@
 -- The media library (medialibrary.mdb), as the Jet stand-in (stubs/JetOleDb) keeps it: a SQLite database.
 -- The build turns this into medialibrary_empty.mdb beside the program, the template it copies on its first start.
--- Column types are those the Jet columns give in .NET: INT = Long (Int32), SMALLINT = Integer (Int16),
--- YESNO = Yes/No (Boolean), DATETIME = Date/Time, TEXT/MEMO = Text/Memo, compared without regard to case as in Jet.
+-- Column types give the .NET types of Jet's: INT = Long (Int32), YESNO = Yes/No (Boolean), DATETIME = Date/Time,
+-- TEXT/VARCHAR/MEMO = Text/Memo, compared without regard to case as in Jet; ID INTEGER is SQLite's key (Int64).
 CREATE TABLE Tracks (
     ID INTEGER PRIMARY KEY AUTOINCREMENT,
     URL TEXT COLLATE NOCASE,
     Artist TEXT COLLATE NOCASE,
-    TrackNum SMALLINT,
+    TrackNum INT,
     Title TEXT COLLATE NOCASE,
     Album TEXT COLLATE NOCASE,
     AlbumArtist TEXT COLLATE NOCASE,
@@ -45,7 +45,7 @@ CREATE TABLE AutoFill (
     Title TEXT COLLATE NOCASE,
     GenreList MEMO COLLATE NOCASE,
     IncludeGenres YESNO DEFAULT 0,
-    MinimumRating SMALLINT,
+    MinimumRating INT,
     StartTime DATETIME,
     PreviousDays INT,
     Sort YESNO DEFAULT 0,
