@@ -196,7 +196,7 @@ Namespace Global.System.Data.OleDb
                     Merged.Add(t)
                 End If
             Next
-            ' a & b: text joined, Null counting as empty (JetConcat), compared without regard to case.
+            ' a & b: text joined, Null counting as empty (Null only when both are), compared without regard to case.
             Dim Result As New List(Of Token)
             Dim k As Integer = 0
             While k < Merged.Count
@@ -210,7 +210,10 @@ Namespace Global.System.Data.OleDb
                         Result.RemoveAt(Result.Count - 1)
                     End If
                     Dim r As Integer = NextSolid(Merged, k)
-                    Result.Add(New Token(Kind.Term, "(JetConcat(" & Left & ", " & If(r >= 0, Merged(r).Text, "''") & ") COLLATE NOCASE)"))
+                    Dim Right As String = If(r >= 0, Merged(r).Text, "''")
+                    ' (a ? mark stands once, so its place in the parameter order stays)
+                    Result.Add(New Token(Kind.Term, If((Left & Right).Contains("?"), "((ifnull(" & Left & ", '') || ifnull(" & Right & ", ''))",
+                                                       "(coalesce(" & Left & " || " & Right & ", " & Left & ", " & Right & ")") & " COLLATE NOCASE)"))
                     k = If(r >= 0, r, Merged.Count)
                 Else
                     Result.Add(Merged(k))
@@ -238,7 +241,7 @@ Namespace Global.System.Data.OleDb
     Friend NotInheritable Class JetFunctions
 
         Friend Shared Sub Register()
-            For Each Item As Type In {GetType(JetConcatFunction), GetType(JetDateFunction), GetType(JetNowFunction), GetType(JetDateAddFunction),
+            For Each Item As Type In {GetType(JetDateFunction), GetType(JetNowFunction), GetType(JetDateAddFunction),
                                       GetType(JetInStrFunction), GetType(JetRndFunction), GetType(JetFirstFunction)}
                 SqliteFunction.RegisterFunction(Item)
             Next
@@ -255,16 +258,6 @@ Namespace Global.System.Data.OleDb
             Return Convert.ToString(value, CultureInfo.InvariantCulture)
         End Function
 
-    End Class
-
-    ' a & b: Null only when both are Null.
-    <SqliteFunction(Name:="JetConcat", Arguments:=2, FuncType:=FunctionType.Scalar)>
-    Friend Class JetConcatFunction
-        Inherits SqliteFunction
-        Public Overrides Function Invoke(ByVal args() As Object) As Object
-            If TypeOf args(0) Is DBNull AndAlso TypeOf args(1) Is DBNull Then Return DBNull.Value
-            Return JetFunctions.ToText(args(0)) & JetFunctions.ToText(args(1))
-        End Function
     End Class
 
     ' Date(): today at midnight.
