@@ -59,6 +59,7 @@ Namespace Global.Un4seen.Bass.Misc
         Public GainFactor As Single = 1
         Public Wave As WaveBuffer
         Private Rendered, Rendering As Boolean
+        Private LengthBytes As Long
 
         Public Sub New(ByVal fileName As String, ByVal proc As WAVEFORMPROC, ByVal win As Control)
             Me.FileName = fileName
@@ -84,7 +85,8 @@ Namespace Global.Un4seen.Bass.Misc
             Dim stream As Integer = Bass.BASS_StreamCreateFile(FileName, 0, 0, flags Or BASSFlag.BASS_STREAM_DECODE)
             If stream = 0 Then Return False
             Dim bpf As Long = Bass.BASS_ChannelSeconds2Bytes(stream, FrameResolution)
-            Dim frames As Long = Math.Max(1, CLng(Math.Ceiling(Bass.BASS_ChannelGetLength(stream) / Math.Max(1, bpf))))
+            LengthBytes = Bass.BASS_ChannelGetLength(stream)
+            Dim frames As Long = Math.Max(1, CLng(Math.Ceiling(LengthBytes / Math.Max(1, bpf))))
             Bass.BASS_StreamFree(stream)
             Wave = New WaveBuffer With {.bpf = CInt(bpf), .data = New Short(CInt(frames) - 1) {}}
             Rendered = True
@@ -114,15 +116,16 @@ Namespace Global.Un4seen.Bass.Misc
             Dim bpf As Long = Bass.BASS_ChannelSeconds2Bytes(channel, FrameResolution)
             If bpf <= 0 OrElse Wave Is Nothing Then Return False
             Wave.bpf = CInt(bpf)
+            LengthBytes = Bass.BASS_ChannelGetLength(channel)
             Return True
         End Function
 
-        ' The own format of this stand-in: resolution, bytes per frame, frame count, then "name=position" lines.
+        ' The own format of this stand-in: resolution, bytes per frame, frame count, length, then "name=position" lines.
         Public Function WaveFormSaveToFile(ByVal fileName As String) As Boolean
             If Wave Is Nothing Then Return False
             Try
                 Dim lines As New List(Of String)
-                lines.Add("WaveForm " & FrameResolution.ToString(Globalization.CultureInfo.InvariantCulture) & " " & Wave.bpf & " " & Wave.data.Length)
+                lines.Add("WaveForm " & FrameResolution.ToString(Globalization.CultureInfo.InvariantCulture) & " " & Wave.bpf & " " & Wave.data.Length & " " & LengthBytes)
                 For Each marker As KeyValuePair(Of String, Long) In Markers
                     lines.Add(marker.Key & "=" & marker.Value)
                 Next
@@ -137,9 +140,10 @@ Namespace Global.Un4seen.Bass.Misc
             Try
                 Dim lines As String() = IO.File.ReadAllLines(fileName)
                 Dim head As String() = lines(0).Split(" "c)
-                If head.Length <> 4 OrElse head(0) <> "WaveForm" Then Return False
+                If head.Length <> 5 OrElse head(0) <> "WaveForm" Then Return False
                 FrameResolution = Double.Parse(head(1), Globalization.CultureInfo.InvariantCulture)
                 Wave = New WaveBuffer With {.bpf = Integer.Parse(head(2)), .data = New Short(Integer.Parse(head(3)) - 1) {}}
+                LengthBytes = Long.Parse(head(4))
                 Markers.Clear()
                 For i As Integer = 1 To lines.Length - 1
                     Dim cut As Integer = lines(i).LastIndexOf("="c)
@@ -187,7 +191,7 @@ Namespace Global.Un4seen.Bass.Misc
             Dim first As Integer = Array.FindIndex(Wave.data, Function(level) Math.Abs(level * GainFactor) >= levelIn)
             Dim last As Integer = Array.FindLastIndex(Wave.data, Function(level) Math.Abs(level * GainFactor) >= levelOut)
             startpos = If(first < 0, 0, Frame2Bytes(first))
-            endpos = If(last < 0, Frame2Bytes(Wave.data.Length), Frame2Bytes(last + 1))
+            endpos = Math.Min(LengthBytes, If(last < 0, Frame2Bytes(Wave.data.Length), Frame2Bytes(last + 1)))
             Return True
         End Function
 

@@ -1,6 +1,7 @@
 ' Stand-in for the BASS_SFX visualisation add-on (bass_sfx.dll): there are no visualisation plugins nor
-' Windows Media Player here and no sound to show, so a plugin made from an existing file starts, stops and
-' resizes and its rendering leaves the window as it is.
+' Windows Media Player here and no sound to show, so a plugin made from an existing file (or from the one plain
+' visualisation listed in place of Windows Media Player's) starts, stops and resizes, and its rendering leaves
+' the window as it is.
 Namespace Global.Un4seen.Bass.AddOn.Sfx
 
     Public Enum BASSSFXFlag As Integer
@@ -15,6 +16,7 @@ Namespace Global.Un4seen.Bass.AddOn.Sfx
 
         Private Shared ReadOnly Plugins As New Dictionary(Of Integer, String)
         Private Shared NextHandle As Integer
+        Private Const PlainVisualisation As String = "{5F3C7C2A-2E4B-4C43-9B7E-6A0C1D2E3F40}"
 
         Private Sub New()
         End Sub
@@ -24,7 +26,7 @@ Namespace Global.Un4seen.Bass.AddOn.Sfx
         End Function
 
         Public Shared Function BASS_SFX_PluginCreate(ByVal file As String, ByVal hPluginWnd As IntPtr, ByVal width As Integer, ByVal height As Integer, ByVal flags As BASSSFXFlag) As Integer
-            If Not IO.File.Exists(file) Then Return 0
+            If Not IO.File.Exists(file) AndAlso file <> PlainVisualisation Then Return 0
             SyncLock Plugins
                 NextHandle += 1
                 Plugins(NextHandle) = file
@@ -58,13 +60,13 @@ Namespace Global.Un4seen.Bass.AddOn.Sfx
             Return IsPlugin(handle) AndAlso Channel.Find(stream) IsNot Nothing
         End Function
 
-        ' No Windows Media Player visualisations are installed here.
         Public Shared Function BASS_SFX_WMP_GetPluginCount() As Integer
-            Return 0
+            Return 1
         End Function
 
         Public Shared Function BASS_SFX_WMP_GetPlugin(ByVal index As Integer) As BASS_SFX_PLUGININFO
-            Return Nothing
+            If index <> 0 Then Return Nothing
+            Return New BASS_SFX_PLUGININFO With {.clsid = PlainVisualisation}
         End Function
 
     End Class
