@@ -23,7 +23,6 @@ Namespace Global.System.Data.OleDb
         ' The command as SQLite runs it: Jet SQL turned into SQLite's, the parameters in order and unnamed.
         Friend Function ToSqlite() As SqliteCommand
             If Connection Is Nothing OrElse Connection.Inner Is Nothing Then Throw New InvalidOperationException("The Connection property has not been initialized.")
-            If Connection.Inner.State <> ConnectionState.Open Then Connection.CheckFile()
             Dim Command As New SqliteCommand(JetSql.ToSqlite(CommandText), Connection.Inner)
             For Each Parameter As OleDbParameter In Parameters
                 Command.Parameters.Add(New SqliteParameter With {.Value = If(Parameter.Value, DBNull.Value), .SourceColumn = Parameter.SourceColumn,

@@ -40,18 +40,14 @@ Namespace Global.System.Data.OleDb
                         mFile = Part.Substring(At + 1).Trim.Trim(""""c).Replace("\"c, "/"c)
                     End If
                 Next
-                Inner = New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = mFile}.ConnectionString)
+                ' Jet opens only an existing file, where SQLite would make a new empty one.
+                Inner = New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = mFile, .FailIfMissing = True}.ConnectionString)
             End Set
         End Property
 
-        ' Jet opens only an existing file, where SQLite would make a new empty one.
-        Friend Sub CheckFile()
-            If Not IO.File.Exists(mFile) Then Throw New OleDbException("Could not find file '" & mFile & "'.")
-        End Sub
-
         Public Sub Open()
             If Inner Is Nothing Then Throw New InvalidOperationException("The ConnectionString property has not been initialized.")
-            CheckFile()
+            If Not IO.File.Exists(mFile) Then Throw New OleDbException("Could not find file '" & mFile & "'.")
             Try
                 Inner.Open()
             Catch ex As SqliteException
