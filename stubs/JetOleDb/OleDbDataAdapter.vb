@@ -86,11 +86,22 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbCommandBuilder
         Implements IDisposable
 
-        Private ReadOnly mBuilder As SqliteCommandBuilder
+        Private ReadOnly mBuilder As New SqliteCommandBuilder
+        Private mAdapter As OleDbDataAdapter
 
         Public Sub New(ByVal adapter As OleDbDataAdapter)
-            mBuilder = New SqliteCommandBuilder(adapter.Inner)
+            DataAdapter = adapter
         End Sub
+
+        Public Property DataAdapter As OleDbDataAdapter
+            Get
+                Return mAdapter
+            End Get
+            Set(ByVal value As OleDbDataAdapter)
+                mAdapter = value
+                mBuilder.DataAdapter = If(value Is Nothing, Nothing, value.Inner)
+            End Set
+        End Property
 
         Public Sub Dispose() Implements IDisposable.Dispose
             mBuilder.Dispose()
