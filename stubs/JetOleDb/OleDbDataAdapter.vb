@@ -38,9 +38,7 @@ Namespace Global.System.Data.OleDb
 
         ' Hands the commands, as SQLite runs them, to the inner adapter, runs the job and turns SQLite's errors into Jet's.
         Private Function Run(Of T)(ByVal job As Func(Of T)) As T
-            For Each Command As SqliteCommand In {Inner.SelectCommand, Inner.InsertCommand, Inner.UpdateCommand, Inner.DeleteCommand}
-                If Command IsNot Nothing Then Command.Dispose()
-            Next
+            ReleaseCommands()
             Inner.SelectCommand = If(SelectCommand Is Nothing, Nothing, SelectCommand.ToSqlite())
             Inner.InsertCommand = If(InsertCommand Is Nothing, Nothing, InsertCommand.ToSqlite())
             Inner.UpdateCommand = If(UpdateCommand Is Nothing, Nothing, UpdateCommand.ToSqlite())
@@ -76,7 +74,14 @@ Namespace Global.System.Data.OleDb
             Return Run(Function() Inner.Update(dataTable))
         End Function
 
+        Private Sub ReleaseCommands()
+            For Each Command As SqliteCommand In {Inner.SelectCommand, Inner.InsertCommand, Inner.UpdateCommand, Inner.DeleteCommand}
+                If Command IsNot Nothing Then Command.Dispose()
+            Next
+        End Sub
+
         Public Sub Dispose() Implements IDisposable.Dispose
+            ReleaseCommands()
             Inner.Dispose()
         End Sub
 
