@@ -70,7 +70,6 @@ Namespace Global.Un4seen.Bass
         Private Shared ReadOnly DeviceNames As String() = {"No sound", "Default"}
         Private Shared ReadOnly PluginNames As String() = {"basswma.dll", "bass_aac.dll", "bassvideo.dll", "bass_fx.dll", "bass_sfx.dll"}
         Private Shared ReadOnly InitDevices As New List(Of Integer)
-        Private Shared CurrentDevice As Integer = 1
 
         Private Sub New()
         End Sub
@@ -92,7 +91,6 @@ Namespace Global.Un4seen.Bass
                 If InitDevices.Contains(device) Then Return False
                 InitDevices.Add(device)
             End SyncLock
-            CurrentDevice = device
             Return True
         End Function
 
@@ -112,9 +110,7 @@ Namespace Global.Un4seen.Bass
         End Function
 
         Public Shared Function BASS_SetDevice(ByVal device As Integer) As Boolean
-            If Not IsInit(device) Then Return False
-            CurrentDevice = device
-            Return True
+            Return IsInit(device)
         End Function
 
         Public Shared Function BASS_SetConfig(ByVal [option] As BASSConfig, ByVal newvalue As Integer) As Boolean
@@ -148,7 +144,7 @@ Namespace Global.Un4seen.Bass
             Catch ex As Exception
                 Return 0
             End Try
-            Return Channel.Add(New Channel(file, media, flags, CurrentDevice))
+            Return Channel.Add(New Channel(file, media, flags))
         End Function
 
         Public Shared Function BASS_StreamFree(ByVal handle As Integer) As Boolean
@@ -252,9 +248,7 @@ Namespace Global.Un4seen.Bass
         Public Shared Function BASS_ChannelSetDevice(ByVal handle As Integer, ByVal device As Integer) As Boolean
             Dim chan As Channel = Channel.Find(handle)
             If chan Is Nothing Then Return False
-            If Not IsInit(device) Then Return False
-            chan.Device = device
-            Return True
+            Return IsInit(device)
         End Function
 
         ' Levels of a playing channel: silence (left in the low word, right in the high word).
@@ -336,7 +330,6 @@ Namespace Global.Un4seen.Bass
         Public ReadOnly Decode As Boolean
         Public Source As Integer
         Public FreeSource As Boolean
-        Public Device As Integer
         Public ReadOnly Effects As New Dictionary(Of Integer, Object)
         Private ReadOnly Syncs As New List(Of Sync)
         Private ReadOnly Attributes As New Dictionary(Of BASSAttribute, AttributeSlide)
@@ -345,7 +338,7 @@ Namespace Global.Un4seen.Bass
         Private BaseTime As Double         ' seconds of Watch
         Private LastPos As Long            ' position the syncs were last checked at
 
-        Public Sub New(ByVal file As String, ByVal media As TagLib.File, ByVal flags As BASSFlag, ByVal device As Integer)
+        Public Sub New(ByVal file As String, ByVal media As TagLib.File, ByVal flags As BASSFlag)
             Me.File = file
             Me.Media = media
             Freq = If(media.Properties.AudioSampleRate > 0, media.Properties.AudioSampleRate, 44100)
@@ -353,7 +346,6 @@ Namespace Global.Un4seen.Bass
             BlockAlign = chans * If((flags And BASSFlag.BASS_SAMPLE_FLOAT) <> 0, 4, 2)
             Length = CLng(Math.Floor(media.Properties.Duration.TotalSeconds * Freq)) * BlockAlign
             Decode = (flags And BASSFlag.BASS_STREAM_DECODE) <> 0
-            Me.Device = device
         End Sub
 
         ' A tempo stream over source: the same file, format and length.
@@ -366,7 +358,6 @@ Namespace Global.Un4seen.Bass
             Decode = (flags And BASSFlag.BASS_STREAM_DECODE) <> 0
             Me.Source = source.Handle
             FreeSource = (flags And BASSFlag.BASS_FX_FREESOURCE) <> 0
-            Device = source.Device
         End Sub
 
         Public ReadOnly Property BytesPerSecond As Double

@@ -1,7 +1,6 @@
 ' Stand-in for Bass.Net's Un4seen.Bass.Misc helpers (WaveForm, BPMCounter, DSP_PeakLevelMeter, Visuals).
 ' There is no sound to measure here: the waveform is one frame per FrameResolution seconds of the file, all
 ' silent, with its markers kept, saved and drawn; levels and spectra are flat. Tapped BPM is counted for real.
-Imports System.Drawing.Drawing2D
 
 Namespace Global.Un4seen.Bass.Misc
 
