@@ -119,10 +119,11 @@ Namespace SMS.Decoder
             Dim bEscape As Boolean = False
             For i As Integer = 0 To iSeptets - 1
                 Dim iBit As Integer = fillBits + 7 * i
-                If iBit \ 8 * 2 + 2 > sUD.Length Then Exit For
-                Dim iValue As Integer = Convert.ToInt32(sUD.Substring(iBit \ 8 * 2, 2), 16) >> (iBit Mod 8)
-                If iBit Mod 8 > 1 AndAlso iBit \ 8 * 2 + 4 <= sUD.Length Then
-                    iValue = iValue Or (Convert.ToInt32(sUD.Substring(iBit \ 8 * 2 + 2, 2), 16) << (8 - iBit Mod 8))
+                Dim iHex As Integer = 2 * (iBit \ 8)
+                If iHex + 2 > sUD.Length Then Exit For
+                Dim iValue As Integer = Convert.ToInt32(sUD.Substring(iHex, 2), 16) >> (iBit Mod 8)
+                If iBit Mod 8 > 1 AndAlso iHex + 4 <= sUD.Length Then
+                    iValue = iValue Or (Convert.ToInt32(sUD.Substring(iHex + 2, 2), 16) << (8 - iBit Mod 8))
                 End If
                 iValue = iValue And &H7F
                 If bEscape Then
