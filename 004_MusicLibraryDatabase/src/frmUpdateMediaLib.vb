@@ -13,7 +13,7 @@ Public Class frmUpdateMediaLib
     ''' This is a shared file under common application data; LoadGlobalSetting and SaveGlobalSetting
     ''' read and write it.
     ''' </summary>
-    Public strGlobalSettings As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "AlbeNor\AV Mix Master 3.config")
+    Public strGlobalSettings As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "AV Soft\AV Mix Master 3.config")
     Dim bErrorLog As Boolean = False
     Dim sErrorLogPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "AlbeNor\AlbeNor ErrorLog.txt")
     Private Sub DeleteDatabase()
@@ -458,10 +458,9 @@ Public Class frmUpdateMediaLib
                             iUserEffectiveRating = RatingPercentage
                         End If
                     ElseIf tagInfo.NativeTag("WM/SharedUserRating") <> "" Then 'Does the file have Native tags?
-                        If tagInfo.NativeTag("WM/SharedUserRating").ToLower = "medium" Then MsgBox("mediaum")
                         Integer.TryParse(tagInfo.NativeTag("WM/SharedUserRating"), RatingPercentage) '50 stars, 100
                         If RatingPercentage = 0 Then 'Is it a descriptive rating? (medium, good, great etc.)
-                            Select Case tagInfo.rating.ToLower
+                            Select Case tagInfo.NativeTag("WM/SharedUserRating").ToLower
                                 Case "medium"
                                     iUserRating = 50
                                     iUserEffectiveRating = 50
