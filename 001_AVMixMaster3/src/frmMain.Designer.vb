@@ -201,7 +201,6 @@ Partial Class frmMain
         '
         'TopToolStripPanel
         '
-        Me.TopToolStripPanel.BackColor = System.Drawing.Color.Transparent
         Me.TopToolStripPanel.Location = New System.Drawing.Point(0, 0)
         Me.TopToolStripPanel.Name = "TopToolStripPanel"
         Me.TopToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
@@ -218,7 +217,6 @@ Partial Class frmMain
         '
         'LeftToolStripPanel
         '
-        Me.LeftToolStripPanel.BackColor = System.Drawing.Color.Transparent
         Me.LeftToolStripPanel.Location = New System.Drawing.Point(0, 0)
         Me.LeftToolStripPanel.Name = "LeftToolStripPanel"
         Me.LeftToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
@@ -673,7 +671,6 @@ Partial Class frmMain
         '
         'tsContainerPlaylist.LeftToolStripPanel
         '
-        Me.tsContainerPlaylist.LeftToolStripPanel.BackColor = System.Drawing.Color.Transparent
         Me.tsContainerPlaylist.LeftToolStripPanel.Controls.Add(Me.tsPlaylistCommands)
         Me.tsContainerPlaylist.Location = New System.Drawing.Point(0, 0)
         Me.tsContainerPlaylist.Name = "tsContainerPlaylist"
@@ -683,7 +680,6 @@ Partial Class frmMain
         '
         'tsContainerPlaylist.TopToolStripPanel
         '
-        Me.tsContainerPlaylist.TopToolStripPanel.BackColor = System.Drawing.Color.Transparent
         Me.tsContainerPlaylist.TopToolStripPanel.Controls.Add(Me.tsPlaylistGeneralCommands)
         '
         'LoadingCircle1

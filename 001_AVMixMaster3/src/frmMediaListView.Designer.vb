@@ -585,7 +585,6 @@ Partial Class frmMediaListView
         '
         'ToolStripContainerSearch.LeftToolStripPanel
         '
-        Me.ToolStripContainerSearch.LeftToolStripPanel.BackColor = System.Drawing.Color.Transparent
         Me.ToolStripContainerSearch.LeftToolStripPanel.Controls.Add(Me.tsSearchQueueCommands)
         Me.ToolStripContainerSearch.LeftToolStripPanel.ForeColor = System.Drawing.Color.White
         Me.ToolStripContainerSearch.Location = New System.Drawing.Point(0, 0)
@@ -596,7 +595,6 @@ Partial Class frmMediaListView
         '
         'ToolStripContainerSearch.TopToolStripPanel
         '
-        Me.ToolStripContainerSearch.TopToolStripPanel.BackColor = System.Drawing.Color.Transparent
         Me.ToolStripContainerSearch.TopToolStripPanel.Controls.Add(Me.tsSearchCommands)
         '
         'panelSearchExtraInfo
