@@ -385,9 +385,9 @@ Partial Class PlayerControl
         Me.btnExit.BackColor = System.Drawing.Color.Transparent
         Me.btnExit.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnExit.ForeColor = System.Drawing.Color.White
-        Me.btnExit.Location = New System.Drawing.Point(370, 1)
+        Me.btnExit.Location = New System.Drawing.Point(370, 0)
         Me.btnExit.Name = "btnExit"
-        Me.btnExit.Size = New System.Drawing.Size(48, 20)
+        Me.btnExit.Size = New System.Drawing.Size(48, 22)
         Me.btnExit.TabIndex = 4
         Me.btnExit.Text = "Close"
         Me.btnExit.UseVisualStyleBackColor = False
@@ -396,9 +396,9 @@ Partial Class PlayerControl
         '
         Me.Label3.BackColor = System.Drawing.Color.Transparent
         Me.Label3.ForeColor = System.Drawing.Color.White
-        Me.Label3.Location = New System.Drawing.Point(2, 23)
+        Me.Label3.Location = New System.Drawing.Point(2, 27)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(44, 13)
+        Me.Label3.Size = New System.Drawing.Size(42, 13)
         Me.Label3.TabIndex = 5
         Me.Label3.Text = "Tempo"
         '
@@ -407,9 +407,9 @@ Partial Class PlayerControl
         Me.btnSpeedMinus.BackColor = System.Drawing.Color.Transparent
         Me.btnSpeedMinus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSpeedMinus.ForeColor = System.Drawing.Color.White
-        Me.btnSpeedMinus.Location = New System.Drawing.Point(46, 21)
+        Me.btnSpeedMinus.Location = New System.Drawing.Point(44, 23)
         Me.btnSpeedMinus.Name = "btnSpeedMinus"
-        Me.btnSpeedMinus.Size = New System.Drawing.Size(18, 18)
+        Me.btnSpeedMinus.Size = New System.Drawing.Size(22, 22)
         Me.btnSpeedMinus.TabIndex = 6
         Me.btnSpeedMinus.Text = "-"
         Me.btnSpeedMinus.UseVisualStyleBackColor = False
@@ -420,12 +420,12 @@ Partial Class PlayerControl
         Me.tbTempo.BorderColor = System.Drawing.SystemColors.ActiveBorder
         Me.tbTempo.IndentHeight = 0
         Me.tbTempo.IndentWidth = 3
-        Me.tbTempo.Location = New System.Drawing.Point(66, 21)
+        Me.tbTempo.Location = New System.Drawing.Point(68, 25)
         Me.tbTempo.Maximum = 2000
         Me.tbTempo.Minimum = -2000
         Me.tbTempo.Name = "tbTempo"
         Me.tbTempo.Orientation = System.Windows.Forms.Orientation.Horizontal
-        Me.tbTempo.Size = New System.Drawing.Size(120, 18)
+        Me.tbTempo.Size = New System.Drawing.Size(110, 18)
         Me.tbTempo.TabIndex = 7
         Me.tbTempo.TextTickStyle = System.Windows.Forms.TickStyle.None
         Me.tbTempo.TickColor = System.Drawing.Color.FromArgb(CType(CType(148, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(148, Byte), Integer))
@@ -442,9 +442,9 @@ Partial Class PlayerControl
         Me.btnSpeedPlus.BackColor = System.Drawing.Color.Transparent
         Me.btnSpeedPlus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSpeedPlus.ForeColor = System.Drawing.Color.White
-        Me.btnSpeedPlus.Location = New System.Drawing.Point(188, 21)
+        Me.btnSpeedPlus.Location = New System.Drawing.Point(180, 23)
         Me.btnSpeedPlus.Name = "btnSpeedPlus"
-        Me.btnSpeedPlus.Size = New System.Drawing.Size(18, 18)
+        Me.btnSpeedPlus.Size = New System.Drawing.Size(22, 22)
         Me.btnSpeedPlus.TabIndex = 8
         Me.btnSpeedPlus.Text = "+"
         Me.btnSpeedPlus.UseVisualStyleBackColor = False
@@ -454,9 +454,9 @@ Partial Class PlayerControl
         Me.btnTempoReset.BackColor = System.Drawing.Color.Transparent
         Me.btnTempoReset.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnTempoReset.ForeColor = System.Drawing.Color.White
-        Me.btnTempoReset.Location = New System.Drawing.Point(208, 21)
+        Me.btnTempoReset.Location = New System.Drawing.Point(204, 23)
         Me.btnTempoReset.Name = "btnTempoReset"
-        Me.btnTempoReset.Size = New System.Drawing.Size(18, 18)
+        Me.btnTempoReset.Size = New System.Drawing.Size(22, 22)
         Me.btnTempoReset.TabIndex = 9
         Me.btnTempoReset.Text = "0"
         Me.btnTempoReset.UseVisualStyleBackColor = False
@@ -466,9 +466,9 @@ Partial Class PlayerControl
         '
         Me.Label2.BackColor = System.Drawing.Color.Transparent
         Me.Label2.ForeColor = System.Drawing.Color.White
-        Me.Label2.Location = New System.Drawing.Point(230, 23)
+        Me.Label2.Location = New System.Drawing.Point(230, 27)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(36, 13)
+        Me.Label2.Size = New System.Drawing.Size(34, 13)
         Me.Label2.TabIndex = 10
         Me.Label2.Text = "Pitch"
         '
@@ -477,9 +477,9 @@ Partial Class PlayerControl
         Me.btnPitchMinus.BackColor = System.Drawing.Color.Transparent
         Me.btnPitchMinus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnPitchMinus.ForeColor = System.Drawing.Color.White
-        Me.btnPitchMinus.Location = New System.Drawing.Point(268, 21)
+        Me.btnPitchMinus.Location = New System.Drawing.Point(266, 23)
         Me.btnPitchMinus.Name = "btnPitchMinus"
-        Me.btnPitchMinus.Size = New System.Drawing.Size(18, 18)
+        Me.btnPitchMinus.Size = New System.Drawing.Size(22, 22)
         Me.btnPitchMinus.TabIndex = 11
         Me.btnPitchMinus.Text = "-"
         Me.btnPitchMinus.UseVisualStyleBackColor = False
@@ -492,12 +492,12 @@ Partial Class PlayerControl
         Me.tbPitch.BorderColor = System.Drawing.SystemColors.ActiveBorder
         Me.tbPitch.IndentHeight = 0
         Me.tbPitch.IndentWidth = 3
-        Me.tbPitch.Location = New System.Drawing.Point(288, 21)
+        Me.tbPitch.Location = New System.Drawing.Point(290, 25)
         Me.tbPitch.Maximum = 1200
         Me.tbPitch.Minimum = -1200
         Me.tbPitch.Name = "tbPitch"
         Me.tbPitch.Orientation = System.Windows.Forms.Orientation.Horizontal
-        Me.tbPitch.Size = New System.Drawing.Size(90, 18)
+        Me.tbPitch.Size = New System.Drawing.Size(58, 18)
         Me.tbPitch.TabIndex = 12
         Me.tbPitch.TextTickStyle = System.Windows.Forms.TickStyle.None
         Me.tbPitch.TickColor = System.Drawing.Color.FromArgb(CType(CType(148, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(148, Byte), Integer))
@@ -515,9 +515,9 @@ Partial Class PlayerControl
         Me.btnPitchPlus.BackColor = System.Drawing.Color.Transparent
         Me.btnPitchPlus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnPitchPlus.ForeColor = System.Drawing.Color.White
-        Me.btnPitchPlus.Location = New System.Drawing.Point(380, 21)
+        Me.btnPitchPlus.Location = New System.Drawing.Point(350, 23)
         Me.btnPitchPlus.Name = "btnPitchPlus"
-        Me.btnPitchPlus.Size = New System.Drawing.Size(18, 18)
+        Me.btnPitchPlus.Size = New System.Drawing.Size(22, 22)
         Me.btnPitchPlus.TabIndex = 13
         Me.btnPitchPlus.Text = "+"
         Me.btnPitchPlus.UseVisualStyleBackColor = False
@@ -528,9 +528,9 @@ Partial Class PlayerControl
         Me.btnPitchReset.BackColor = System.Drawing.Color.Transparent
         Me.btnPitchReset.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnPitchReset.ForeColor = System.Drawing.Color.White
-        Me.btnPitchReset.Location = New System.Drawing.Point(400, 21)
+        Me.btnPitchReset.Location = New System.Drawing.Point(374, 23)
         Me.btnPitchReset.Name = "btnPitchReset"
-        Me.btnPitchReset.Size = New System.Drawing.Size(18, 18)
+        Me.btnPitchReset.Size = New System.Drawing.Size(22, 22)
         Me.btnPitchReset.TabIndex = 14
         Me.btnPitchReset.Text = "0"
         Me.btnPitchReset.UseVisualStyleBackColor = False
@@ -540,9 +540,9 @@ Partial Class PlayerControl
         '
         Me.Label1.BackColor = System.Drawing.Color.Transparent
         Me.Label1.ForeColor = System.Drawing.Color.White
-        Me.Label1.Location = New System.Drawing.Point(2, 42)
+        Me.Label1.Location = New System.Drawing.Point(2, 50)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(44, 13)
+        Me.Label1.Size = New System.Drawing.Size(42, 13)
         Me.Label1.TabIndex = 15
         Me.Label1.Text = "Gain"
         '
@@ -551,9 +551,9 @@ Partial Class PlayerControl
         Me.btnVolumeMinus.BackColor = System.Drawing.Color.Transparent
         Me.btnVolumeMinus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnVolumeMinus.ForeColor = System.Drawing.Color.White
-        Me.btnVolumeMinus.Location = New System.Drawing.Point(46, 40)
+        Me.btnVolumeMinus.Location = New System.Drawing.Point(44, 46)
         Me.btnVolumeMinus.Name = "btnVolumeMinus"
-        Me.btnVolumeMinus.Size = New System.Drawing.Size(18, 18)
+        Me.btnVolumeMinus.Size = New System.Drawing.Size(22, 22)
         Me.btnVolumeMinus.TabIndex = 16
         Me.btnVolumeMinus.Text = "-"
         Me.btnVolumeMinus.UseVisualStyleBackColor = False
@@ -565,12 +565,12 @@ Partial Class PlayerControl
         Me.tbGain.BorderColor = System.Drawing.SystemColors.ActiveBorder
         Me.tbGain.IndentHeight = 0
         Me.tbGain.IndentWidth = 3
-        Me.tbGain.Location = New System.Drawing.Point(66, 40)
+        Me.tbGain.Location = New System.Drawing.Point(68, 48)
         Me.tbGain.Maximum = 4000
         Me.tbGain.Minimum = 0
         Me.tbGain.Name = "tbGain"
         Me.tbGain.Orientation = System.Windows.Forms.Orientation.Horizontal
-        Me.tbGain.Size = New System.Drawing.Size(120, 18)
+        Me.tbGain.Size = New System.Drawing.Size(110, 18)
         Me.tbGain.TabIndex = 17
         Me.tbGain.TextTickStyle = System.Windows.Forms.TickStyle.None
         Me.tbGain.TickColor = System.Drawing.Color.FromArgb(CType(CType(148, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(148, Byte), Integer))
@@ -587,9 +587,9 @@ Partial Class PlayerControl
         Me.btnVolumePlus.BackColor = System.Drawing.Color.Transparent
         Me.btnVolumePlus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnVolumePlus.ForeColor = System.Drawing.Color.White
-        Me.btnVolumePlus.Location = New System.Drawing.Point(188, 40)
+        Me.btnVolumePlus.Location = New System.Drawing.Point(180, 46)
         Me.btnVolumePlus.Name = "btnVolumePlus"
-        Me.btnVolumePlus.Size = New System.Drawing.Size(18, 18)
+        Me.btnVolumePlus.Size = New System.Drawing.Size(22, 22)
         Me.btnVolumePlus.TabIndex = 18
         Me.btnVolumePlus.Text = "+"
         Me.btnVolumePlus.UseVisualStyleBackColor = False
@@ -600,9 +600,9 @@ Partial Class PlayerControl
         Me.btnGainReset.BackColor = System.Drawing.Color.Transparent
         Me.btnGainReset.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnGainReset.ForeColor = System.Drawing.Color.White
-        Me.btnGainReset.Location = New System.Drawing.Point(208, 40)
+        Me.btnGainReset.Location = New System.Drawing.Point(204, 46)
         Me.btnGainReset.Name = "btnGainReset"
-        Me.btnGainReset.Size = New System.Drawing.Size(18, 18)
+        Me.btnGainReset.Size = New System.Drawing.Size(22, 22)
         Me.btnGainReset.TabIndex = 19
         Me.btnGainReset.Text = "0"
         Me.btnGainReset.UseVisualStyleBackColor = False
@@ -612,16 +612,16 @@ Partial Class PlayerControl
         '
         Me.Label4.BackColor = System.Drawing.Color.Transparent
         Me.Label4.ForeColor = System.Drawing.Color.White
-        Me.Label4.Location = New System.Drawing.Point(2, 61)
+        Me.Label4.Location = New System.Drawing.Point(2, 73)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(44, 13)
+        Me.Label4.Size = New System.Drawing.Size(42, 13)
         Me.Label4.TabIndex = 20
         Me.Label4.Text = "Marker"
         '
         'cmbMarkers
         '
         Me.cmbMarkers.FormattingEnabled = True
-        Me.cmbMarkers.Location = New System.Drawing.Point(46, 58)
+        Me.cmbMarkers.Location = New System.Drawing.Point(44, 69)
         Me.cmbMarkers.Name = "cmbMarkers"
         Me.cmbMarkers.Size = New System.Drawing.Size(160, 21)
         Me.cmbMarkers.TabIndex = 21
@@ -631,7 +631,7 @@ Partial Class PlayerControl
         Me.btnSetMarker.BackColor = System.Drawing.Color.Transparent
         Me.btnSetMarker.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSetMarker.ForeColor = System.Drawing.Color.White
-        Me.btnSetMarker.Location = New System.Drawing.Point(210, 57)
+        Me.btnSetMarker.Location = New System.Drawing.Point(208, 69)
         Me.btnSetMarker.Name = "btnSetMarker"
         Me.btnSetMarker.Size = New System.Drawing.Size(50, 22)
         Me.btnSetMarker.TabIndex = 22
@@ -643,7 +643,7 @@ Partial Class PlayerControl
         Me.btnMarkerGoTo.BackColor = System.Drawing.Color.Transparent
         Me.btnMarkerGoTo.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnMarkerGoTo.ForeColor = System.Drawing.Color.White
-        Me.btnMarkerGoTo.Location = New System.Drawing.Point(262, 57)
+        Me.btnMarkerGoTo.Location = New System.Drawing.Point(260, 69)
         Me.btnMarkerGoTo.Name = "btnMarkerGoTo"
         Me.btnMarkerGoTo.Size = New System.Drawing.Size(50, 22)
         Me.btnMarkerGoTo.TabIndex = 23
@@ -655,7 +655,7 @@ Partial Class PlayerControl
         Me.btnMarkerRemove.BackColor = System.Drawing.Color.Transparent
         Me.btnMarkerRemove.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnMarkerRemove.ForeColor = System.Drawing.Color.White
-        Me.btnMarkerRemove.Location = New System.Drawing.Point(314, 57)
+        Me.btnMarkerRemove.Location = New System.Drawing.Point(312, 69)
         Me.btnMarkerRemove.Name = "btnMarkerRemove"
         Me.btnMarkerRemove.Size = New System.Drawing.Size(60, 22)
         Me.btnMarkerRemove.TabIndex = 24
@@ -819,7 +819,7 @@ Partial Class PlayerControl
         Me.lblCountDown.ForeColor = System.Drawing.Color.White
         Me.lblCountDown.Location = New System.Drawing.Point(122, 51)
         Me.lblCountDown.Name = "lblCountDown"
-        Me.lblCountDown.Size = New System.Drawing.Size(92, 20)
+        Me.lblCountDown.Size = New System.Drawing.Size(84, 20)
         Me.lblCountDown.TabIndex = 9
         Me.lblCountDown.Text = "- 00:00"
         '
@@ -829,7 +829,7 @@ Partial Class PlayerControl
         Me.lblStatus.ForeColor = System.Drawing.Color.White
         Me.lblStatus.Location = New System.Drawing.Point(124, 71)
         Me.lblStatus.Name = "lblStatus"
-        Me.lblStatus.Size = New System.Drawing.Size(90, 13)
+        Me.lblStatus.Size = New System.Drawing.Size(82, 13)
         Me.lblStatus.TabIndex = 10
         Me.lblStatus.Text = "Empty"
         '
@@ -838,16 +838,16 @@ Partial Class PlayerControl
         Me.lblBPM.BackColor = System.Drawing.Color.Transparent
         Me.lblBPM.Cursor = System.Windows.Forms.Cursors.Hand
         Me.lblBPM.ForeColor = System.Drawing.Color.White
-        Me.lblBPM.Location = New System.Drawing.Point(216, 55)
+        Me.lblBPM.Location = New System.Drawing.Point(208, 55)
         Me.lblBPM.Name = "lblBPM"
-        Me.lblBPM.Size = New System.Drawing.Size(58, 13)
+        Me.lblBPM.Size = New System.Drawing.Size(54, 13)
         Me.lblBPM.TabIndex = 11
         '
         'ledBeat
         '
         Me.ledBeat.BackColor = System.Drawing.Color.Transparent
         Me.ledBeat.Level = 0
-        Me.ledBeat.Location = New System.Drawing.Point(218, 71)
+        Me.ledBeat.Location = New System.Drawing.Point(210, 71)
         Me.ledBeat.Name = "ledBeat"
         Me.ledBeat.Size = New System.Drawing.Size(10, 10)
         Me.ledBeat.TabIndex = 12
@@ -857,9 +857,9 @@ Partial Class PlayerControl
         Me.btnFX.BackColor = System.Drawing.Color.Transparent
         Me.btnFX.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnFX.ForeColor = System.Drawing.Color.White
-        Me.btnFX.Location = New System.Drawing.Point(276, 57)
+        Me.btnFX.Location = New System.Drawing.Point(264, 57)
         Me.btnFX.Name = "btnFX"
-        Me.btnFX.Size = New System.Drawing.Size(30, 22)
+        Me.btnFX.Size = New System.Drawing.Size(28, 22)
         Me.btnFX.TabIndex = 13
         Me.btnFX.Text = "FX"
         Me.btnFX.UseVisualStyleBackColor = False
@@ -868,12 +868,12 @@ Partial Class PlayerControl
         '
         Me.btnHeadset.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnHeadset.BackColor = System.Drawing.Color.Transparent
-        Me.btnHeadset.FlatAppearance.BorderSize = 0
+        Me.btnHeadset.FlatAppearance.BorderColor = System.Drawing.Color.Gray
         Me.btnHeadset.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnHeadset.Image = My.Resources.ResourcesImages.Headphones
-        Me.btnHeadset.Location = New System.Drawing.Point(310, 55)
+        Me.btnHeadset.Location = New System.Drawing.Point(294, 56)
         Me.btnHeadset.Name = "btnHeadset"
-        Me.btnHeadset.Size = New System.Drawing.Size(26, 26)
+        Me.btnHeadset.Size = New System.Drawing.Size(24, 24)
         Me.btnHeadset.TabIndex = 14
         Me.btnHeadset.UseVisualStyleBackColor = False
         '
@@ -881,14 +881,15 @@ Partial Class PlayerControl
         '
         Me.btnSoundMin.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnSoundMin.BackColor = System.Drawing.Color.Transparent
-        Me.btnSoundMin.FlatAppearance.BorderSize = 0
+        Me.btnSoundMin.FlatAppearance.BorderColor = System.Drawing.Color.Gray
         Me.btnSoundMin.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSoundMin.ForeColor = System.Drawing.Color.White
         Me.btnSoundMin.Image = My.Resources.ResourcesImages.Volume1Decrease
-        Me.btnSoundMin.Location = New System.Drawing.Point(338, 59)
+        Me.btnSoundMin.Location = New System.Drawing.Point(320, 57)
         Me.btnSoundMin.Name = "btnSoundMin"
-        Me.btnSoundMin.Size = New System.Drawing.Size(18, 18)
+        Me.btnSoundMin.Size = New System.Drawing.Size(22, 22)
         Me.btnSoundMin.TabIndex = 15
+        Me.btnSoundMin.Text = "-"
         Me.btnSoundMin.UseVisualStyleBackColor = False
         '
         'tbVolume
@@ -898,12 +899,12 @@ Partial Class PlayerControl
         Me.tbVolume.BorderColor = System.Drawing.SystemColors.ActiveBorder
         Me.tbVolume.IndentHeight = 0
         Me.tbVolume.IndentWidth = 3
-        Me.tbVolume.Location = New System.Drawing.Point(357, 59)
+        Me.tbVolume.Location = New System.Drawing.Point(344, 59)
         Me.tbVolume.Maximum = 100
         Me.tbVolume.Minimum = 0
         Me.tbVolume.Name = "tbVolume"
         Me.tbVolume.Orientation = System.Windows.Forms.Orientation.Horizontal
-        Me.tbVolume.Size = New System.Drawing.Size(44, 18)
+        Me.tbVolume.Size = New System.Drawing.Size(51, 18)
         Me.tbVolume.TabIndex = 16
         Me.tbVolume.TextTickStyle = System.Windows.Forms.TickStyle.None
         Me.tbVolume.TickColor = System.Drawing.Color.FromArgb(CType(CType(148, Byte), Integer), CType(CType(146, Byte), Integer), CType(CType(148, Byte), Integer))
@@ -919,14 +920,15 @@ Partial Class PlayerControl
         '
         Me.btnSoundPlus.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnSoundPlus.BackColor = System.Drawing.Color.Transparent
-        Me.btnSoundPlus.FlatAppearance.BorderSize = 0
+        Me.btnSoundPlus.FlatAppearance.BorderColor = System.Drawing.Color.Gray
         Me.btnSoundPlus.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.btnSoundPlus.ForeColor = System.Drawing.Color.White
         Me.btnSoundPlus.Image = My.Resources.ResourcesImages.Volume1Increase
-        Me.btnSoundPlus.Location = New System.Drawing.Point(401, 59)
+        Me.btnSoundPlus.Location = New System.Drawing.Point(397, 57)
         Me.btnSoundPlus.Name = "btnSoundPlus"
-        Me.btnSoundPlus.Size = New System.Drawing.Size(18, 18)
+        Me.btnSoundPlus.Size = New System.Drawing.Size(22, 22)
         Me.btnSoundPlus.TabIndex = 17
+        Me.btnSoundPlus.Text = "+"
         Me.btnSoundPlus.UseVisualStyleBackColor = False
         '
         'picVideo
@@ -1050,8 +1052,7 @@ Partial Class PlayerControl
         '
         'PlayerControl
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.BackColor = System.Drawing.Color.Transparent
         Me.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.ContextMenuStrip = Me.contextPlayer
