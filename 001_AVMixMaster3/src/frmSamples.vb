@@ -585,15 +585,15 @@ Public Class frmSamples
         clsSamples(Me.Tag).URL = txtURL.Text
     End Sub
     Private Sub txtBegin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBegin.ValueChanged
-        clsSamples(Me.Tag).CuePos = CLng(txtBegin.Text)
+        clsSamples(Me.Tag).CuePos = CLng(txtBegin.Value)
         ' Changing the cue also seeks playback, so the sample is heard from the new cue at once.
-        beginpos = txtBegin.Text
+        beginpos = txtBegin.Value
         Bass.BASS_ChannelSetPosition(istream, beginpos)
     End Sub
 
     Private Sub txtEnd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEnd.ValueChanged
-        clsSamples(Me.Tag).EndPos = CLng(txtEnd.Text)
-        endpos = txtEnd.Text
+        clsSamples(Me.Tag).EndPos = CLng(txtEnd.Value)
+        endpos = txtEnd.Value
     End Sub
 
     Private Sub chkAutoStop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoStop.CheckedChanged
