@@ -1,0 +1,131 @@
+Imports System.Linq
+Imports Mono.Data.Sqlite
+Imports SMSReader
+
+Public Class SMSReaderTests
+
+    ' SMS-DELIVER PDUs as the phone lists them: service centre, sender (international, semi-octets), 7-bit text.
+    Private Const MadonnaVogue As String = "0D" & "CD30F9ED768741D6F7B95E06"
+    Private Const QueenForBob As String = "1E" & "D17AB9EC06D5E765794FFC1683E8653CBD872EB3D96F508BFE8603"
+    Private Const SlashNext As String = "05" & "2F77194F07"
+
+    Private Shared Function Pdu(ByVal Sender As String, ByVal Sent As Date, ByVal UserData As String) As String
+        Dim Stamp As String = ""
+        For Each Part As Integer In {Sent.Year Mod 100, Sent.Month, Sent.Day, Sent.Hour, Sent.Minute, Sent.Second}
+            Stamp &= StrReverse(Part.ToString("00"))
+        Next
+        ' the phone's line ends with a carriage return
+        Return "07911356131313F3" & "04" & "0B91" & Sender & "0000" & Stamp & "00" & UserData & vbCr
+    End Function
+
+    ''' <summary>A copy of the users.mdb that ships beside SMSReader.exe, holding alice on 0612345678.</summary>
+    Private Shared Function UsersDatabase() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreadertests")
+        Directory.CreateDirectory(Folder)
+        Dim Users As String = Path.Combine(Folder, "users.mdb")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "users.mdb"), Users, True)
+        Query(Users, "INSERT INTO Users ([User], Phone, Allowed) VALUES ('alice', '0612345678', 1)")
+        Return Users
+    End Function
+
+    Private Shared Function Query(ByVal Users As String, ByVal Sql As String) As Object
+        Using Connection As New SqliteConnection("Data Source=" & Users)
+            Connection.Open()
+            Return New SqliteCommand(Sql, Connection).ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function NewReader(ByVal Users As String) As Form1
+        Dim Reader As New Form1
+        Reader.strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Users
+        bMaskPhone = True
+        sDefaultText = "SMS Request"
+        Return Reader
+    End Function
+
+    <Fact>
+    Public Sub MessageFromKnownNumberBecomesEntryWithUserFromDatabase()
+        Using Reader As Form1 = NewReader(UsersDatabase())
+            Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow, MadonnaVogue))
+            Assert.Contains("From: 31612345678", Reader.txtSMS.Text)
+            Assert.Equal({"Madonna Vogue user=alice text=SMS Request"}, Reader.sSearchItems.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserNamedInMessageIsStoredAndFlagMovedToEnd()
+        Dim Users As String = UsersDatabase()
+        Using Reader As Form1 = NewReader(Users)
+            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, QueenForBob))
+            Assert.Equal({"Queen user=bob text=hello  -top"}, Reader.sSearchItems.ToArray())
+            Assert.Equal("bob", Reader.GetUserFromDB("0687654321"))
+        End Using
+        Assert.Equal(2L, Query(Users, "SELECT COUNT(*) FROM Users"))
+    End Sub
+
+    <Fact>
+    Public Sub UnknownNumberIsMaskedAndNotStored()
+        Dim Users As String = UsersDatabase()
+        Using Reader As Form1 = NewReader(Users)
+            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, MadonnaVogue))
+            Assert.Equal({"Madonna Vogue user=*****4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
+        End Using
+        Assert.Equal(1L, Query(Users, "SELECT COUNT(*) FROM Users"))
+    End Sub
+
+    <Fact>
+    Public Sub MessageOlderThan48HoursIsIgnored()
+        Using Reader As Form1 = NewReader(UsersDatabase())
+            Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow.AddHours(-49), MadonnaVogue))
+            Assert.Empty(Reader.sSearchItems)
+            Assert.Contains("Ignored old SMS: Madonna Vogue", Reader.txtSMS.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SlashMessageIsPassedOnAsCommand()
+        sAppLoc = "/bin/true"
+        Using Reader As Form1 = NewReader(UsersDatabase())
+            Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow, SlashNext))
+            Assert.Empty(Reader.sSearchItems)
+            Assert.Contains("Send to AVMM: /next", Reader.txtSMS.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NextEntryIsSentAsSearchAndLeavesTheList()
+        sAppLoc = "/bin/true"
+        Using Reader As New Form1
+            Dim Requests As New List(Of String) From {"Queen user=bob", "ABBA user=alice"}
+            Reader.ExecuteSearch(Requests)
+            Assert.Contains("Send to AVMM: Queen user=bob", Reader.txtSMS.Text)
+            Assert.Equal({"ABBA user=alice"}, Requests.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserDatabaseWindowListsUsersAndSavesEditOnClosing()
+        Dim Users As String = UsersDatabase()
+        Directory.SetCurrentDirectory(Path.GetDirectoryName(Users))
+        Dim Window As New frmDB
+        Window.Show()
+        Assert.Equal("alice", Window.DataGridView1.Rows(0).Cells(1).Value)
+        Window.UsersDataSet.Users(0).User = "carol"
+        Window.Close()
+        Assert.Equal("carol", Query(Users, "SELECT [User] FROM Users WHERE Phone = '0612345678'"))
+    End Sub
+
+    <Fact>
+    Public Sub TestRequestIsPlacedFirst()
+        Dim Reader As Form1 = SMSReader.My.MyProject.Forms.Form1
+        sDefaultText = "SMS Request"
+        Reader.sSearchItems.Add("ABBA user=alice")
+        Using Request As New frmSendRequest
+            Request.Show()
+            Request.TextBox2.Text = "Queen"
+            Request.btnRequest.PerformClick()
+        End Using
+        Assert.Equal("Queen user SMS User text SMS Request", Reader.sSearchItems(0))
+    End Sub
+
+End Class
