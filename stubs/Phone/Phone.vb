@@ -1,8 +1,9 @@
 ' Stand-in for the GSM phone that the SMS Reader reads on its serial port (a device, not to be had here).
-' It talks AT commands on standard input and output, which socat joins to a pseudo-terminal that the SMS Reader opens:
-'   socat PTY,link=/tmp/ttySMS,raw,echo=0 EXEC:"mono Phone.exe <folder> [model] [battery] [signal]"
+' It talks AT commands on one end of a pseudo-terminal pair that socat makes; the SMS Reader opens the other end:
+'   socat PTY,link=/tmp/ttySMS,raw,echo=0 PTY,link=/tmp/ttyPhone,raw,echo=0 &
+'   mono Phone.exe /tmp/ttyPhone <folder> [model] [battery %] [signal 0-31]
 ' Its message store is the folder: each *.pdu file holds one received message as a PDU (hex). A file is "received unread"
-' until a list of unread messages shows it; AT+CMGD deletes the file. It logs the commands it gets on standard error.
+' until a list of unread messages shows it; AT+CMGD deletes the file. It logs the commands it gets.
 Imports System.Text
 
 Module Phone
@@ -18,17 +19,17 @@ Module Phone
     Private output As Stream
 
     Sub Main(ByVal args As String())
-        If args.Length < 1 Then
-            Console.Error.WriteLine("usage: Phone.exe <folder of .pdu files> [model] [battery %] [signal 0-31]")
+        If args.Length < 2 Then
+            Console.Error.WriteLine("usage: Phone.exe <pseudo-terminal> <folder of .pdu files> [model] [battery %] [signal 0-31]")
             Environment.Exit(2)
         End If
-        sFolder = args(0)
-        If args.Length > 1 Then sModel = args(1)
-        If args.Length > 2 Then iBattery = CInt(args(2))
-        If args.Length > 3 Then iSignal = CInt(args(3))
+        sFolder = args(1)
+        If args.Length > 2 Then sModel = args(2)
+        If args.Length > 3 Then iBattery = CInt(args(3))
+        If args.Length > 4 Then iSignal = CInt(args(4))
         Directory.CreateDirectory(sFolder)
-        output = Console.OpenStandardOutput()
-        Dim input As Stream = Console.OpenStandardInput()
+        output = New FileStream(args(0), FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1)
+        Dim input As New FileStream(args(0), FileMode.Open, FileAccess.Read, FileShare.ReadWrite, 1)
         Dim sCommand As New StringBuilder
         Do
             Dim b As Integer = input.ReadByte()
@@ -43,7 +44,7 @@ Module Phone
     End Sub
 
     Private Sub Answer(ByVal sCommand As String)
-        Console.Error.WriteLine("phone < " & sCommand)
+        Console.WriteLine("phone < " & sCommand)
         Dim sUpper As String = sCommand.ToUpperInvariant()
         Dim sReply As New StringBuilder
         If sUpper = "AT" Then
@@ -68,7 +69,7 @@ Module Phone
                 Dim iLength As Integer = sPDU.Length \ 2 - 1 - Convert.ToInt32(sPDU.Substring(0, 2), 16)
                 sReply.Append("+CMGL: " & indexes(f) & "," & iFileStat & ",," & iLength & vbCrLf & sPDU & vbCrLf)
                 readFiles.Add(f)
-                Console.Error.WriteLine("phone > message " & indexes(f) & " (" & Path.GetFileName(f) & ")")
+                Console.WriteLine("phone > message " & indexes(f) & " (" & Path.GetFileName(f) & ")")
             Next
         ElseIf sUpper.StartsWith("AT+CMGD=") Then
             Dim iIndex As Integer
@@ -83,7 +84,7 @@ Module Phone
             File.Delete(f)
             indexes.Remove(f)
             readFiles.Remove(f)
-            Console.Error.WriteLine("phone > deleted message " & iIndex & " (" & Path.GetFileName(f) & ")")
+            Console.WriteLine("phone > deleted message " & iIndex & " (" & Path.GetFileName(f) & ")")
         Else
             Reply("ERROR")
             Return

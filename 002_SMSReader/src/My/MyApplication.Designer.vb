@@ -26,7 +26,7 @@ Namespace My
                 For Each arg As String In e.CommandLine
                     commandLine = commandLine & arg & " "
                 Next
-                My.Forms.Form1.DecodeSMS(commandLine.Trim())
+                My.Forms.Form1.DecodeSMS(commandLine)
             End If
         End Sub
     End Class
