@@ -106,7 +106,7 @@ Public Class SMSReaderTests
     <Fact>
     Public Sub UserDatabaseWindowListsUsersAndSavesEditOnClosing()
         Dim Users As String = UsersDatabase()
-        Directory.SetCurrentDirectory(Path.GetDirectoryName(Users))
+        SMSReader.My.MySettings.Default("usersConnectionString") = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Users
         Dim Window As New frmDB
         Window.Show()
         Assert.Equal("alice", Window.DataGridView1.Rows(0).Cells(1).Value)
