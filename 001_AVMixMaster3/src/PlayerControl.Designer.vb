@@ -165,7 +165,7 @@ Partial Class PlayerControl
         Me.panelSearchInfo_Artist.LinkColor = System.Drawing.Color.White
         Me.panelSearchInfo_Artist.Location = New System.Drawing.Point(0, 0)
         Me.panelSearchInfo_Artist.Name = "panelSearchInfo_Artist"
-        Me.panelSearchInfo_Artist.Size = New System.Drawing.Size(216, 13)
+        Me.panelSearchInfo_Artist.Size = New System.Drawing.Size(216, 15)
         Me.panelSearchInfo_Artist.TabIndex = 0
         Me.panelSearchInfo_Artist.UseMnemonic = False
         '
@@ -178,9 +178,9 @@ Partial Class PlayerControl
         Me.panelSearchInfo_linkTitle.ForeColor = System.Drawing.Color.White
         Me.panelSearchInfo_linkTitle.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
         Me.panelSearchInfo_linkTitle.LinkColor = System.Drawing.Color.White
-        Me.panelSearchInfo_linkTitle.Location = New System.Drawing.Point(0, 13)
+        Me.panelSearchInfo_linkTitle.Location = New System.Drawing.Point(0, 15)
         Me.panelSearchInfo_linkTitle.Name = "panelSearchInfo_linkTitle"
-        Me.panelSearchInfo_linkTitle.Size = New System.Drawing.Size(216, 13)
+        Me.panelSearchInfo_linkTitle.Size = New System.Drawing.Size(216, 15)
         Me.panelSearchInfo_linkTitle.TabIndex = 1
         Me.panelSearchInfo_linkTitle.UseMnemonic = False
         '
@@ -193,9 +193,9 @@ Partial Class PlayerControl
         Me.panelSearchInfo_linkAlbumName.ForeColor = System.Drawing.Color.White
         Me.panelSearchInfo_linkAlbumName.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
         Me.panelSearchInfo_linkAlbumName.LinkColor = System.Drawing.Color.White
-        Me.panelSearchInfo_linkAlbumName.Location = New System.Drawing.Point(0, 26)
+        Me.panelSearchInfo_linkAlbumName.Location = New System.Drawing.Point(0, 30)
         Me.panelSearchInfo_linkAlbumName.Name = "panelSearchInfo_linkAlbumName"
-        Me.panelSearchInfo_linkAlbumName.Size = New System.Drawing.Size(216, 13)
+        Me.panelSearchInfo_linkAlbumName.Size = New System.Drawing.Size(216, 15)
         Me.panelSearchInfo_linkAlbumName.TabIndex = 2
         Me.panelSearchInfo_linkAlbumName.UseMnemonic = False
         '
@@ -208,9 +208,9 @@ Partial Class PlayerControl
         Me.panelSearchInfo_Genre.ForeColor = System.Drawing.Color.White
         Me.panelSearchInfo_Genre.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
         Me.panelSearchInfo_Genre.LinkColor = System.Drawing.Color.White
-        Me.panelSearchInfo_Genre.Location = New System.Drawing.Point(0, 39)
+        Me.panelSearchInfo_Genre.Location = New System.Drawing.Point(0, 45)
         Me.panelSearchInfo_Genre.Name = "panelSearchInfo_Genre"
-        Me.panelSearchInfo_Genre.Size = New System.Drawing.Size(216, 13)
+        Me.panelSearchInfo_Genre.Size = New System.Drawing.Size(216, 15)
         Me.panelSearchInfo_Genre.TabIndex = 3
         Me.panelSearchInfo_Genre.UseMnemonic = False
         '
@@ -223,9 +223,9 @@ Partial Class PlayerControl
         Me.panelSearchInfo_General.ForeColor = System.Drawing.Color.White
         Me.panelSearchInfo_General.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
         Me.panelSearchInfo_General.LinkColor = System.Drawing.Color.White
-        Me.panelSearchInfo_General.Location = New System.Drawing.Point(0, 52)
+        Me.panelSearchInfo_General.Location = New System.Drawing.Point(0, 60)
         Me.panelSearchInfo_General.Name = "panelSearchInfo_General"
-        Me.panelSearchInfo_General.Size = New System.Drawing.Size(216, 13)
+        Me.panelSearchInfo_General.Size = New System.Drawing.Size(216, 15)
         Me.panelSearchInfo_General.TabIndex = 4
         Me.panelSearchInfo_General.UseMnemonic = False
         '
@@ -396,9 +396,9 @@ Partial Class PlayerControl
         '
         Me.Label3.BackColor = System.Drawing.Color.Transparent
         Me.Label3.ForeColor = System.Drawing.Color.White
-        Me.Label3.Location = New System.Drawing.Point(2, 27)
+        Me.Label3.Location = New System.Drawing.Point(2, 26)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(42, 13)
+        Me.Label3.Size = New System.Drawing.Size(42, 15)
         Me.Label3.TabIndex = 5
         Me.Label3.Text = "Tempo"
         '
@@ -466,9 +466,9 @@ Partial Class PlayerControl
         '
         Me.Label2.BackColor = System.Drawing.Color.Transparent
         Me.Label2.ForeColor = System.Drawing.Color.White
-        Me.Label2.Location = New System.Drawing.Point(230, 27)
+        Me.Label2.Location = New System.Drawing.Point(230, 26)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(34, 13)
+        Me.Label2.Size = New System.Drawing.Size(34, 15)
         Me.Label2.TabIndex = 10
         Me.Label2.Text = "Pitch"
         '
@@ -540,9 +540,9 @@ Partial Class PlayerControl
         '
         Me.Label1.BackColor = System.Drawing.Color.Transparent
         Me.Label1.ForeColor = System.Drawing.Color.White
-        Me.Label1.Location = New System.Drawing.Point(2, 50)
+        Me.Label1.Location = New System.Drawing.Point(2, 49)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(42, 13)
+        Me.Label1.Size = New System.Drawing.Size(42, 15)
         Me.Label1.TabIndex = 15
         Me.Label1.Text = "Gain"
         '
@@ -612,9 +612,9 @@ Partial Class PlayerControl
         '
         Me.Label4.BackColor = System.Drawing.Color.Transparent
         Me.Label4.ForeColor = System.Drawing.Color.White
-        Me.Label4.Location = New System.Drawing.Point(2, 73)
+        Me.Label4.Location = New System.Drawing.Point(2, 72)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(42, 13)
+        Me.Label4.Size = New System.Drawing.Size(42, 15)
         Me.Label4.TabIndex = 20
         Me.Label4.Text = "Marker"
         '
@@ -827,9 +827,9 @@ Partial Class PlayerControl
         '
         Me.lblStatus.BackColor = System.Drawing.Color.Transparent
         Me.lblStatus.ForeColor = System.Drawing.Color.White
-        Me.lblStatus.Location = New System.Drawing.Point(124, 71)
+        Me.lblStatus.Location = New System.Drawing.Point(124, 70)
         Me.lblStatus.Name = "lblStatus"
-        Me.lblStatus.Size = New System.Drawing.Size(82, 13)
+        Me.lblStatus.Size = New System.Drawing.Size(82, 15)
         Me.lblStatus.TabIndex = 10
         Me.lblStatus.Text = "Empty"
         '
@@ -838,9 +838,9 @@ Partial Class PlayerControl
         Me.lblBPM.BackColor = System.Drawing.Color.Transparent
         Me.lblBPM.Cursor = System.Windows.Forms.Cursors.Hand
         Me.lblBPM.ForeColor = System.Drawing.Color.White
-        Me.lblBPM.Location = New System.Drawing.Point(208, 55)
+        Me.lblBPM.Location = New System.Drawing.Point(208, 54)
         Me.lblBPM.Name = "lblBPM"
-        Me.lblBPM.Size = New System.Drawing.Size(54, 13)
+        Me.lblBPM.Size = New System.Drawing.Size(54, 15)
         Me.lblBPM.TabIndex = 11
         '
         'ledBeat
