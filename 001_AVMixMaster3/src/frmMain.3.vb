@@ -577,9 +577,12 @@ Partial Public Class frmMain
         AddInStart()
 
         Try
-            ' Width -2 makes the last column take up the remaining width.
+            ' Width -2 makes the last column take up the remaining width; the search list is virtual,
+            ' where Mono can't measure -2, so it gets the remaining width directly.
             lvPlayList.Columns.Item(lvPlayList.Columns.Count - 1).Width = -2
-            MediaPanel.lvSearch.Columns.Item(MediaPanel.lvSearch.Columns.Count - 1).Width = -2
+            With MediaPanel.lvSearch
+                .Columns.Item(.Columns.Count - 1).Width = Math.Max(.Columns.Item(.Columns.Count - 1).Width, .ClientSize.Width - .Columns.Cast(Of ColumnHeader).Take(.Columns.Count - 1).Sum(Function(c) c.Width))
+            End With
         Catch ex As Exception
             MsgBox("Problem with columns in listboxes.")
         End Try
@@ -617,7 +620,8 @@ Partial Public Class frmMain
 
         Me.Show()
         Application.DoEvents()
-        dSplasher.Close()
+        ' Disposed, which closes it as Close does: Mono ignores Close on the disabled splash.
+        dSplasher.Dispose()
         ' The keyboard hook is added only after the form is shown.
         AddHandler HookManager.KeyDown, AddressOf KeyBoardHookReceiver
         ' Started last, after the players, playlist, web server and add-ins are set up.
