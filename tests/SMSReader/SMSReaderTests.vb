@@ -18,13 +18,13 @@ Public Class SMSReaderTests
         Return "07911356131313F3" & "04" & "0B91" & Sender & "0000" & Stamp & "00" & UserData & vbCr
     End Function
 
-    ''' <summary>A copy of the users.mdb that ships beside SMSReader.exe, holding alice on 0612345678.</summary>
+    ''' <summary>A copy of the users.mdb beside SMSReader.exe, holding only alice on 0612345678.</summary>
     Private Shared Function UsersDatabase() As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreadertests")
         Directory.CreateDirectory(Folder)
         Dim Users As String = Path.Combine(Folder, "users.mdb")
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "users.mdb"), Users, True)
-        Query(Users, "INSERT INTO Users ([User], Phone, Allowed) VALUES ('alice', '0612345678', 1)")
+        Query(Users, "DELETE FROM Users; INSERT INTO Users ([User], Phone, Allowed) VALUES ('alice', '0612345678', 1)")
         Return Users
     End Function
 
@@ -71,6 +71,37 @@ Public Class SMSReaderTests
             Assert.Equal({"Madonna Vogue user=*****4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
         End Using
         Assert.Equal(1L, Query(Users, "SELECT COUNT(*) FROM Users"))
+    End Sub
+
+    <Fact>
+    Public Sub CheckForSMSReadsListedMessagesFromPhoneAndKeepsThemUnregistered()
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderphone")
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        Directory.CreateDirectory(Folder)
+        File.WriteAllText(Path.Combine(Folder, "01.pdu"), Pdu("1316325476F8", Date.UtcNow, MadonnaVogue).Trim())
+        ' the phone stand-in on a pseudo-terminal pair
+        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
+        Dim Phone As Process = Nothing
+        Try
+            Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
+            Dim Start As New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder) With {.UseShellExecute = False,
+                .WorkingDirectory = Path.GetDirectoryName(GetType(Form1).Assembly.Location), .RedirectStandardOutput = True}
+            Phone = Process.Start(Start)
+            Threading.Thread.Sleep(1500)
+            bIsUserRegistered = False
+            Using Reader As Form1 = NewReader(UsersDatabase())
+                Reader.SerialPort1.PortName = Folder & "/ttySMS"
+                Reader.CheckForSMS()
+                Reader.SerialPort1.Close()
+                Assert.Equal({"Madonna Vogue user=alice text=SMS Request"}, Reader.sSearchItems.ToArray())
+                Assert.Contains("will not be deleted", Reader.txtMessages.Text)
+                Assert.Contains("... 1 items found", Reader.txtMessages.Text)
+            End Using
+            Assert.True(File.Exists(Path.Combine(Folder, "01.pdu")))
+        Finally
+            If Phone IsNot Nothing Then Phone.Kill()
+            Pair.Kill()
+        End Try
     End Sub
 
     <Fact>
