@@ -1,4 +1,5 @@
 Imports Mono.Data.Sqlite
+Imports System.Linq
 
 Public Class AVDBCheckTests
 
@@ -9,11 +10,16 @@ Public Class AVDBCheckTests
         End Using
     End Function
 
+    ' The library and its dated copies in the program folder (not AV Mix Master's medialibrary_empty.mdb beside them).
+    Private Shared Function Libraries(ByVal Folder As String) As String()
+        Return Directory.GetFiles(Folder, "medialibrary*.mdb").Where(Function(f) Not f.EndsWith("_empty.mdb")).ToArray
+    End Function
+
     <Fact>
     Public Sub CompactRenamesToDatedCopyAndWritesCompactedLibrary()
         Dim Folder As String = Path.GetDirectoryName(GetType(AVDBCheck.Form1).Assembly.Location)
         Directory.SetCurrentDirectory(Folder)
-        For Each Old As String In Directory.GetFiles(Folder, "medialibrary*.mdb") : File.Delete(Old) : Next
+        For Each Old As String In Libraries(Folder) : File.Delete(Old) : Next
         Query("medialibrary.mdb", "CREATE TABLE Tracks(Title); INSERT INTO Tracks VALUES('a'),('b'),('c')")
         Using Form As New AVDBCheck.Form1
             Form.Show()
@@ -23,14 +29,14 @@ Public Class AVDBCheckTests
             Assert.True(Form.btnCompact.Enabled)
         End Using
         Assert.Equal(3L, Query("medialibrary.mdb", "SELECT COUNT(*) FROM Tracks"))
-        Assert.Equal(2, Directory.GetFiles(Folder, "medialibrary*.mdb").Length)
+        Assert.Equal(2, Libraries(Folder).Length)
     End Sub
 
     <Fact>
     Public Sub CompactWithoutLibraryShowsErrorAndEnablesButton()
         Dim Folder As String = Path.GetDirectoryName(GetType(AVDBCheck.Form1).Assembly.Location)
         Directory.SetCurrentDirectory(Folder)
-        For Each Old As String In Directory.GetFiles(Folder, "medialibrary*.mdb") : File.Delete(Old) : Next
+        For Each Old As String In Libraries(Folder) : File.Delete(Old) : Next
         Using Form As New AVDBCheck.Form1
             Form.Show()
             Form.btnCompact.PerformClick()
