@@ -44,15 +44,6 @@ Public Class SMSReaderTests
     End Function
 
     <Fact>
-    Public Sub MessageFromKnownNumberBecomesEntryWithUserFromDatabase()
-        Using Reader As Form1 = NewReader(UsersDatabase())
-            Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow, MadonnaVogue))
-            Assert.Contains("From: 31612345678", Reader.txtSMS.Text)
-            Assert.Equal({"Madonna Vogue user=alice text=SMS Request"}, Reader.sSearchItems.ToArray())
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub UserNamedInMessageIsStoredAndFlagMovedToEnd()
         Dim Users As String = UsersDatabase()
         Using Reader As Form1 = NewReader(Users)
@@ -74,7 +65,7 @@ Public Class SMSReaderTests
     End Sub
 
     <Fact>
-    Public Sub CheckForSMSReadsListedMessagesFromPhoneAndKeepsThemUnregistered()
+    Public Sub ListedMessageFromKnownNumberBecomesEntryAndStaysOnPhoneUnregistered()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderphone")
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
@@ -93,6 +84,7 @@ Public Class SMSReaderTests
                 Reader.SerialPort1.PortName = Folder & "/ttySMS"
                 Reader.CheckForSMS()
                 Reader.SerialPort1.Close()
+                Assert.Contains("From: 31612345678", Reader.txtSMS.Text)
                 Assert.Equal({"Madonna Vogue user=alice text=SMS Request"}, Reader.sSearchItems.ToArray())
                 Assert.Contains("will not be deleted", Reader.txtMessages.Text)
                 Assert.Contains("... 1 items found", Reader.txtMessages.Text)
