@@ -59,7 +59,6 @@ Public Class RequestMusicByTarget
                 End If
             End Using
         Catch ex As Exception
-            Console.WriteLine("RequestMusic: " & ex.Message)
         End Try
         If bListening Then pollTimer.Start()
     End Sub
