@@ -23,9 +23,7 @@ Namespace SMS.Decoder
         Private Const GsmExtCodes As String = "^{}\[~]|€"
         Private Shared ReadOnly GsmExtSeptets As Integer() = {&H14, &H28, &H29, &H2F, &H3C, &H3D, &H3E, &H40, &H65}
 
-        Public SCAddressValue As String = ""
-        Public FirstOctet As Integer
-        Public TP_PID As Integer
+        Protected FirstOctet As Integer
         Public TP_DCS As Integer
         Public TP_UDL As Integer
         Public TP_UDHL As Integer
@@ -39,7 +37,7 @@ Namespace SMS.Decoder
         Protected Sub New(ByVal sPDU As String)
             pdu = sPDU.Trim()
             Dim iLen As Integer = ReadOctet()
-            If iLen > 0 Then SCAddressValue = ReadAddress(iLen, False)
+            If iLen > 0 Then ReadAddress(iLen, False) ' service centre
             FirstOctet = ReadOctet()
         End Sub
 
@@ -159,7 +157,7 @@ Namespace SMS.Decoder
         Public Sub New(ByVal sPDU As String)
             MyBase.New(sPDU)
             SrcAddressValue = ReadAddress(ReadOctet(), True)
-            TP_PID = ReadOctet()
+            ReadOctet() ' protocol
             TP_DCS = ReadOctet()
             TP_SCTS = ReadTimeStamp()
             ReadUserData()
@@ -185,7 +183,7 @@ Namespace SMS.Decoder
             MyBase.New(sPDU)
             ReadOctet() ' message reference
             DesAddressValue = ReadAddress(ReadOctet(), True)
-            TP_PID = ReadOctet()
+            ReadOctet() ' protocol
             TP_DCS = ReadOctet()
             ' validity period: none, relative (one octet), enhanced or absolute (seven)
             Select Case (FirstOctet >> 3) And 3
@@ -213,7 +211,6 @@ Namespace SMS.Decoder
     Public Class SMS_STATUS_REPORT
         Inherits SMSBase
 
-        Public RecipientAddressValue As String
         ''' <summary>When the service centre took the message.</summary>
         Public TP_SCTS As Date
         ''' <summary>When it was delivered (discharge time).</summary>
@@ -223,14 +220,14 @@ Namespace SMS.Decoder
         Public Sub New(ByVal sPDU As String)
             MyBase.New(sPDU)
             ReadOctet() ' message reference
-            RecipientAddressValue = ReadAddress(ReadOctet(), True)
+            ReadAddress(ReadOctet(), True) ' recipient
             TP_SCTS = ReadTimeStamp()
             TP_DP = ReadTimeStamp()
             status = ReadOctet()
             ' optional parameter indicator: protocol, coding scheme, user data
             If MoreOctets() Then
                 Dim iPI As Integer = ReadOctet()
-                If (iPI And 1) <> 0 Then TP_PID = ReadOctet()
+                If (iPI And 1) <> 0 Then ReadOctet()
                 If (iPI And 2) <> 0 Then TP_DCS = ReadOctet()
                 If (iPI And 4) <> 0 Then ReadUserData()
             End If
