@@ -176,7 +176,6 @@ Partial Public Class frmMediaListView
         If lvAlbums.Visible Or lvSuggestions.Visible Then UndoAlbumsearch()
         If panelSearchExtraInfo.Visible Then panelSearchExtraInfo.Visible = False
         If panelGoogleSuggestions.Visible Then panelGoogleSuggestions.Visible = False
-        lvSearch.Items.Clear()
         lvSearch.VirtualListSize = 0
         ' Both are reset so RetrieveVirtualItem cannot serve items from the old results.
         lvVirtualCachePointer = 0
