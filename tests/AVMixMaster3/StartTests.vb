@@ -1,0 +1,51 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Mono.Data.Sqlite
+Imports Microsoft.VisualBasic.ApplicationServices
+Imports AV_Mix_Master_3
+
+Public Class StartTests
+
+    ' A copy of the library template the build puts beside the program, holding the given rows.
+    Private Shared Function Library(ByVal Name As String, ByVal Rows As String) As String
+        Dim File As String = Path.Combine(Path.GetTempPath(), Name)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb"), File, True)
+        If Rows <> "" Then
+            Using Con As New SqliteConnection("Data Source=" & File)
+                Con.Open()
+                Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
+            End Using
+        End If
+        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
+    End Function
+
+    <Fact>
+    Public Sub MainWindowOverAnEmptyLibraryOffersAddMedia()
+        GeneralFunctions.strConn = Library("avmm3empty.mdb", "")
+        Using Main As New frmMain
+            Main.FirstRun()
+            Assert.Equal("Your media database is empty", Main.panelInfo_lblTitle.Text)
+            Assert.Equal("Add Media", Main.panelInfo_GoButton.Text)
+            Assert.Equal("addfiles", Main.panelInfo_GoButton.Tag)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SecondStartWithSearchQueuesTheFoundTrackInTheRunningPlayer()
+        GeneralFunctions.strConn = Library("avmm3search.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) " &
+            "VALUES ('/music/queen.mp3', 'Queen', 'Bohemian Rhapsody', 'Opera', 'Queen', 'Rock', '05:55', 0, 0, 0, '1975', 'audio'), ('/music/abba.mp3', 'ABBA', 'Waterloo', 'Waterloo', 'ABBA', 'Pop', '02:47', 0, 0, 0, '1974', 'audio')")
+        Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+        Dim Handle As IntPtr = Main.Handle
+        Dim App As New AV_Mix_Master_3.My.MyApplication
+        GetType(AV_Mix_Master_3.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
+            {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({"/search", "queen"}), False)})
+        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        Do Until Main.lvPlayList.Items.Count > 0 OrElse Clock.ElapsedMilliseconds > 5000
+            Application.DoEvents()
+        Loop
+        Assert.Equal("/music/queen.mp3", Main.lvPlayList.Items(0).Tag)
+        Assert.Equal("External Search Finished", Main.panelInfo_lblTitle.Text)
+    End Sub
+
+End Class
