@@ -7,7 +7,7 @@ Imports MusicLibraryDatabase
 Public Class MusicLibraryDatabaseTests
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "mldtest")
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "mldtest" & Process.GetCurrentProcess().Id)
     Private ReadOnly Music As String = Path.Combine(Folder, "Music")
     Private ReadOnly Library As String = Path.Combine(Folder, "medialibrary.mdb")
     Private ReadOnly Settings As String = Path.Combine(Folder, "AV Mix Master 3.config")
@@ -23,6 +23,7 @@ Public Class MusicLibraryDatabaseTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Un4seen.Bass.Bass.BASS_Free()
+        Directory.Delete(Folder, True)
     End Sub
 
     Private Function Query(ByVal Sql As String) As DataTable
