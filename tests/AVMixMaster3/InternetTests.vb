@@ -1,0 +1,123 @@
+Imports System.Data
+Imports System.Linq
+Imports System.Net
+Imports System.Windows.Forms
+Imports Mono.Data.Sqlite
+Imports AV_Mix_Master_3
+
+' The internet stand-in (Internet.exe beside the tests) on a free port, made the web proxy of the test run as http_proxy
+' makes it for the program.
+Public Class InternetStandIn
+    Implements IDisposable
+
+    Private ReadOnly Server As Process
+    Private ReadOnly OldProxy As IWebProxy = WebRequest.DefaultWebProxy
+
+    Public Sub New()
+        Dim Free As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        Free.Start()
+        Dim Port As Integer = CType(Free.LocalEndpoint, IPEndPoint).Port
+        Free.Stop()
+        Dim Folder As String = Path.GetDirectoryName(GetType(InternetStandIn).Assembly.Location)
+        Server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Folder, "Internet.exe") & """ " & Port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Clock As Stopwatch = Stopwatch.StartNew()
+        Do
+            Try
+                Using Probe As New Sockets.TcpClient("127.0.0.1", Port)
+                End Using
+                Exit Do
+            Catch ex As Sockets.SocketException When Clock.ElapsedMilliseconds < 10000
+                Threading.Thread.Sleep(100)
+            End Try
+        Loop
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & Port & "/")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WebRequest.DefaultWebProxy = OldProxy
+        Server.Kill()
+        Server.Dispose()
+    End Sub
+End Class
+
+Public Class InternetTests
+    Implements IClassFixture(Of InternetStandIn)
+
+    Public Sub New(ByVal StandIn As InternetStandIn)
+        Dim File As String = Path.Combine(Path.GetTempPath(), "avmm3internet.mdb")
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb"), File, True)
+        Using Con As New SqliteConnection("Data Source=" & File)
+            Con.Open()
+            Call New SqliteCommand("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &
+                "('/music/1.mp3', 'Nova Lane', 'Summer Radio', 'City of Glass', 'Nova Lane', 'Pop', '03:10', 0, 0, 0, '2020', 'audio'), " &
+                "('/music/2.mp3', 'Kite Parade', 'Balloon Song', 'Balloons', 'Kite Parade', 'Pop', '02:50', 0, 0, 0, '2021', 'audio')", Con).ExecuteNonQuery()
+        End Using
+        GeneralFunctions.strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File & ";"
+    End Sub
+
+    <Fact>
+    Public Sub RadioChannelsListAndFillFromAllPagesOfTheChannel()
+        Dim Channels As RadioChannels.Channels = Nothing
+        Call New RadioChannels(Sub(c, sError) Channels = c).GetChannels()
+        Assert.Equal({"Pop Hits", "Rock Classics", "Chill Out"}, Channels.Items.Select(Function(c) c.Name).ToArray)
+
+        Dim Filled As DataSet = Nothing
+        Call New RadioChannelMatching("Pop Hits", Nothing, Sub(n, sError, ds, r, sThread) Filled = ds, True, False, 10).GetChannel()
+        Assert.Equal({"/music/1.mp3", "/music/2.mp3"}, Filled.Tables("Tracks").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("URL"))).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub RequestPlacedOnTheRequestPageIsHandedOnOnce()
+        Using Client As New WebClient
+            Client.UploadString("http://www.softwarevendor.example/music/default.aspx?ID=Club42", "Search=harbor+lights&User=bob&Priority=next")
+        End Using
+        Dim Listener As New RequestMusicByTarget With {.TargetID = "Club42", .Interval = 100}
+        Dim Got As New List(Of String)
+        AddHandler Listener.NewRequest, Sub() Got.AddRange(Listener.RequestList)
+        Listener.StartListening()
+        Threading.Thread.Sleep(1500)
+        Listener.StopListening()
+        Assert.Equal({"harbor lights user=bob -next"}, Got)
+    End Sub
+
+    <Fact>
+    Public Sub AlbumArtSearchListsTheImagesFound()
+        Using Images As New frmImages
+            Images.tsSearchText.Text = "Nova Lane City of Glass"
+            Images.tsSearchGo.PerformClick()
+            Dim Clock As Stopwatch = Stopwatch.StartNew()
+            Do Until Images.tsSearchGo.Enabled OrElse Clock.ElapsedMilliseconds > 10000
+                Application.DoEvents()
+            Loop
+            Assert.Equal("2 items found", Images.lblInfo.Text)
+            Assert.Equal(2, Images.lowresImageList.Images.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KioskLyricsComeAsHtmlLines()
+        Dim Lyric As String = Nothing
+        Call New GetLyrics("Miro Vale", "Slow Satellite", Sub(s) Lyric = s).SearchLyric()
+        Assert.StartsWith("</br></br>Circling high above the town</br>A slow satellite", Lyric)
+        Call New GetLyrics("Nobody", "Nothing", Sub(s) Lyric = s).SearchLyric()
+        Assert.Equal("", Lyric)
+    End Sub
+
+    <Fact>
+    Public Sub TypedTextNotInTheLibraryGetsInternetSuggestions()
+        Dim Found As List(Of String) = Nothing
+        Call New GoogleSuggest("harbor", Sub(m) Found = m).GetSuggestions()
+        Assert.Equal({"harbor lights", "harbor lights - lanterns", "harbor lights - paper boats"}, Found.Take(3).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub ChartListAndChartsAreRead()
+        Dim Lists As GeneralFunctions.XMLTrack() = Nothing
+        Call New InternetSuggestions(AV_Mix_Master_3.My.MySettings.Default.InternetSuggestXMLLinks, Sub(x) Lists = x).GetXMLTracks()
+        Assert.Equal({"Pop Top 5", "Rock Albums"}, Lists.Select(Function(t) t.Artist).ToArray)
+        Dim Chart As GeneralFunctions.XMLTrack() = Nothing
+        Call New InternetSuggestions(Lists(1).URL, Sub(x) Chart = x).GetXMLTracks()
+        Assert.Equal({"2 Red Canyon - Dust and Chrome"}, Chart.Where(Function(t) t.Position = 2).Select(Function(t) t.Position & " " & t.Artist & " - " & t.Title).ToArray)
+    End Sub
+
+End Class
