@@ -1,3 +1,5 @@
+Imports System.Drawing
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 Imports AV_Mix_Master_3
@@ -6,9 +8,7 @@ Public Class DeckTests
 
     <Fact>
     Public Sub LoadedTrackCountsDownFromItsLengthAndEndsWithMediaEnded()
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "avmm3deck")
-        Directory.CreateDirectory(Folder)
-        Dim Library As String = Path.Combine(Folder, "medialibrary.mdb")
+        Dim Library As String = Path.Combine(Folder(), "medialibrary.mdb")
         If File.Exists(Library) Then File.Delete(Library)
         Using Con As New SqliteConnection("Data Source=" & Library)
             Con.Open()
@@ -18,15 +18,7 @@ Public Class DeckTests
             End Using
         End Using
         GeneralFunctions.strConn = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & Library & ";"
-        ' Two seconds of silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes each).
-        Dim Track As String = Path.Combine(Folder, "two seconds.mp3")
-        Dim Frame(416) As Byte
-        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
-        Using Stream As FileStream = File.Create(Track)
-            For i As Integer = 1 To 77
-                Stream.Write(Frame, 0, Frame.Length)
-            Next
-        End Using
+        Dim Track As String = SilentMp3("two seconds.mp3", 77)
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
 
         Dim Host As New Form
@@ -51,5 +43,44 @@ Public Class DeckTests
         Assert.Equal("Finished", Deck.lblStatus.Text)
         Host.Close()
     End Sub
+
+    <Fact>
+    Public Sub FileDroppedOnOneSamplerSlotPlaysThereAndLeavesTheOtherSlotsEmpty()
+        Dim Track As String = SilentMp3("sample.mp3", 20)
+        Dim Sampler As New frmSamples
+        Sampler.Show()
+        Dim Slot As ToolStripItem = Sampler.tsSamples.Items(3)
+        Dim At As Point = Sampler.tsSamples.PointToScreen(New Point(Slot.Bounds.X + 5, Slot.Bounds.Y + 5))
+        Raise(Slot, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {Track}), 0, At.X, At.Y, DragDropEffects.All, DragDropEffects.All))
+        Assert.Equal("Sample 3", Slot.Text)
+        Assert.Equal(Color.OrangeRed, Slot.BackColor)
+        Assert.Equal(-1D, Sampler.txtEnd.Value)
+
+        Raise(Sampler.tsSamples.Items(4), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Equal("", Sampler.txtURL.Text)
+        Assert.Equal("<Empty>", Sampler.txtName.Text)
+        Sampler.Dispose()
+    End Sub
+
+    Private Sub Raise(ByVal Item As ToolStripItem, ByVal sMethod As String, ByVal e As EventArgs)
+        GetType(ToolStripItem).GetMethod(sMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Item, {e})
+    End Sub
+
+    ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
+    Private Function SilentMp3(ByVal sName As String, ByVal iFrames As Integer) As String
+        Dim sFile As String = Path.Combine(Folder(), sName)
+        Dim Frame(416) As Byte
+        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
+        Using Stream As FileStream = File.Create(sFile)
+            For i As Integer = 1 To iFrames
+                Stream.Write(Frame, 0, Frame.Length)
+            Next
+        End Using
+        Return sFile
+    End Function
+
+    Private Function Folder() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3deck")).FullName
+    End Function
 
 End Class
