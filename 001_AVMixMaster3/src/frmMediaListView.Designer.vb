@@ -1015,6 +1015,10 @@ Partial Class frmMediaListView
         Me.tsSearchText.Name = "tsSearchText"
         Me.tsSearchText.Overflow = System.Windows.Forms.ToolStripItemOverflow.Never
         Me.tsSearchText.Size = New System.Drawing.Size(120, 23)
+        Me.tsSearchText.TextBox.MinimumSize = Me.tsSearchText.Size 'Mono sizes a hosted box by its text, AutoSize off or not
+        Me.tsSearchText.TextBox.MaximumSize = Me.tsSearchText.Size
+        AddHandler Me.tsSearchText.TextBox.MouseDown, AddressOf tsSearchText_MouseDown 'Mono passes no mouse events of the box to its item
+        AddHandler Me.tsSearchText.TextBox.Click, AddressOf tsSearchText_Enter
         Me.tsSearchText.ToolTipText = "Type the text to search"
         '
         'tsSearchCommandGo
