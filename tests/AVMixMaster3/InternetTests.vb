@@ -45,7 +45,7 @@ Public Class InternetTests
 
     Public Sub New(ByVal StandIn As InternetStandIn)
         Dim File As String = Path.Combine(Path.GetTempPath(), "avmm3internet.mdb")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb"), File, True)
+        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
         Using Con As New SqliteConnection("Data Source=" & File)
             Con.Open()
             Call New SqliteCommand("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &

@@ -10,7 +10,7 @@ Public Class StartTests
     ' A copy of the library template the build puts beside the program, holding the given rows.
     Private Shared Function Library(ByVal Name As String, ByVal Rows As String) As String
         Dim File As String = Path.Combine(Path.GetTempPath(), Name)
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb"), File, True)
+        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
         If Rows <> "" Then
             Using Con As New SqliteConnection("Data Source=" & File)
                 Con.Open()

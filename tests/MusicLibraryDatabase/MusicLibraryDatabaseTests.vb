@@ -84,7 +84,7 @@ Public Class MusicLibraryDatabaseTests
         Dim Copy As String = Path.Combine(Folder, "program")
         Directory.CreateDirectory(Copy)
         For Each Needed As String In Directory.GetFiles(Bin, "*.dll").Concat(Directory.GetFiles(Bin, "MusicLibraryDatabase.exe*"))
-            File.Copy(Needed, Path.Combine(Copy, Path.GetFileName(Needed)), True)
+            File.WriteAllBytes(Path.Combine(Copy, Path.GetFileName(Needed)), File.ReadAllBytes(Needed))
         Next
         Dim GlobalSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "AV Soft", "AV Mix Master 3.config")
         Dim Kept As Byte() = If(File.Exists(GlobalSettings), File.ReadAllBytes(GlobalSettings), Nothing)

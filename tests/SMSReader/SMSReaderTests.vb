@@ -23,7 +23,7 @@ Public Class SMSReaderTests
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreadertests")
         Directory.CreateDirectory(Folder)
         Dim Users As String = Path.Combine(Folder, "users.mdb")
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "users.mdb"), Users, True)
+        File.WriteAllBytes(Users, File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "users.mdb")))
         Query(Users, "DELETE FROM Users; INSERT INTO Users ([User], Phone, Allowed) VALUES ('alice', '0612345678', 1)")
         Return Users
     End Function
