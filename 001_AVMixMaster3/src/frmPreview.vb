@@ -161,7 +161,7 @@ Public Class frmPreview
                 mTag.Title = txtTitle.Text
                 mTag.Album = txtAlbum.Text
                 mTag.Genre = txtGenre.Text
-                mTag.UserRating = GeneralFunctions.CalculateNewRatingFromStars(CType(UserRatings1.RatingValue, Short))
+                mTag.UserRating = GeneralFunctions.CalculateNewRatingFromStars(CType(UserRatings1.RatingUserValue, Short))
                 mTag.AlbumImage = picAlbum.Image
                 GeneralFunctions.SaveTagsToDB(mTag)
             End If
