@@ -45,12 +45,14 @@ Public Class frmImages
                     For Each srp As LiveSearch.Result In resp
                         If srp.Image Is Nothing = False Then
                             Try
-                                Dim reader As Stream
                                 Dim client As WebClient = New WebClient
-                                reader = client.OpenRead(srp.Image.ThumbnailURL)
-                                Dim pic As Image = Image.FromStream(reader)
-                                ' Key is the full-size URL; the value is only the thumbnail.
-                                UrlAndImage.Add(srp.Image.ImageURL, pic)
+                                ' Closing the response frees its connection; only two per host
+                                ' are open at once, so a third thumbnail would wait for ever.
+                                Using reader As Stream = client.OpenRead(srp.Image.ThumbnailURL)
+                                    Dim pic As Image = Image.FromStream(reader)
+                                    ' Key is the full-size URL; the value is only the thumbnail.
+                                    UrlAndImage.Add(srp.Image.ImageURL, pic)
+                                End Using
                             Finally
 
                             End Try
