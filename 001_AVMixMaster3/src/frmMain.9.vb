@@ -122,6 +122,7 @@ Partial Public Class frmMain
             End If
         Catch ex As Exception
         End Try
+        CountSongTime()
     End Sub
     Public Sub SaveCurrentPlayList()
         Dim mp3 = ""
