@@ -169,24 +169,9 @@ Partial Public Class frmMain
         ' Without focus on the playlist, the command applies to the search selection and asks
         ' about deleting from disk.
         If Not lvPlayList.Focused Then
-            Dim foundItems() As ListViewItem = MediaPanel.GetSelectedSearchItems
-
-
-            Dim msg As String = "Are you sure you " & _
-                "want to delete " & foundItems.Length & " items PERMANENTLY from your library and harddisk?"
-
-            ' Button2 makes No the default, so pressing Enter does not confirm a permanent delete.
-            If Windows.Forms.MessageBox.Show(msg, "Delete Files", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-                Dim f As New frmDelete
-                f.Show()
-
-                For i As Integer = 0 To foundItems.Length - 1
-                    f.Label1.Text = "Deleting " & foundItems(i).Text
-                    System.Windows.Forms.Application.DoEvents()
-                Next
-
-                f.Close()
-            End If
+            ' The search list's own Delete asks, then removes the rows from the library and the
+            ' files from disk.
+            MediaPanel.DeleteToolStripMenuItem.PerformClick()
         Else
 
             If lvPlayList.SelectedItems.Count > 0 Then
