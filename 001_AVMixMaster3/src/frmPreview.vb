@@ -161,7 +161,8 @@ Public Class frmPreview
                 mTag.Title = txtTitle.Text
                 mTag.Album = txtAlbum.Text
                 mTag.Genre = txtGenre.Text
-                mTag.UserRating = GeneralFunctions.CalculateNewRatingFromStars(CType(UserRatings1.RatingUserValue, Short))
+                ' Only a changed star rating is written: setting UserRating also sets the effective rating.
+                If CShort(UserRatings1.RatingUserValue) <> GeneralFunctions.TranslateRating(CShort(mTag.UserRating)) Then mTag.UserRating = GeneralFunctions.CalculateNewRatingFromStars(CType(UserRatings1.RatingUserValue, Short))
                 mTag.AlbumImage = picAlbum.Image
                 GeneralFunctions.SaveTagsToDB(mTag)
             End If

@@ -36,7 +36,7 @@ Public Class LibraryEditTests
         WaitFor("SELECT StartCount FROM Tracks WHERE ID = 1", "1")
         Preview.txtTitle.Text = "Summer Radio (Edit)"
         Preview.btnSaveOK.PerformClick()
-        Assert.Equal("Summer Radio (Edit) 0", WaitFor("SELECT Title || ' ' || UserRating FROM Tracks WHERE ID = 1", "Summer Radio (Edit) 0"))
+        Assert.Equal("Summer Radio (Edit) 0 50", WaitFor("SELECT Title || ' ' || UserRating || ' ' || UserEffectiveRating FROM Tracks WHERE ID = 1", "Summer Radio (Edit) 0 50"))
 
         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Preview.UserRatings1.picRating5, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
         Preview.btnSaveOK.PerformClick()
