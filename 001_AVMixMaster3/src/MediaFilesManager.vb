@@ -261,10 +261,9 @@ Public Class MediaFilesManager
         Dim dv As New DataView(ds1.Tables("Tracks"))
         dv.Sort = "URL"
 
-        If sKeepWatching IsNot Nothing Then
+        If sKeepWatching IsNot Nothing AndAlso sKeepWatching.Length > 0 Then
 
-            ' Any non-null WatchFolders value, including an empty one, takes this branch;
-            ' MediaFolders is read only when the setting is Nothing.
+            ' Watched folders are searched when any is set; otherwise MediaFolders is read.
             Dim list As List(Of String) = GeneralFunctions.GetDelimitedParams(sKeepWatching, ";")
             For Each path In list
                 RecursiveSearch(path, _curFilesToDo, dv, True)
@@ -334,9 +333,9 @@ Public Class MediaFilesManager
                                     End If
                                 Else  'Check if the file needs to be updated
                                     dAccessTimeUTC = File.GetLastWriteTime(fsi.FullName.ToString())
-                                    ' An existing track is queued as an update only when its file
-                                    ' was written after the stored LastModified.
-                                    If dAccessTimeUTC > dv.Item(iIndex)("LastModified") Then
+                                    ' An existing track is queued as an update when its file was
+                                    ' written after the stored LastModified, or none is stored.
+                                    If IsDBNull(dv.Item(iIndex)("LastModified")) OrElse dAccessTimeUTC > dv.Item(iIndex)("LastModified") Then
                                         Dim k As New MediaFileEntry(fsi.FullName.ToString(), "", MediaFileEntry.Operations.Update)
                                         If urlList.Contains(k) = False Then
                                             urlList.Add(k)
