@@ -558,8 +558,10 @@ Public Module GeneralFunctions
                 strSQL = "DELETE From Tracks WHERE URL=?"
                 myCommand.Parameters.AddWithValue("@URL", If(url, ""))
             Else
-                strSQL = "DELETE From Tracks WHERE URL LIKE ?"
-                myCommand.Parameters.AddWithValue("@URL", url & "\%")
+                ' A deleted file or folder no longer exists: its own row and the rows under it go.
+                strSQL = "DELETE From Tracks WHERE URL=? OR URL LIKE ?"
+                myCommand.Parameters.AddWithValue("@URL", If(url, ""))
+                myCommand.Parameters.AddWithValue("@Folder", url & IO.Path.DirectorySeparatorChar & "%")
             End If
 
             myCommand.Connection = myConnect
