@@ -187,15 +187,15 @@ Public Class MediaFilesManager
 
                 Case MediaFileEntry.Operations.Rename
 
-                    ' When the old path is not in the library, the entry falls back to an add.
+                    ' When the old path is not in the library, the entry falls back to adding the new one.
                     If dv.Find(_curFile.FileName) > -1 Then
                         _msg = "File Move in DB: " & Path.GetFileNameWithoutExtension(_curFile.FileName)
                         bgFileChecker.ReportProgress(iPerc)
                         GeneralFunctions.RenameFilesInDB(_curFile.FileName, _curFile.FileNameNew)
                     Else
-                        _msg = "Add to DB: " & Path.GetFileNameWithoutExtension(_curFile.FileName)
+                        _msg = "Add to DB: " & Path.GetFileNameWithoutExtension(_curFile.FileNameNew)
                         bgFileChecker.ReportProgress(iPerc)
-                        GeneralFunctions.AddFilesToDB(_curFile.FileName)
+                        GeneralFunctions.AddFilesToDB(_curFile.FileNameNew)
                     End If
 
                 Case MediaFileEntry.Operations.Update

@@ -487,7 +487,7 @@ Partial Public Class frmMain
             Dim sExtOld As String = IO.Path.GetExtension(e.OldName).ToLower
             Dim MediaExtensions As String = IO.Path.GetExtension(e.Name).ToLower()
             If MediaExtensions.Length > 0 AndAlso InStr(My.Settings.ReadableMediaExtensions.ToLower(), MediaExtensions) > 0 And InStr(e.FullPath.ToLower(), "recycler") = 0 Then
-                MediaFilesManager1.AddFilesToQueue(New MediaFileEntry(e.FullPath, e.OldFullPath, MediaFileEntry.Operations.Rename))
+                MediaFilesManager1.AddFilesToQueue(New MediaFileEntry(e.OldFullPath, e.FullPath, MediaFileEntry.Operations.Rename))
                 MediaFilesManager1.StartProcessing()
             End If
         End If
