@@ -185,6 +185,7 @@ Public Class frmUpdateMediaLib
                     dLastDate = GetLastAcquisitionTime()
                 ElseIf s.ToLower = "/integritycheck" Then 'Determine if any entries are missing the file
                     CheckIntegrity()
+                    iBefore = GetItemCount()
                 ElseIf s.ToLower = "/autoexit" Then 'Report back to media player and close
                     bAutoExit = True
                 ElseIf s.ToLower = "/importwmplib" Then
@@ -662,6 +663,7 @@ Public Class frmUpdateMediaLib
                         ' Write tags
                         Try
                             ssGenre = ""
+                            iValue = 0
                             dr = dsTracks.Tables("Tracks").NewRow()
                             dr("URL") = fileURL
                             sArtist = pls.Item(i).getItemInfo("Artist")
@@ -899,6 +901,7 @@ skip:
                     ' Write tags
                     Try
                         ssGenre = ""
+                        iValue = 0
                         dr = dsTracks.Tables("Tracks").NewRow()
                         dr("URL") = fileURL
                         sArtist = pls.Item(i).getItemInfo("Artist")
