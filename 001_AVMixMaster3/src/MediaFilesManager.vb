@@ -187,15 +187,15 @@ Public Class MediaFilesManager
 
                 Case MediaFileEntry.Operations.Rename
 
-                    ' When the old path is not in the library, the entry falls back to an add.
+                    ' When the old path is not in the library, the entry falls back to adding the new one.
                     If dv.Find(_curFile.FileName) > -1 Then
                         _msg = "File Move in DB: " & Path.GetFileNameWithoutExtension(_curFile.FileName)
                         bgFileChecker.ReportProgress(iPerc)
                         GeneralFunctions.RenameFilesInDB(_curFile.FileName, _curFile.FileNameNew)
                     Else
-                        _msg = "Add to DB: " & Path.GetFileNameWithoutExtension(_curFile.FileName)
+                        _msg = "Add to DB: " & Path.GetFileNameWithoutExtension(_curFile.FileNameNew)
                         bgFileChecker.ReportProgress(iPerc)
-                        GeneralFunctions.AddFilesToDB(_curFile.FileName)
+                        GeneralFunctions.AddFilesToDB(_curFile.FileNameNew)
                     End If
 
                 Case MediaFileEntry.Operations.Update
@@ -261,10 +261,9 @@ Public Class MediaFilesManager
         Dim dv As New DataView(ds1.Tables("Tracks"))
         dv.Sort = "URL"
 
-        If sKeepWatching IsNot Nothing Then
+        If sKeepWatching IsNot Nothing AndAlso sKeepWatching.Length > 0 Then
 
-            ' Any non-null WatchFolders value, including an empty one, takes this branch;
-            ' MediaFolders is read only when the setting is Nothing.
+            ' Watched folders are searched when any is set; otherwise MediaFolders is read.
             Dim list As List(Of String) = GeneralFunctions.GetDelimitedParams(sKeepWatching, ";")
             For Each path In list
                 RecursiveSearch(path, _curFilesToDo, dv, True)
@@ -334,9 +333,9 @@ Public Class MediaFilesManager
                                     End If
                                 Else  'Check if the file needs to be updated
                                     dAccessTimeUTC = File.GetLastWriteTime(fsi.FullName.ToString())
-                                    ' An existing track is queued as an update only when its file
-                                    ' was written after the stored LastModified.
-                                    If dAccessTimeUTC > dv.Item(iIndex)("LastModified") Then
+                                    ' An existing track is queued as an update when its file was
+                                    ' written after the stored LastModified, or none is stored.
+                                    If IsDBNull(dv.Item(iIndex)("LastModified")) OrElse dAccessTimeUTC > dv.Item(iIndex)("LastModified") Then
                                         Dim k As New MediaFileEntry(fsi.FullName.ToString(), "", MediaFileEntry.Operations.Update)
                                         If urlList.Contains(k) = False Then
                                             urlList.Add(k)
