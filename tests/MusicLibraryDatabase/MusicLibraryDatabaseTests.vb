@@ -147,7 +147,9 @@ Public Class MusicLibraryDatabaseTests
         MakeMp3(Path.Combine(Music, "02 Gone.mp3"), "Beta Crew", "Gone", "B", "Beta Crew", "Jazz", 2, 2004)
         Run(Music).Dispose()
         File.Delete(Path.Combine(Music, "02 Gone.mp3"))
-        Run("/integritycheck").Dispose()
+        Using Window As frmUpdateMediaLib = Run("/integritycheck")
+            Assert.StartsWith("Finished adding files to media library. 0 files were added", Window.lblDescription.Text)
+        End Using
         Assert.Equal("Kept", Query("SELECT Title FROM Tracks").Rows.Cast(Of DataRow).Single()("Title"))
     End Sub
 
