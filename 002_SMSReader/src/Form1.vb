@@ -143,7 +143,7 @@ Public Class Form1
                 Exit Sub
             End If
 
-            ' check if this message is older than 48 hours
+            ' check if this message is older than the hours set to ignore
             ' if so: ignore it
             If System.DateTime.Now.Subtract(oSMS.TimeReceived).TotalHours > 48 Then
                 WriteSMSText("Ignored old SMS: " & sMessage)
@@ -156,7 +156,7 @@ Public Class Form1
                 If sUser.Length = 0 Then
                     ' no user
                     If bMaskPhone Then
-                        sMessage = sMessage & " user=*****" & sFromAddress.Remove(0, 6)
+                        sMessage = sMessage & " user=xxxxx" & sFromAddress.Remove(0, 6)
                     Else
                         sMessage = sMessage & " user=" & sFromAddress
                     End If

@@ -59,7 +59,7 @@ Public Class SMSReaderTests
         Dim Users As String = UsersDatabase()
         Using Reader As Form1 = NewReader(Users)
             Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, MadonnaVogue))
-            Assert.Equal({"Madonna Vogue user=*****4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
+            Assert.Equal({"Madonna Vogue user=xxxxx4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
         End Using
         Assert.Equal(1L, Query(Users, "SELECT COUNT(*) FROM Users"))
     End Sub
