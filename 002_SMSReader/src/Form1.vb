@@ -145,7 +145,7 @@ Public Class Form1
 
             ' check if this message is older than the hours set to ignore
             ' if so: ignore it
-            If System.DateTime.Now.Subtract(oSMS.TimeReceived).TotalHours > 48 Then
+            If System.DateTime.Now.Subtract(oSMS.TimeReceived).TotalHours > iIgnoreHours Then
                 WriteSMSText("Ignored old SMS: " & sMessage)
                 Exit Sub
             End If
