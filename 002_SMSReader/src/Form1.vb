@@ -243,6 +243,7 @@ Public Class Form1
         Select Case typ
             Case SMS.Decoder.SMSBase.SMSType.EMS_RECEIVED
                 a = New SMS.Decoder.EMS_RECEIVED(Res)
+                oSMS.TimeReceived = a.TP_SCTS
                 strText += "From: " + a.SrcAddressValue + "  Time:" + a.TP_SCTS + vbCrLf
             Case SMS.Decoder.SMSBase.SMSType.SMS_RECEIVED
                 a = New SMS.Decoder.SMS_RECEIVED(Res)
@@ -272,10 +273,12 @@ Public Class Form1
             End If
             If typ = SMS.Decoder.SMSBase.SMSType.EMS_RECEIVED _
                 Or typ = SMS.Decoder.SMSBase.SMSType.EMS_SUBMIT Then
-                strText += a.decode7bit(a.tp_ud, a.tp_udl - (8 * (1 + a.tp_udhl)) / 7) + " "
+                Content = a.decode7bit(a.tp_ud, a.tp_udl - (8 * (1 + a.tp_udhl)) / 7)
+                strText += Content + " "
             End If
         Else
-            strText = strText + a.DecodeUnicode(a.TP_UD) + vbCrLf
+            Content = a.DecodeUnicode(a.TP_UD)
+            strText = strText + Content + vbCrLf
         End If
 
         Catch Ex As Exception
