@@ -431,6 +431,7 @@ Public Class Form1
 
     Private Sub numInterval_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numInterval.ValueChanged
         tmrReadCommPort.Stop()
+        iInterval = numInterval.Value
         tmrReadCommPort.Interval = numInterval.Value * 1000
         tmrReadCommPort.Start()
         txtStatusBar.Text = "OK. Next SMS retrieval will start at " & System.DateTime.Now.AddMilliseconds(tmrReadCommPort.Interval).ToString
