@@ -10,13 +10,13 @@ Public Class frmSendRequest
             If TextBox3.Text.Length > 0 Then
                 sRequest = sRequest & " text " & TextBox3.Text
             End If
+            Form1.sSearchItems.Insert(0, sRequest)
         End If
-        Form1.sSearchItems.Insert(0, sRequest)
         Me.Close()
     End Sub
 
     Private Sub frmSendRequest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TextBox3.Text = sDefaultText
-        TextBox1.Text = "SMS User"
+        TextBox1.Text = "SMSUser"
     End Sub
 End Class

@@ -148,7 +148,7 @@ Public Class SMSReaderTests
             Request.TextBox2.Text = "Queen"
             Request.btnRequest.PerformClick()
         End Using
-        Assert.Equal("Queen user SMS User text SMS Request", Reader.sSearchItems(0))
+        Assert.Equal("Queen user SMSUser text SMS Request", Reader.sSearchItems(0))
     End Sub
 
 End Class
