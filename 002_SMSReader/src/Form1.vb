@@ -143,9 +143,9 @@ Public Class Form1
                 Exit Sub
             End If
 
-            ' check if this message is older than 48 hours
+            ' check if this message is older than the hours set to ignore
             ' if so: ignore it
-            If System.DateTime.Now.Subtract(oSMS.TimeReceived).TotalHours > 48 Then
+            If System.DateTime.Now.Subtract(oSMS.TimeReceived).TotalHours > iIgnoreHours Then
                 WriteSMSText("Ignored old SMS: " & sMessage)
                 Exit Sub
             End If
@@ -156,7 +156,7 @@ Public Class Form1
                 If sUser.Length = 0 Then
                     ' no user
                     If bMaskPhone Then
-                        sMessage = sMessage & " user=*****" & sFromAddress.Remove(0, 6)
+                        sMessage = sMessage & " user=xxxxx" & sFromAddress.Remove(0, 6)
                     Else
                         sMessage = sMessage & " user=" & sFromAddress
                     End If
@@ -243,6 +243,7 @@ Public Class Form1
         Select Case typ
             Case SMS.Decoder.SMSBase.SMSType.EMS_RECEIVED
                 a = New SMS.Decoder.EMS_RECEIVED(Res)
+                oSMS.TimeReceived = a.TP_SCTS
                 strText += "From: " + a.SrcAddressValue + "  Time:" + a.TP_SCTS + vbCrLf
             Case SMS.Decoder.SMSBase.SMSType.SMS_RECEIVED
                 a = New SMS.Decoder.SMS_RECEIVED(Res)
@@ -272,10 +273,12 @@ Public Class Form1
             End If
             If typ = SMS.Decoder.SMSBase.SMSType.EMS_RECEIVED _
                 Or typ = SMS.Decoder.SMSBase.SMSType.EMS_SUBMIT Then
-                strText += a.decode7bit(a.tp_ud, a.tp_udl - (8 * (1 + a.tp_udhl)) / 7) + " "
+                Content = a.decode7bit(a.tp_ud, a.tp_udl - (8 * (1 + a.tp_udhl)) / 7)
+                strText += Content + " "
             End If
         Else
-            strText = strText + a.DecodeUnicode(a.TP_UD) + vbCrLf
+            Content = a.DecodeUnicode(a.TP_UD)
+            strText = strText + Content + vbCrLf
         End If
 
         Catch Ex As Exception
@@ -428,6 +431,7 @@ Public Class Form1
 
     Private Sub numInterval_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numInterval.ValueChanged
         tmrReadCommPort.Stop()
+        iInterval = numInterval.Value
         tmrReadCommPort.Interval = numInterval.Value * 1000
         tmrReadCommPort.Start()
         txtStatusBar.Text = "OK. Next SMS retrieval will start at " & System.DateTime.Now.AddMilliseconds(tmrReadCommPort.Interval).ToString
