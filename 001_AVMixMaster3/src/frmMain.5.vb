@@ -365,7 +365,7 @@ Partial Public Class frmMain
     End Function
     Sub AddInStart()
         Dim sExecutable As String
-        Dim sPath As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Add-Ins")
+        Dim sPath As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Add-ins")
         Dim apName As String
         Dim sCollection As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
 
@@ -388,7 +388,7 @@ Partial Public Class frmMain
     End Sub
     Sub AddInStop()
         Dim processes As Process()
-        Dim sPath As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Add-Ins")
+        Dim sPath As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Add-ins")
         Dim apName As String
         Dim proc As Process
         Try
