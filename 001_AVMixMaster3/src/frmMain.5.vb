@@ -28,7 +28,7 @@ Partial Public Class frmMain
     Private iRegCounter As Integer = 0
     Private bUpdateCheckDone As Integer = 0
     Private bAllowMCERemote As Boolean = False
-    Private sRunningAddIns As New List(Of String)
+    Private sRunningAddIns As New List(Of Process)
     Private WithEvents RequestMusicListener As New RequestMusicByTarget()
 
     Public lInternetSuggestions As New Dictionary(Of String, Integer)
@@ -376,8 +376,7 @@ Partial Public Class frmMain
                 If sCollection.Count > 0 Then
                     sExecutable = sCollection(0)
                     If File.Exists(sExecutable) Then
-                        Process.Start(sExecutable)
-                        sRunningAddIns.Add(apName)
+                        sRunningAddIns.Add(Process.Start(sExecutable))
                     End If
                 End If
             Next
@@ -387,17 +386,14 @@ Partial Public Class frmMain
 
     End Sub
     Sub AddInStop()
-        Dim processes As Process()
         Dim sPath As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Add-ins")
-        Dim apName As String
         Dim proc As Process
         Try
-            For Each apName In sRunningAddIns.ToArray()
-                processes = Process.GetProcessesByName(apName)
-                For Each proc In processes
-                    proc.Kill()
-                Next
-                sRunningAddIns.Remove(apName)
+            ' The started processes themselves: under Mono an add-in's process name is the runtime's
+            ' (mono-sgen), so a search by the add-in's name finds nothing.
+            For Each proc In sRunningAddIns.ToArray()
+                If Not proc.HasExited Then proc.Kill()
+                sRunningAddIns.Remove(proc)
             Next
         Catch ex As Exception
 
