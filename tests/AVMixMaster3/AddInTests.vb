@@ -1,0 +1,58 @@
+Imports AV_Mix_Master_3
+
+Public Class AddInTests
+
+    ' The ids of the running processes whose command line holds the given program file.
+    Private Shared Function Running(ByVal Program As String) As Integer()
+        Dim Ids As New List(Of Integer)
+        For Each Other As Process In Process.GetProcesses()
+            Try
+                If File.ReadAllText("/proc/" & Other.Id & "/cmdline").Contains(Program) Then Ids.Add(Other.Id)
+            Catch ex As IOException
+            End Try
+        Next
+        Return Ids.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub TickedAddInIsStartedFromTheAddInsFolderAndEndedWithThePlayer()
+        Dim Bin As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+        Dim Reader As String = Path.Combine(Bin, "Add-ins", "SMSReader", "SMSReader.exe")
+        ' the phone stand-in on a pseudo-terminal pair; the reader's port setting under a home of the test's own
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "avmm3addin")
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        Dim Settings As String = Path.Combine(Folder, ".mono/registry/CurrentUser/software/vb and vba program settings/smsreader/settings")
+        Directory.CreateDirectory(Settings)
+        File.WriteAllText(Path.Combine(Settings, "values.xml"), "<values><value name=""PortName"" type=""string"">" & Folder & "/ttySMS</value></values>")
+        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
+        Dim Phone As Process = Nothing
+        Dim Home As String = Environment.GetEnvironmentVariable("HOME")
+        Try
+            Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
+            Phone = Process.Start(New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder) With {.UseShellExecute = False,
+                .WorkingDirectory = Bin, .RedirectStandardOutput = True})
+            Using Main As New frmMain
+                AV_Mix_Master_3.My.MySettings.Default.AddinFolders = "SMSReader;"
+                Environment.SetEnvironmentVariable("HOME", Folder)
+                Main.AddInStart()
+                Environment.SetEnvironmentVariable("HOME", Home)
+                ' the reader runs and asks the phone for its model
+                Dim Line As Threading.Tasks.Task(Of String) = Phone.StandardOutput.ReadLineAsync()
+                Assert.True(Line.Wait(30000), "the add-in did not start")
+                Assert.Equal("phone < AT+GMM", Line.Result)
+                Assert.Single(Running(Reader))
+                Main.AddInStop()
+                Dim Clock As Stopwatch = Stopwatch.StartNew()
+                Do While Running(Reader).Length > 0 AndAlso Clock.ElapsedMilliseconds < 5000 : Threading.Thread.Sleep(100) : Loop
+                Assert.Empty(Running(Reader))
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("HOME", Home)
+            AV_Mix_Master_3.My.MySettings.Default.AddinFolders = ""
+            For Each Id As Integer In Running(Reader) : Process.GetProcessById(Id).Kill() : Next
+            If Phone IsNot Nothing Then Phone.Kill()
+            Pair.Kill()
+        End Try
+    End Sub
+
+End Class
