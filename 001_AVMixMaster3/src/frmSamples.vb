@@ -108,7 +108,7 @@ Public Class frmSamples
     End Sub
 
     Private Sub ChangeSampleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim dlgOpen As New OpenFileDialog
+        Dim dlgOpen As New System.Windows.Forms.OpenFileDialog
         Dim selectedFileName As String
         With dlgOpen
             .CheckFileExists = True
