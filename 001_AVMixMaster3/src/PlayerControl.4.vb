@@ -258,12 +258,8 @@ Partial Public Class PlayerControl
 
         End If
 
-        RemoveSyncs()
-
-        ' iFadeOutPos is not changed in this method, so this sync keeps its earlier fade-out
-        ' position.
-        _FadeOutSyncHandle = Bass.BASS_ChannelSetSync(strm, BASSSync.BASS_SYNC_POS, iFadeOutPos, _FadeOutProc, IntPtr.Zero)
-        _FadeStartSyncHandle = Bass.BASS_ChannelSetSync(strm, BASSSync.BASS_SYNC_POS, iFadePos, _FadeStartProc, IntPtr.Zero)
+        ' The fade points and their syncs follow the new end and the gapless state.
+        RecalcFaders()
 
         DoTimerJobs()
 
