@@ -764,10 +764,8 @@ Partial Public Class PlayerControl
 
             If WMPActive Then
 
-                ' The video length and position are used as they are, without converting bytes to
-                ' seconds.
-                totaltime = len
-                posTime = pos
+                totaltime = Bass.BASS_ChannelBytes2Seconds(strm, len)
+                posTime = Bass.BASS_ChannelBytes2Seconds(strm, pos)
                 remain = totaltime - posTime
 
             Else
