@@ -166,6 +166,7 @@ Partial Public Class PlayerControl
         bMediaEnded = False
         mTag = mTags ' gives access to media tags object for the current media in the channel
         URL = mTags.URL
+        ibpm = mTags.BPM
         ' On a slow CPU the timer ticks once per second and BPM detection is skipped.
         If My.Settings.SlowCPU = True Then
             bpmNeeded = False

@@ -861,6 +861,7 @@ Partial Public Class PlayerControl
 
             If bpmTapBeat Then
 
+                ibpm = _OldBPM.TappedBPM
                 lblBPM.Text = "BPM: " & _OldBPM.TappedBPM.ToString("###")
                 panelSearchInfo_bpm.Text = lblBPM.Text
                 panelSearchInfo_bpm.Tag = _OldBPM.TappedBPM
@@ -937,6 +938,7 @@ Partial Public Class PlayerControl
 
         Else
 
+            ibpm = _bpm
             lblBPM.Text = "BPM: " & _bpm.ToString("###")
             panelSearchInfo_bpm.Text = lblBPM.Text
             panelSearchInfo_bpm.Tag = _bpm.ToString("###")
