@@ -231,12 +231,12 @@ Partial Public Class frmMain
         FaderImage = New Bitmap(picFader.Width, picFader.Height)
         g = Graphics.FromImage(FaderImage)
 
-        ' The grid scale follows the longest of the three fader settings, with 10000 used when all
+        ' The grid scale follows the longest of the three fader settings, with 10 used when all
         ' are 0.
         If My.Settings.FaderInTime > iMilliseconds Then iMilliseconds = My.Settings.FaderInTime
         If My.Settings.FaderOutTime > iMilliseconds Then iMilliseconds = My.Settings.FaderOutTime
         If My.Settings.FaderTotalTime > iMilliseconds Then iMilliseconds = My.Settings.FaderTotalTime
-        If iMilliseconds = 0 Then iMilliseconds = 10000
+        If iMilliseconds = 0 Then iMilliseconds = 10
 
         p = New Pen(Color.FromArgb(180, 0, 166, 0))
         ' One vertical line per unit of that setting. Width 200 with a longest setting of 10 gives
@@ -303,17 +303,17 @@ Partial Public Class frmMain
             g.DrawLine(p, x2, y1, x2, y2) 'left line
         Else
             x1 = iLeftMargin
-            ' End of player 1's ramp. Width 200, FaderInTime 3 and FaderTotalTime 10 give 3 + 60 -
+            ' End of player 1's ramp. Width 200, FaderInTime 3 and a longest setting of 10 give 3 + 60 -
             ' 2 = 61.
-            x2 = iLeftMargin + CInt(b * (My.Settings.FaderInTime / My.Settings.FaderTotalTime)) - 2 'wifth
+            x2 = iLeftMargin + CInt(b * (My.Settings.FaderInTime / iMilliseconds)) - 2 'wifth
             y1 = FaderImage.Height - iLeftMargin
             y2 = iLeftMargin
             p = New Pen(c1, 2)
             g.DrawLine(p, x1, y1, x2, y2) 'incline left to top (player 1 fading in)
             g.DrawLine(p, x2, y2, FaderImage.Width - iLeftMargin, y2) 'top line (player 1 is full volume)
-            ' Start of player 2's ramp down. Width 200, FaderOutTime 4 and total 10 give 200 - 80
+            ' Start of player 2's ramp down. Width 200, FaderOutTime 4 and longest 10 give 200 - 80
             ' - 3 = 117.
-            x1 = b - CInt(b * (My.Settings.FaderOutTime / My.Settings.FaderTotalTime)) - iLeftMargin 'wifth
+            x1 = b - CInt(b * (My.Settings.FaderOutTime / iMilliseconds)) - iLeftMargin 'wifth
             x2 = b - iLeftMargin
             y1 = iLeftMargin
             y2 = FaderImage.Height - iLeftMargin
