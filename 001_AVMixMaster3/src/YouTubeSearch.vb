@@ -53,8 +53,8 @@ Public Class YouTubeSearch
                 End If
                 yt.VideoID = entry.VideoId
                 yt.VideoURL = "http://www.youtube.com/watch?v=" & entry.VideoId
-                ' The feed gives no length; the decks parse the duration as "mm:ss".
-                yt.Duration = "00:00"
+                ' The decks parse the duration as "mm:ss".
+                yt.Duration = Un4seen.Bass.Utils.FixTimespan(CDbl(entry.Media.Duration.Seconds), "MMSS")
 
                 SyncLock ytMatches
                     ytMatches(yt.VideoURL) = yt

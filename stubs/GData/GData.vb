@@ -57,6 +57,17 @@ Namespace Google.GData.YouTube
         Public Property Title As New Client.AtomTextConstruct
         Public Property VideoId As String = ""
         Public Property [Private] As Boolean
+        Public Property Media As New MediaGroup
+    End Class
+
+    ''' <summary>The entry's media:group, as far as read: the video's length.</summary>
+    Public Class MediaGroup
+        Public Property Duration As Duration
+    End Class
+
+    ''' <summary>The yt:duration of a video: its length in whole seconds, as the feed gives it.</summary>
+    Public Class Duration
+        Public Property Seconds As String = ""
     End Class
 
     ''' <summary>The feed the service returns: its entries in feed order.</summary>
@@ -101,6 +112,8 @@ Namespace Google.GData.YouTube
                     Video.VideoId = EntryId.Substring(EntryId.LastIndexOfAny(New Char() {"/"c, ":"c}) + 1)
                 End If
                 Video.Private = Entry.Descendants(XName.Get("private", YouTubeNs)).Any
+                Dim Length As XElement = Entry.Descendants(XName.Get("duration", YouTubeNs)).FirstOrDefault
+                If Length IsNot Nothing Then Video.Media.Duration = New Duration With {.Seconds = CStr(Length.Attribute("seconds"))}
                 Feed.Entries.Add(Video)
             Next
             Return Feed

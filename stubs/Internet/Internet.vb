@@ -285,7 +285,7 @@ Module Internet
             Videos.Select(Function(v) New XElement(Atom + "entry",
                 New XElement(Atom + "id", "http://gdata.youtube.com/feeds/api/videos/" & v.@id),
                 New XElement(Atom + "title", CStr(v.@title)),
-                New XElement(Media + "group", New XElement(Yt + "videoid", CStr(v.@id)), If(v.@private = "true", New XElement(Yt + "private"), Nothing)))))
+                New XElement(Media + "group", New XElement(Yt + "videoid", CStr(v.@id)), New XElement(Yt + "duration", New XAttribute("seconds", CStr(v.@seconds))), If(v.@private = "true", New XElement(Yt + "private"), Nothing)))))
         Send(Reply, 200, "application/atom+xml", Feed.ToString)
     End Sub
 
