@@ -1,0 +1,177 @@
+Imports System.Data
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Mono.Data.Sqlite
+Imports AV_Mix_Master_3
+
+' Decks playing to their end in gapless mode, a video's countdown, the BPM kept in the library, the fader graph with
+' no fade times, and the length of YouTube videos found.
+Public Class DeckPlayTests
+    Implements IClassFixture(Of InternetStandIn)
+
+    Private ReadOnly Settings As AV_Mix_Master_3.My.MySettings = AV_Mix_Master_3.My.MySettings.Default
+
+    Public Sub New(ByVal StandIn As InternetStandIn)
+        Settings.RenderWaveForm = False
+    End Sub
+
+    <Fact>
+    Public Sub GaplessTurnedOnWithATrackLoadedPlaysItToItsEnd()
+        GeneralFunctions.strConn = Library("")
+        Dim OutTime As Double = Settings.FaderOutTime
+        Settings.FaderOutTime = 2
+        Dim Track As String = SilentMp3("three seconds.mp3", 115)
+        Using Main As New frmMain
+            Dim Handle As IntPtr = Main.Handle
+            Assert.True(Main.WMP1.NewMedia(New GeneralFunctions.Tags(Track)))
+            GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.btnMixerGapless, {EventArgs.Empty})
+            Try
+                Assert.True(GeneralFunctions.bGapless)
+                Dim Ended As Boolean = False
+                AddHandler Main.WMP1.MediaEnded, Sub() Ended = True
+                Main.WMP1.PlayNow()
+                Dim Clock As Stopwatch = Stopwatch.StartNew()
+                Do Until Ended OrElse Clock.ElapsedMilliseconds > 6000
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+                Assert.True(Ended)
+                Assert.InRange(Clock.ElapsedMilliseconds, 2500, 4500)
+            Finally
+                GeneralFunctions.bGapless = False
+                Settings.FaderOutTime = OutTime
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VideoCountsDownInSeconds()
+        GeneralFunctions.strConn = Library("")
+        Dim Tag As New GeneralFunctions.Tags(SilentMp3("video.mp3", 115)) With {.IsVideo = True}
+        Using Host As New Form
+            Dim Deck As New PlayerControl With {.ID = 3}
+            Host.Controls.Add(Deck)
+            Host.Show()
+            Assert.True(Deck.NewMedia(Tag))
+            Deck.PlayNow()
+            Dim Clock As Stopwatch = Stopwatch.StartNew()
+            Do Until Clock.ElapsedMilliseconds > 500
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Matches("^- 00:0[23]$", Deck.lblCountDown.Text)
+            Deck.ReleaseMedia()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PlayedTrackKeepsItsStoredBpmAndATappedBpmIsStored()
+        Dim Stored As String = SilentMp3("stored bpm.mp3", 60)
+        Dim Tapped As String = SilentMp3("tapped bpm.mp3", 60)
+        GeneralFunctions.strConn = Library("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType, BPM) VALUES " &
+            "('" & Stored & "', 'A', 'Stored', 'A', 'A', 'Pop', '00:01', 0, 0, 0, '2020', 'audio', 128), ('" & Tapped & "', 'B', 'Tapped', 'B', 'B', 'Pop', '00:01', 0, 0, 0, '2020', 'audio', 0)")
+        Using Host As New Form
+            Dim Deck As New PlayerControl With {.ID = 3}
+            Host.Controls.Add(Deck)
+            Host.Show()
+            Dim Ended As Boolean = False
+            AddHandler Deck.MediaEnded, Sub() Ended = True
+            For Each Track As String In {Stored, Tapped}
+                Ended = False
+                Dim Taps As Integer = 0
+                Assert.True(Deck.NewMedia(New GeneralFunctions.Tags(Track)))
+                Deck.PlayNow()
+                Dim Clock As Stopwatch = Stopwatch.StartNew()
+                Do Until Ended OrElse Clock.ElapsedMilliseconds > 5000
+                    ' Three taps half a second apart on the BPM label: 120 BPM.
+                    If Track = Tapped AndAlso Taps < 3 AndAlso Clock.ElapsedMilliseconds >= Taps * 500 Then
+                        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Deck.lblBPM, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+                        Taps += 1
+                    End If
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(10)
+                Loop
+                Assert.True(Ended)
+            Next
+            Deck.ReleaseMedia()
+        End Using
+        Dim Clock2 As Stopwatch = Stopwatch.StartNew()
+        Do Until Bpm(Tapped) > 0 OrElse Clock2.ElapsedMilliseconds > 5000
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal(128, Bpm(Stored))
+        Assert.InRange(Bpm(Tapped), 110, 130)
+    End Sub
+
+    <Fact>
+    Public Sub FaderGraphWithAllFadeTimesZeroIsDrawn()
+        GeneralFunctions.strConn = Library("")
+        Dim Times As Double() = {Settings.FaderInTime, Settings.FaderOutTime, Settings.FaderTotalTime}
+        Using Main As New frmMain
+            Settings.FaderInTime = 0
+            Settings.FaderOutTime = 0
+            Settings.FaderTotalTime = 0
+            Dim Failed As Exception = Nothing
+            Dim Painter As New Threading.Thread(Sub()
+                                                    Try
+                                                        Main.FaderPaint()
+                                                    Catch ex As Exception
+                                                        Failed = ex
+                                                    End Try
+                                                End Sub)
+            Painter.Start()
+            Dim Done As Boolean = Painter.Join(10000)
+            If Not Done Then Painter.Abort()
+            Settings.FaderInTime = Times(0)
+            Settings.FaderOutTime = Times(1)
+            Settings.FaderTotalTime = Times(2)
+            Assert.True(Done)
+            Assert.Null(Failed)
+            Assert.NotNull(Main.picFader.BackgroundImage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub YouTubeVideosFoundTakeTheirLengthFromTheFeed()
+        Dim Found As DataSet = Nothing
+        Call New YouTubeSearch(GeneralFunctions.BuildDataTable(), "nova lane summer radio", Sub(n, sError, ds, r, sThread) Found = ds, False, True).RetrieveYouTubeVideos()
+        Assert.Equal({"Nova Lane Summer Radio (Official Video) 03:25", "Nova Lane Summer Radio (live) 03:51", "Summer Radio Nova Lane cover 03:18"},
+                     Found.Tables("Tracks").Rows.Cast(Of DataRow).Select(Function(r) r("Artist") & " " & r("Title") & " " & r("Duration")).ToArray)
+    End Sub
+
+    Private Function Bpm(ByVal sURL As String) As Integer
+        Using Con As New SqliteConnection("Data Source=" & Path.Combine(Path.GetTempPath(), "avmm3deckplay.mdb"))
+            Con.Open()
+            Dim Command As New SqliteCommand("SELECT BPM FROM Tracks WHERE URL = @URL", Con)
+            Command.Parameters.AddWithValue("@URL", sURL)
+            Return CInt(Command.ExecuteScalar())
+        End Using
+    End Function
+
+    ' A copy of the library template the build puts beside the program, holding the given rows.
+    Private Function Library(ByVal Rows As String) As String
+        Dim File As String = Path.Combine(Path.GetTempPath(), "avmm3deckplay.mdb")
+        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
+        If Rows <> "" Then
+            Using Con As New SqliteConnection("Data Source=" & File)
+                Con.Open()
+                Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
+            End Using
+        End If
+        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
+    End Function
+
+    ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
+    Private Function SilentMp3(ByVal sName As String, ByVal iFrames As Integer) As String
+        Dim sFile As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3deckplay")).FullName, sName)
+        Dim Frame(416) As Byte
+        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
+        Using Stream As FileStream = File.Create(sFile)
+            For i As Integer = 1 To iFrames
+                Stream.Write(Frame, 0, Frame.Length)
+            Next
+        End Using
+        Return sFile
+    End Function
+
+End Class
