@@ -296,9 +296,9 @@ Partial Public Class frmOptions
 		If numFaderStart.Value > h Then
 			h = numFaderStart.Value
 		End If
-		' When all three values are zero, 10000 is used so the grid step stays finite.
+		' When all three values are zero, 10 is used so the grid step stays finite (the values are seconds).
 		If h = 0 Then
-			h = 10000
+			h = 10
 		End If
 
 		Dim i As Integer
@@ -322,10 +322,10 @@ Partial Public Class frmOptions
 		Dim xa As Integer = picFader.Width
 
 		Dim X12 As Integer = borderpixels
-		' This is where the fade-in reaches full level: the picture width times InSpan/Start,
+		' This is where the fade-in reaches full level: the picture width times InSpan/h,
 		' inset by the border. For example, width 200, InSpan 2000 and Start 10000 give 10 + 40 -
 		' 2 = 48.
-		Dim y12 As Integer = borderpixels + CInt(((xa * (numFaderInSpan.Value / numFaderStart.Value)))) - 2
+		Dim y12 As Integer = borderpixels + CInt(((xa * (numFaderInSpan.Value / h)))) - 2
 		Dim x22 As Integer = (fadestartbit.Height) - borderpixels
 		Dim y22 As Integer = borderpixels
 		p = New Pen(Color.LightBlue, 2)
@@ -334,9 +334,9 @@ Partial Public Class frmOptions
 		g.DrawLine(p, X12, x22, y12, y22)
 		g.DrawLine(p, y12, y22, fadestartbit.Width - borderpixels, y22)
 
-		' This is where the fade-out begins: width minus width times Span/Start, minus the border.
+		' This is where the fade-out begins: width minus width times Span/h, minus the border.
 		' For example, width 200, Span 5000 and Start 10000 give 200 - 100 - 10 = 90.
-		Dim x1b As Integer = xa - CInt(xa * (numFaderSpan.Value / numFaderStart.Value)) - borderpixels
+		Dim x1b As Integer = xa - CInt(xa * (numFaderSpan.Value / h)) - borderpixels
 		Dim y1b As Integer = CInt(xa - borderpixels)
 		Dim x2b As Integer = borderpixels
 		Dim y2b As Integer = CInt((fadestartbit.Height) - borderpixels)
