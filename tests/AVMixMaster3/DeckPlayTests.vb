@@ -104,16 +104,19 @@ Public Class DeckPlayTests
     End Sub
 
     <Fact>
-    Public Sub FaderGraphWithAllFadeTimesZeroIsDrawn()
+    Public Sub FaderGraphsWithAllFadeTimesZeroAreDrawn()
         GeneralFunctions.strConn = Library("")
         Dim Times As Double() = {Settings.FaderInTime, Settings.FaderOutTime, Settings.FaderTotalTime}
-        Using Main As New frmMain
+        Using Main As New frmMain, Options As New frmOptions
             Settings.FaderInTime = 0
             Settings.FaderOutTime = 0
             Settings.FaderTotalTime = 0
+            ' The Options dialog redraws its graph as a time is lowered to 0; the main window's follows the settings.
             Dim Failed As Exception = Nothing
             Dim Painter As New Threading.Thread(Sub()
                                                     Try
+                                                        Options.numFaderStart.Value = 1
+                                                        Options.numFaderStart.Value = 0
                                                         Main.FaderPaint()
                                                     Catch ex As Exception
                                                         Failed = ex
@@ -127,6 +130,7 @@ Public Class DeckPlayTests
             Settings.FaderTotalTime = Times(2)
             Assert.True(Done)
             Assert.Null(Failed)
+            Assert.NotNull(Options.picFader.Image)
             Assert.NotNull(Main.picFader.BackgroundImage)
         End Using
     End Sub
