@@ -258,12 +258,8 @@ Partial Public Class PlayerControl
 
         End If
 
-        RemoveSyncs()
-
-        ' iFadeOutPos is not changed in this method, so this sync keeps its earlier fade-out
-        ' position.
-        _FadeOutSyncHandle = Bass.BASS_ChannelSetSync(strm, BASSSync.BASS_SYNC_POS, iFadeOutPos, _FadeOutProc, IntPtr.Zero)
-        _FadeStartSyncHandle = Bass.BASS_ChannelSetSync(strm, BASSSync.BASS_SYNC_POS, iFadePos, _FadeStartProc, IntPtr.Zero)
+        ' The fade points and their syncs follow the new end and the gapless state.
+        RecalcFaders()
 
         DoTimerJobs()
 
@@ -768,10 +764,8 @@ Partial Public Class PlayerControl
 
             If WMPActive Then
 
-                ' The video length and position are used as they are, without converting bytes to
-                ' seconds.
-                totaltime = len
-                posTime = pos
+                totaltime = Bass.BASS_ChannelBytes2Seconds(strm, len)
+                posTime = Bass.BASS_ChannelBytes2Seconds(strm, pos)
                 remain = totaltime - posTime
 
             Else
@@ -867,6 +861,7 @@ Partial Public Class PlayerControl
 
             If bpmTapBeat Then
 
+                ibpm = _OldBPM.TappedBPM
                 lblBPM.Text = "BPM: " & _OldBPM.TappedBPM.ToString("###")
                 panelSearchInfo_bpm.Text = lblBPM.Text
                 panelSearchInfo_bpm.Tag = _OldBPM.TappedBPM
@@ -943,6 +938,7 @@ Partial Public Class PlayerControl
 
         Else
 
+            ibpm = _bpm
             lblBPM.Text = "BPM: " & _bpm.ToString("###")
             panelSearchInfo_bpm.Text = lblBPM.Text
             panelSearchInfo_bpm.Tag = _bpm.ToString("###")
