@@ -172,7 +172,8 @@ Partial Public Class PlayerControl
     Private _FadeStartProc As SYNCPROC = New SYNCPROC(AddressOf FadeStartSync)
     Private _FadeStartSyncHandle As Integer
 
-    Private Bass_FloatMode As Integer
+    ' Set at once from the setting, since a deck may load media before its Load event (the queue dialog's preview).
+    Private Bass_FloatMode As Integer = IIf(My.Settings.Player16Bit, BASSFlag.BASS_DEFAULT, BASSFlag.BASS_SAMPLE_FLOAT)
 
     Dim bNormalized As Boolean = False
     Dim dStartPlayTime As DateTime

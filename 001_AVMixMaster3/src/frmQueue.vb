@@ -21,12 +21,10 @@ Public Class frmQueue
         WMP.ShowFX()
     End Sub
     Private Sub frmQueue_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is cancelled and the form only hides, so this instance is reused for the next
-        ' preview; each button's Close call therefore stops and releases the media.
-        e.Cancel = True
+        ' A dialog shown with ShowDialog is only hidden by closing, so this instance is reused for
+        ' the next preview; each button's Close call therefore stops and releases the media.
         WMP.StopNow()
         WMP.ReleaseMedia()
-        Me.Hide()
     End Sub
     Private Sub tsFadeInNow_Click(sender As System.Object, e As System.EventArgs) Handles tsFadeInNow.Click
         frmMain.PlayNext(lvItem)
@@ -45,11 +43,8 @@ Public Class frmQueue
     End Sub
 
     Private Sub tsQueueLast_Click(sender As System.Object, e As System.EventArgs) Handles tsQueueLast.Click
-        ' This queues the playlist's current selection rather than the previewed item, and the
-        ' selection is removed even when none is returned.
-        Dim lvItems() As ListViewItem = frmMain.GetSelectedPlayListItems()
-        If lvItems IsNot Nothing Then frmMain.Queue(lvItems)
-        frmMain.RemoveSelectedPlayListItems()
+        Dim lvItems() As ListViewItem = {lvItem}
+        frmMain.Queue(lvItems)
         Me.Close()
     End Sub
 End Class
