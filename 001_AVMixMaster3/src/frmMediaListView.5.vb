@@ -125,6 +125,8 @@ Partial Public Class frmMediaListView
         bMouseDown = False
         Dim lvi() As ListViewItem = GetSelectedSearchItems()
         If lvi IsNot Nothing Then frmMain.QueueForm(lvi)
+        ' Mono gives the list no focus back from the dialog, and its selection is read only while it has it.
+        lvSearch.Focus()
     End Sub
 
     Private Sub ShowHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
@@ -553,9 +555,10 @@ Partial Public Class frmMediaListView
                     Case 2
                         sKey = lvi.Text & lvi.SubItems(1).Text
                 End Select
+                ' Only a selected row is deselected: Mono's virtual list throws on deselecting any other.
                 If sKey.ToLower = sLastKey.ToLower Then
                     lvi.Selected = True
-                Else
+                ElseIf lvi.Selected Then
                     lvi.Selected = False
                 End If
                 sLastKey = sKey
