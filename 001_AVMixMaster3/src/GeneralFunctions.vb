@@ -1336,14 +1336,13 @@ Public Module GeneralFunctions
 
     ''' <summary>
     ''' Returns the text between the first open delimiter after sParamName and the next close
-    ''' delimiter. GetParam("id=[42]", "id", "[", "]") gives "42". An empty value like "[]" is not
-    ''' matched, because the close search starts one past the value start; a missing close delimiter
-    ''' throws.
+    ''' delimiter. GetParam("id=[42]", "id", "[", "]") gives "42", and "id=[]" gives ""; a missing
+    ''' close delimiter throws.
     ''' </summary>
     Public Function GetParam(ByVal sComplete As String, ByVal sParamName As String, ByVal sDelimiterOpen As String, ByVal sDelimiterClose As String) As String
         Dim iPos As Integer = sComplete.IndexOf(sParamName)
         iPos = sComplete.IndexOf(sDelimiterOpen, iPos + 1) + 1
-        Dim iLength As Integer = sComplete.IndexOf(sDelimiterClose, iPos + 1) - iPos
+        Dim iLength As Integer = sComplete.IndexOf(sDelimiterClose, iPos) - iPos
         Dim sParam As String = sComplete.Substring(iPos, iLength)
         Return sParam
     End Function
