@@ -909,10 +909,11 @@ Partial Public Class frmMain
             DoAutoFill("", "")
         End If
 
-        ' give other events time to kick in
-        While Me.lvPlayList.Items.Count <= 1
+        ' give other events time to kick in (AutoFill fills the list; without it nothing more comes)
+        While Me.lvPlayList.Items.Count <= 1 And GeneralFunctions.bAutoFillActive
             Application.DoEvents()
         End While
+        If lvPlayList.Items.Count = 0 Then Exit Sub
 
         ' start playing player1
         PlayNow(lvPlayList.Items(0))
@@ -929,7 +930,7 @@ Partial Public Class frmMain
         End If
 
         ' load next player
-        PlayNext(lvPlayList.Items(0))
+        If lvPlayList.Items.Count > 0 Then PlayNext(lvPlayList.Items(0))
 
     End Sub
 
