@@ -91,7 +91,7 @@ Partial Public Class PlayerControl
     Public Event YouTubePosChange As YouTubePosChangeEventHandler
     Public Event FillNextPlayer As FillNextPlayerEventHandler
 
-    Dim bMediaEnded As Boolean = False
+    Friend bMediaEnded As Boolean = False
     Dim bSoundRedirect As Boolean = False
     Dim strm As Integer = 0
     Dim istream As Integer = 0

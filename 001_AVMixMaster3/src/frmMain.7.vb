@@ -207,6 +207,8 @@ Partial Public Class frmMain
         ' last activated Tags object does nothing, which keeps the frequent calls during random
         ' fill cheap.
         If tagLastActivated Is Player.MediaTags Then Exit Sub ' player already active, get out of here!
+        ' A player whose track has ended (waiting for a new one) has nothing to play.
+        If Player.bMediaEnded Then Exit Sub
 
         tagLastActivated = Player.MediaTags
 
@@ -647,8 +649,8 @@ Partial Public Class frmMain
 
         With nextPlayer
 
-            ' If MediaTags is nothing, load a new media item into that player
-            If (.MediaTags Is Nothing) Then
+            ' If MediaTags is nothing, or its track has ended, load a new media item into that player
+            If (.MediaTags Is Nothing) Or .bMediaEnded Then
                 Me.NewMusicItem(.ID)
             End If
 
@@ -885,12 +887,15 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' When player 1 asks for a fade, the fade targets player 2, and the other way round.
+    ''' The next player is filled first: a track shorter than ten fade times fades before FillNextPlayer (90 %).
     ''' </summary>
     Public Sub WMP1FadeRequired() Handles WMP1.RequiresFade
+        wmp_FillNextPlayerNOW()
         StartFade(2)
     End Sub
 
     Public Sub WMP2FadeRequired() Handles WMP2.RequiresFade
+        wmp_FillNextPlayerNOW()
         StartFade(1)
     End Sub
 
