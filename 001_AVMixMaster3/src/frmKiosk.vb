@@ -1134,18 +1134,19 @@ GetOut:
 
     ''' <summary>
     ''' stopTimer and the other script names used below must exist in the LyricsHTML template.
+    ''' A browser without a document (Mono's WebBrowser has none) is left alone, as in MuteYouTube.
     ''' </summary>
     Private Sub StopLyrics()
-        ExtWeb.Document.InvokeScript("stopTimer")
+        If ExtWeb.Document IsNot Nothing Then ExtWeb.Document.InvokeScript("stopTimer")
     End Sub
     Private Sub StartLyrics()
-        ExtWeb.Document.InvokeScript("startTimer")
+        If ExtWeb.Document IsNot Nothing Then ExtWeb.Document.InvokeScript("startTimer")
     End Sub
     Private Sub IncreaseLyricsSpeed()
-        ExtWeb.Document.InvokeScript("increaseInterval")
+        If ExtWeb.Document IsNot Nothing Then ExtWeb.Document.InvokeScript("increaseInterval")
     End Sub
     Private Sub DecreaseLyricsSpeed()
-        ExtWeb.Document.InvokeScript("decreaseInterval")
+        If ExtWeb.Document IsNot Nothing Then ExtWeb.Document.InvokeScript("decreaseInterval")
     End Sub
 
     Private Sub btnLyrics_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLyrics.Click
