@@ -1,0 +1,146 @@
+Imports System.Collections.Generic
+Imports System.Linq
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Mono.Data.Sqlite
+Imports AV_Mix_Master_3
+
+' The queue dialog, a short playlist started with /play, request text, and duplicates in the search list.
+Public Class QueueTests
+
+    ' A copy of the library template the build puts beside the program, holding the given rows.
+    Private Shared Function Library(ByVal Name As String, ByVal Rows As String) As String
+        Dim File As String = Path.Combine(Path.GetTempPath(), Name)
+        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
+        Using Con As New SqliteConnection("Data Source=" & File)
+            Con.Open()
+            Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
+        End Using
+        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
+    End Function
+
+    Private Shared Function Row(ByVal sURL As String, ByVal sArtist As String, ByVal sTitle As String, ByVal sAlbum As String) As String
+        Return "('" & sURL & "', '" & sArtist & "', '" & sTitle & "', '" & sAlbum & "', '" & sArtist & "', 'Pop', '00:02', 0, 0, 0, '1990', 'audio')"
+    End Function
+
+    Private Const Insert As String = "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES "
+
+    Private Shared Sub WaitFor(ByVal Done As Func(Of Boolean))
+        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        Do Until Done() OrElse Clock.ElapsedMilliseconds > 5000
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
+    Private Shared Function SilentMp3(ByVal sName As String, ByVal iFrames As Integer) As String
+        Dim sFile As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3queue")).FullName, sName)
+        Dim Frame(416) As Byte
+        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
+        Using Stream As FileStream = File.Create(sFile)
+            For i As Integer = 1 To iFrames
+                Stream.Write(Frame, 0, Frame.Length)
+            Next
+        End Using
+        Return sFile
+    End Function
+
+    Private Shared Function Main() As frmMain
+        Dim Form As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+        Dim Handle As IntPtr = Form.Handle
+        Form.lvPlayList.Items.Clear()
+        Return Form
+    End Function
+
+    <Fact>
+    Public Sub QueueButtonOfTheDialogQueuesItsTrackAndLeavesThePlaylistSelection()
+        Dim Track As String = SilentMp3("queued.mp3", 80)
+        Dim Other As String = SilentMp3("other.mp3", 80)
+        GeneralFunctions.strConn = Library("avmm3queue.mdb", Insert & Row(Track, "ABBA", "Waterloo", "A") & ", " & Row(Other, "U2", "One", "B"))
+        Dim Form As frmMain = Main()
+        Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Other)).Selected = True
+        GeneralFunctions.fQueueForm.MusicItem = GeneralFunctions.MakeLvItem(Track)
+        GeneralFunctions.fQueueForm.tsQueueLast.PerformClick()
+        Assert.Equal({Other, Track}, Form.lvPlayList.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub PlayWithOneTrackAndNoAutoFillPlaysIt()
+        Dim Track As String = SilentMp3("only.mp3", 200)
+        GeneralFunctions.strConn = Library("avmm3play.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
+        AV_Mix_Master_3.My.MySettings.Default.FirstRun = False
+        GeneralFunctions.bAutoFillActive = False
+        Dim Form As frmMain = Main()
+        Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
+        ' /play shows the main window: its unregistered splash is continued as a user would.
+        Dim Splash As New Timer With {.Interval = 200}
+        AddHandler Splash.Tick, Sub()
+                                    For Each Open As Form In Application.OpenForms
+                                        If TypeOf Open Is frmSplash AndAlso CType(Open, frmSplash).btnTry.Enabled Then CType(Open, frmSplash).btnTry.PerformClick()
+                                    Next
+                                End Sub
+        Splash.Start()
+        ' Were /play still waiting for a second track, this gives it one after 20 s.
+        Dim Waited As Boolean = False
+        Dim Watchdog As New Timer With {.Interval = 20000}
+        AddHandler Watchdog.Tick, Sub()
+                                      Watchdog.Stop()
+                                      Waited = True
+                                      Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
+                                  End Sub
+        Watchdog.Start()
+        Form.RC_Play()
+        Watchdog.Stop()
+        Splash.Stop()
+        Assert.False(Waited)
+        Assert.Equal(Track, Form.WMP1.URL)
+        Assert.Equal("Playing", Form.WMP1.lblStatus.Text)
+        Form.WMP1.StopNow()
+    End Sub
+
+    <Fact>
+    Public Sub RequestWithoutUserOrTextKeepsThemEmpty()
+        Dim Track As String = SilentMp3("vogue.mp3", 80)
+        GeneralFunctions.strConn = Library("avmm3request.mdb", Insert & Row(Track, "Madonna", "Vogue", "Hits"))
+        Dim Form As frmMain = Main()
+        Form.ExternalSearchParse("madonna vogue")
+        WaitFor(Function() Form.lvPlayList.Items.Count > 0)
+        Dim sLine As String = Form.lvPlayList.Items(0).SubItems(7).Text
+        Assert.Equal("", GeneralFunctions.GetParam(sLine, "user", "[", "]"))
+        Assert.Equal("", GeneralFunctions.GetParam(sLine, "text", "[", "]"))
+        Assert.Equal("madonna vogue", GeneralFunctions.GetParam(sLine, "search", "[", "]").Trim)
+    End Sub
+
+    <Fact>
+    Public Sub YouTubeAfterLyricsInTheKioskHidesTheLyricsWithoutABrowserDocument()
+        Dim Kiosk As frmKiosk = GeneralFunctions.fKiosk
+        Kiosk.Show()
+        GetType(frmKiosk).GetMethod("LyricsFound", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Kiosk, {"la la la"})
+        Kiosk.btnLyrics.PerformClick()
+        Assert.True(Kiosk.btnLyricsStop.Visible)
+        GetType(frmKiosk).GetField("sYouTubeVideosList", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Kiosk, New List(Of String)({"video1"}))
+        Kiosk.btnYoutube.Visible = True
+        Kiosk.btnYoutube.PerformClick()
+        Assert.False(Kiosk.btnLyricsStop.Visible)
+        Kiosk.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub DuplicatesByArtistAndTitleSelectsTheSecondRowOfEachGroup()
+        GeneralFunctions.strConn = Library("avmm3duplicates.mdb", Insert & Row("/m/1.mp3", "Queen", "One Vision", "A") & ", " & Row("/m/2.mp3", "ABBA", "Waterloo", "B") & ", " &
+            Row("/m/3.mp3", "Queen", "One Vision", "C") & ", " & Row("/m/4.mp3", "Madonna", "Vogue", "D") & ", " & Row("/m/5.mp3", "Madonna", "Vogue", "E"))
+        Using Host As New Form With {.Size = New Drawing.Size(800, 400)}
+            Dim Panel As New frmMediaListView With {.Dock = DockStyle.Fill}
+            Host.Controls.Add(Panel)
+            Host.Show()
+            Panel.SearchSQL("SELECT * FROM Tracks")
+            WaitFor(Function() Panel.lvSearch.VirtualListSize = 5)
+            Panel.lvSearch.Items(0).Selected = True
+            Panel.DuplicatesArtistTitleToolStripMenuItem.PerformClick()
+            Assert.Equal({2, 4}, Panel.lvSearch.SelectedIndices.Cast(Of Integer).ToArray)
+        End Using
+    End Sub
+
+End Class
