@@ -91,7 +91,7 @@ Partial Public Class PlayerControl
     Public Event YouTubePosChange As YouTubePosChangeEventHandler
     Public Event FillNextPlayer As FillNextPlayerEventHandler
 
-    Dim bMediaEnded As Boolean = False
+    Friend bMediaEnded As Boolean = False
     Dim bSoundRedirect As Boolean = False
     Dim strm As Integer = 0
     Dim istream As Integer = 0
@@ -172,7 +172,8 @@ Partial Public Class PlayerControl
     Private _FadeStartProc As SYNCPROC = New SYNCPROC(AddressOf FadeStartSync)
     Private _FadeStartSyncHandle As Integer
 
-    Private Bass_FloatMode As Integer
+    ' Set at once from the setting, since a deck may load media before its Load event (the queue dialog's preview).
+    Private Bass_FloatMode As Integer = IIf(My.Settings.Player16Bit, BASSFlag.BASS_DEFAULT, BASSFlag.BASS_SAMPLE_FLOAT)
 
     Dim bNormalized As Boolean = False
     Dim dStartPlayTime As DateTime
