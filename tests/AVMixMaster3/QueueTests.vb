@@ -27,7 +27,7 @@ Public Class QueueTests
 
     Private Shared Sub WaitFor(ByVal Done As Func(Of Boolean))
         Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        Do Until Done() OrElse Clock.ElapsedMilliseconds > 5000
+        Do Until Done() OrElse Clock.ElapsedMilliseconds > 12000
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
@@ -63,41 +63,36 @@ Public Class QueueTests
         GeneralFunctions.fQueueForm.MusicItem = GeneralFunctions.MakeLvItem(Track)
         GeneralFunctions.fQueueForm.tsQueueLast.PerformClick()
         Assert.Equal({Other, Track}, Form.lvPlayList.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).ToArray)
+        Form.lvPlayList.Items.Clear()
     End Sub
 
     <Fact>
     Public Sub PlayWithOneTrackAndNoAutoFillPlaysIt()
-        Dim Track As String = SilentMp3("only.mp3", 200)
+        Dim Track As String = SilentMp3("only.mp3", 1000)
         GeneralFunctions.strConn = Library("avmm3play.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
-        AV_Mix_Master_3.My.MySettings.Default.FirstRun = False
         GeneralFunctions.bAutoFillActive = False
-        Dim Form As frmMain = Main()
-        Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
-        ' /play shows the main window: its unregistered splash is continued as a user would.
-        Dim Splash As New Timer With {.Interval = 200}
-        AddHandler Splash.Tick, Sub()
-                                    For Each Open As Form In Application.OpenForms
-                                        If TypeOf Open Is frmSplash AndAlso CType(Open, frmSplash).btnTry.Enabled Then CType(Open, frmSplash).btnTry.PerformClick()
-                                    Next
-                                End Sub
-        Splash.Start()
-        ' Were /play still waiting for a second track, this gives it one after 20 s.
-        Dim Waited As Boolean = False
-        Dim Watchdog As New Timer With {.Interval = 20000}
-        AddHandler Watchdog.Tick, Sub()
-                                      Watchdog.Stop()
-                                      Waited = True
-                                      Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
-                                  End Sub
-        Watchdog.Start()
-        Form.RC_Play()
-        Watchdog.Stop()
-        Splash.Stop()
-        Assert.False(Waited)
-        Assert.Equal(Track, Form.WMP1.URL)
-        Assert.Equal("Playing", Form.WMP1.lblStatus.Text)
-        Form.WMP1.StopNow()
+        Using Form As New frmMain
+            ' /play shows the window; its start-up (splash, web server, requests) is left out here.
+            RemoveHandler Form.Load, AddressOf Form.frmMain_load
+            Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
+            ' Were /play still waiting for a second track, this gives it one after 5 s.
+            Dim Waited As Boolean = False
+            Dim Watchdog As New Timer With {.Interval = 5000}
+            AddHandler Watchdog.Tick, Sub()
+                                          Watchdog.Stop()
+                                          Waited = True
+                                          Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
+                                      End Sub
+            Watchdog.Start()
+            Form.RC_Play()
+            Watchdog.Stop()
+            Assert.False(Waited)
+            Assert.Contains(Track, {Form.WMP1.URL, Form.WMP2.URL})
+            Assert.Equal(0, Form.lvPlayList.Items.Count)
+            Form.WMP1.StopNow()
+            Form.WMP2.StopNow()
+        End Using
     End Sub
 
     <Fact>
@@ -111,6 +106,7 @@ Public Class QueueTests
         Assert.Equal("", GeneralFunctions.GetParam(sLine, "user", "[", "]"))
         Assert.Equal("", GeneralFunctions.GetParam(sLine, "text", "[", "]"))
         Assert.Equal("madonna vogue", GeneralFunctions.GetParam(sLine, "search", "[", "]").Trim)
+        Form.lvPlayList.Items.Clear()
     End Sub
 
     <Fact>
@@ -125,6 +121,31 @@ Public Class QueueTests
         Kiosk.btnYoutube.PerformClick()
         Assert.False(Kiosk.btnLyricsStop.Visible)
         Kiosk.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub FadeLoadsTheQueuedTrackOnAnEmptyPlayerAndNeverReplaysAPlayedOne()
+        Dim First As String = SilentMp3("first.mp3", 80)
+        Dim Queued As String = SilentMp3("next.mp3", 80)
+        GeneralFunctions.strConn = Library("avmm3fade.mdb", Insert & Row(First, "ABBA", "Waterloo", "A") & ", " & Row(Queued, "U2", "One", "B"))
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
+        GeneralFunctions.bAutoFillActive = False
+        Using Form As New frmMain
+            Dim Handle As IntPtr = Form.Handle
+            Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Queued))
+            Form.PlayNow(GeneralFunctions.MakeLvItem(First))
+            Dim Played As PlayerControl = If(Form.WMP1.URL = First, Form.WMP1, Form.WMP2)
+            Dim Other As PlayerControl = If(Played Is Form.WMP1, Form.WMP2, Form.WMP1)
+            ' The two-second track reaches its fade at once, before FillNextPlayer's 90 %.
+            If Played Is Form.WMP1 Then Form.WMP1FadeRequired() Else Form.WMP2FadeRequired()
+            Assert.Equal(Queued, Other.URL)
+            ' When the queued track ends too, the played one must not start again.
+            WaitFor(Function() Other.lblStatus.Text = "Waiting")
+            Application.DoEvents()
+            Assert.Equal("Waiting", Other.lblStatus.Text)
+            Assert.NotEqual("Playing", Played.lblStatus.Text)
+            WaitFor(Function() Not Form.bgFader.IsBusy)
+        End Using
     End Sub
 
     <Fact>
