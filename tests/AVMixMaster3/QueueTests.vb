@@ -72,27 +72,28 @@ Public Class QueueTests
         GeneralFunctions.strConn = Library("avmm3play.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
         GeneralFunctions.bAutoFillActive = False
-        Using Form As New frmMain
-            ' /play shows the window; its start-up (splash, web server, requests) is left out here.
-            RemoveHandler Form.Load, AddressOf Form.frmMain_load
-            Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
-            ' Were /play still waiting for a second track, this gives it one after 5 s.
-            Dim Waited As Boolean = False
-            Dim Watchdog As New Timer With {.Interval = 5000}
-            AddHandler Watchdog.Tick, Sub()
-                                          Watchdog.Stop()
-                                          Waited = True
-                                          Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
-                                      End Sub
-            Watchdog.Start()
-            Form.RC_Play()
-            Watchdog.Stop()
-            Assert.False(Waited)
-            Assert.Contains(Track, {Form.WMP1.URL, Form.WMP2.URL})
-            Assert.Equal(0, Form.lvPlayList.Items.Count)
-            Form.WMP1.StopNow()
-            Form.WMP2.StopNow()
-        End Using
+        ' Kept, not disposed: its players' syncs and workers may still call on it later.
+        Dim Form As New frmMain
+        ' /play shows the window; its start-up (splash, web server, requests) is left out here.
+        RemoveHandler Form.Load, AddressOf Form.frmMain_load
+        Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
+        ' Were /play still waiting for a second track, this gives it one after 5 s.
+        Dim Waited As Boolean = False
+        Dim Watchdog As New Timer With {.Interval = 5000}
+        AddHandler Watchdog.Tick, Sub()
+                                      Watchdog.Stop()
+                                      Waited = True
+                                      Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
+                                  End Sub
+        Watchdog.Start()
+        Form.RC_Play()
+        Watchdog.Stop()
+        Assert.False(Waited)
+        Assert.Contains(Track, {Form.WMP1.URL, Form.WMP2.URL})
+        Assert.Equal(0, Form.lvPlayList.Items.Count)
+        Form.WMP1.StopNow()
+        Form.WMP2.StopNow()
+        Form.Hide()
     End Sub
 
     <Fact>
@@ -130,22 +131,22 @@ Public Class QueueTests
         GeneralFunctions.strConn = Library("avmm3fade.mdb", Insert & Row(First, "ABBA", "Waterloo", "A") & ", " & Row(Queued, "U2", "One", "B"))
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
         GeneralFunctions.bAutoFillActive = False
-        Using Form As New frmMain
-            Dim Handle As IntPtr = Form.Handle
-            Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Queued))
-            Form.PlayNow(GeneralFunctions.MakeLvItem(First))
-            Dim Played As PlayerControl = If(Form.WMP1.URL = First, Form.WMP1, Form.WMP2)
-            Dim Other As PlayerControl = If(Played Is Form.WMP1, Form.WMP2, Form.WMP1)
-            ' The two-second track reaches its fade at once, before FillNextPlayer's 90 %.
-            If Played Is Form.WMP1 Then Form.WMP1FadeRequired() Else Form.WMP2FadeRequired()
-            Assert.Equal(Queued, Other.URL)
-            ' When the queued track ends too, the played one must not start again.
-            WaitFor(Function() Other.lblStatus.Text = "Waiting")
-            Application.DoEvents()
-            Assert.Equal("Waiting", Other.lblStatus.Text)
-            Assert.NotEqual("Playing", Played.lblStatus.Text)
-            WaitFor(Function() Not Form.bgFader.IsBusy)
-        End Using
+        ' Kept, not disposed: its players' syncs and workers may still call on it later.
+        Dim Form As New frmMain
+        Dim Handle As IntPtr = Form.Handle
+        Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Queued))
+        Form.PlayNow(GeneralFunctions.MakeLvItem(First))
+        Dim Played As PlayerControl = If(Form.WMP1.URL = First, Form.WMP1, Form.WMP2)
+        Dim Other As PlayerControl = If(Played Is Form.WMP1, Form.WMP2, Form.WMP1)
+        ' The two-second track reaches its fade at once, before FillNextPlayer's 90 %.
+        If Played Is Form.WMP1 Then Form.WMP1FadeRequired() Else Form.WMP2FadeRequired()
+        Assert.Equal(Queued, Other.URL)
+        ' When the queued track ends too, the played one must not start again.
+        WaitFor(Function() Other.lblStatus.Text = "Waiting")
+        Application.DoEvents()
+        Assert.Equal("Waiting", Other.lblStatus.Text)
+        Assert.NotEqual("Playing", Played.lblStatus.Text)
+        WaitFor(Function() Not Form.bgFader.IsBusy)
     End Sub
 
     <Fact>
