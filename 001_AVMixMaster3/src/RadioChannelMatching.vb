@@ -56,7 +56,7 @@ Public Class RadioChannelMatching
     ''' title, without regard to case), each library track once, up to the maximum. Video rows
     ''' are left out unless video was asked for. Returns the number of rows added.
     ''' </summary>
-    Friend Function MatchTracks(ByVal ChannelTracks() As AVMMRadio.RadioTrack, ByVal sConnection As String, ByVal ds As DataSet) As Integer
+    Private Function MatchTracks(ByVal ChannelTracks() As AVMMRadio.RadioTrack, ByVal sConnection As String, ByVal ds As DataSet) As Integer
         Dim iAdded As Integer = 0
         If ChannelTracks Is Nothing Then Return 0
         Dim con As New OleDbConnection(sConnection)

@@ -66,7 +66,7 @@ Public Class RequestMusicByTarget
     ''' <summary>
     ''' The lines of the requests in dsRequests not passed on before.
     ''' </summary>
-    Friend Function RequestLines(ByVal dsRequests As DataSet) As List(Of String)
+    Private Function RequestLines(ByVal dsRequests As DataSet) As List(Of String)
         Dim lstNew As New List(Of String)
         If dsRequests Is Nothing OrElse dsRequests.Tables.Count = 0 Then Return lstNew
         Dim tbl As DataTable = dsRequests.Tables(0)

@@ -702,8 +702,9 @@ Partial Public Class frmMain
         ' Copies are taken before the originals are removed, so the selection moves to the top
         ' rather than appearing twice.
         Dim lvItems() As ListViewItem = GetSelectedPlayListItems()
-        If lvItems IsNot Nothing Then QueueOnTop(lvItems)
+        ' The originals go before the copies come in: under Mono a copy keeps its Selected state.
         RemoveSelectedPlayListItems()
+        If lvItems IsNot Nothing Then QueueOnTop(lvItems)
     End Sub
 
     Private Sub txPLPlayNow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txPLPlayNow.Click, contextPlayNow.Click

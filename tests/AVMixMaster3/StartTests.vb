@@ -33,19 +33,22 @@ Public Class StartTests
 
     <Fact>
     Public Sub SecondStartWithSearchQueuesTheFoundTrackInTheRunningPlayer()
-        GeneralFunctions.strConn = Library("avmm3search.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) " &
-            "VALUES ('/music/queen.mp3', 'Queen', 'Bohemian Rhapsody', 'Opera', 'Queen', 'Rock', '05:55', 0, 0, 0, '1975', 'audio'), ('/music/abba.mp3', 'ABBA', 'Waterloo', 'Waterloo', 'ABBA', 'Pop', '02:47', 0, 0, 0, '1974', 'audio')")
-        Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
-        Dim Handle As IntPtr = Main.Handle
-        Dim App As New AV_Mix_Master_3.My.MyApplication
-        GetType(AV_Mix_Master_3.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
-            {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({"/search", "queen"}), False)})
-        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        Do Until Main.lvPlayList.Items.Count > 0 OrElse Clock.ElapsedMilliseconds > 5000
-            Application.DoEvents()
-        Loop
-        Assert.Equal("/music/queen.mp3", Main.lvPlayList.Items(0).Tag)
-        Assert.Equal("External Search Finished", Main.panelInfo_lblTitle.Text)
+        OnUiThread(Sub()
+                       GeneralFunctions.strConn = Library("avmm3search.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) " &
+                           "VALUES ('/music/queen.mp3', 'Queen', 'Bohemian Rhapsody', 'Opera', 'Queen', 'Rock', '05:55', 0, 0, 0, '1975', 'audio'), ('/music/abba.mp3', 'ABBA', 'Waterloo', 'Waterloo', 'ABBA', 'Pop', '02:47', 0, 0, 0, '1974', 'audio')")
+                       Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+                       Dim Handle As IntPtr = Main.Handle
+                       Main.lvPlayList.Items.Clear()
+                       Dim App As New AV_Mix_Master_3.My.MyApplication
+                       GetType(AV_Mix_Master_3.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
+                           {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({"/search", "queen"}), False)})
+                       Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                       Do Until Main.lvPlayList.Items.Count > 0 OrElse Clock.ElapsedMilliseconds > 5000
+                           Application.DoEvents()
+                       Loop
+                       Assert.Equal("/music/queen.mp3", Main.lvPlayList.Items(0).Tag)
+                       Assert.Equal("External Search Finished", Main.panelInfo_lblTitle.Text)
+                   End Sub)
     End Sub
 
 End Class

@@ -1,0 +1,82 @@
+Imports System.Linq
+Imports System.Windows.Forms
+Imports Gma.UserActivityMonitor
+Imports AV_Mix_Master_3
+
+Public Class MixerTests
+
+    ' The main window's decks filled from a playlist of two-second tracks as the program fills them, the first one playing.
+    Private Function Playing(ByVal sName As String) As frmMain
+        Dim Main As frmMain = MainWithPlaylist(sName, "One", "Two", "Three")
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
+        AV_Mix_Master_3.My.MySettings.Default.FaderTotalTime = 1
+        AV_Mix_Master_3.My.MySettings.Default.FaderOutTime = 1
+        AV_Mix_Master_3.My.MySettings.Default.FaderInTime = 0
+        Dim Decks As IntPtr() = {Main.WMP1.Handle, Main.WMP2.Handle}
+        Main.ActivatePlayer(Main.WMP1)
+        Main.NewMusicItem(1)
+        Main.NewMusicItem(2)
+        Main.btnMixerStartPlayPerformClick()
+        Return Main
+    End Function
+
+    Private Sub Halt(ByVal Main As frmMain)
+        Main.btnMixerStopPlayPerformClick()
+        WaitFor(Function() Not Main.bgFader.IsBusy)
+    End Sub
+
+    <Fact>
+    Public Sub PlayingDeckCrossfadesToTheOtherAtTheFaderTime()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = Playing("crossfade")
+                       Assert.Equal({"One", "Two"}, {Main.WMP1.MediaTags.Title, Main.WMP2.MediaTags.Title})
+                       Assert.True(Main.WMP1.IsPlaying)
+                       Assert.False(Main.WMP2.IsPlaying)
+                       Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                       WaitFor(Function() Main.WMP2.IsActive)
+                       Assert.InRange(Clock.ElapsedMilliseconds, 800, 2000)
+                       Assert.True(Main.WMP2.IsPlaying)
+                       Halt(Main)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SkipFadesToTheOtherDeckAndRefillsTheSkippedOne()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = Playing("skip")
+                       Main.btnMixerSkipPerformClick()
+                       WaitFor(Function() Not Main.bgFader.IsBusy)
+                       Assert.True(Main.WMP2.IsActive)
+                       Assert.True(Main.WMP2.IsPlaying)
+                       WaitFor(Function() Main.WMP1.MediaTags IsNot Nothing AndAlso Main.WMP1.MediaTags.Title = "Three")
+                       Assert.Equal("Three", Main.WMP1.MediaTags.Title)
+                       Halt(Main)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MediaKeysReachTheMixerThroughTheKeyboardHook()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = Playing("mediakeys")
+                       AddHandler HookManager.KeyDown, AddressOf Main.KeyBoardHookReceiver
+                       Try
+                           PressKey(Main, Keys.MediaStop)
+                           Assert.False(Main.WMP1.IsPlaying)
+                           PressKey(Main, Keys.MediaPlayPause)
+                           Assert.True(Main.WMP1.IsPlaying)
+                       Finally
+                           RemoveHandler HookManager.KeyDown, AddressOf Main.KeyBoardHookReceiver
+                           Halt(Main)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ' A key pressed in the program's window: its key-down message goes through the program's message loop.
+    Private Sub PressKey(ByVal Main As frmMain, ByVal Key As Keys)
+        Dim Post As Reflection.MethodInfo = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethods(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).
+            First(Function(m) m.Name = "PostMessage" AndAlso m.GetParameters.Length = 4)
+        Post.Invoke(Nothing, {Main.lvPlayList.Handle, [Enum].ToObject(Post.GetParameters(1).ParameterType, &H100), New IntPtr(Key), IntPtr.Zero})
+        WaitFor(Function() False, 300)
+    End Sub
+
+End Class
