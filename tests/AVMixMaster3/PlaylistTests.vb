@@ -145,11 +145,12 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub PlayNextLoadsTheRowOnTheWaitingDeckAndTakesItOffTheList()
+    Public Sub PlayNextLoadsTheRowOnTheWaitingDeckAndPutsTheReplacedTrackBackOnTop()
         OnUiThread(Sub()
                        Dim Main As frmMain = MainWithPlaylist("playnext", "One", "Two", "Three")
                        Dim Waiting As PlayerControl = If(Main.WMP1.IsActive, Main.WMP2, Main.WMP1)
-                       SelectRows(Main.lvPlayList, 2)
+                       Main.NewMusicItem(Waiting.ID)
+                       SelectRows(Main.lvPlayList, 1)
                        Main.tsPLPlayAsNext.PerformClick()
                        Assert.Equal("Three", Waiting.MediaTags.Title)
                        Assert.Equal({"One", "Two"}, Titles(Main.lvPlayList))
