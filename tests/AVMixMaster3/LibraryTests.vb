@@ -55,7 +55,7 @@ Public Class LibraryTests
                        Editor.btnSaveOK.PerformClick()
                        WaitFor(Function() Query("SELECT Title FROM Tracks", Library()).ToString = "New Title")
                        Assert.Equal("New Title", Query("SELECT Title FROM Tracks", Library()))
-                       Editor.Hide()
+                       Editor.Dispose()
                    End Sub)
     End Sub
 

@@ -8,14 +8,10 @@ Public Class MixerTests
     ' The main window's decks filled from a playlist of two-second tracks as the program fills them, the first one playing.
     Private Function Playing(ByVal sName As String) As frmMain
         Dim Main As frmMain = MainWithPlaylist(sName, "One", "Two", "Three")
-        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
-        AV_Mix_Master_3.My.MySettings.Default.FaderTotalTime = 1
-        AV_Mix_Master_3.My.MySettings.Default.FaderOutTime = 1
-        AV_Mix_Master_3.My.MySettings.Default.FaderInTime = 0
         Dim Decks As IntPtr() = {Main.WMP1.Handle, Main.WMP2.Handle}
-        Main.ActivatePlayer(Main.WMP1)
         Main.NewMusicItem(1)
         Main.NewMusicItem(2)
+        Main.ActivatePlayer(Main.WMP1)
         Main.btnMixerStartPlayPerformClick()
         Return Main
     End Function
@@ -77,6 +73,21 @@ Public Class MixerTests
             First(Function(m) m.Name = "PostMessage" AndAlso m.GetParameters.Length = 4)
         Post.Invoke(Nothing, {Main.lvPlayList.Handle, [Enum].ToObject(Post.GetParameters(1).ParameterType, &H100), New IntPtr(Key), IntPtr.Zero})
         WaitFor(Function() False, 300)
+    End Sub
+
+    <Fact>
+    Public Sub KioskShowsTheTrackPlayingAndTheOneComingUp()
+        OnUiThread(Sub()
+                       AV_Mix_Master_3.My.MySettings.Default.KioskShowUpcoming = True
+                       Dim Main As frmMain = Playing("kiosk")
+                       Main.tsMain_Kiosk.PerformClick()
+                       Dim Kiosk As frmKiosk = Application.OpenForms.OfType(Of frmKiosk).Single
+                       Assert.True(Kiosk.Visible)
+                       Assert.Same(Main.WMP1.MediaTags.AlbumImage, Kiosk.picAlbum.Image)
+                       Assert.Same(Main.WMP2.MediaTags.AlbumImage, Kiosk.picComingUp.Image)
+                       Main.tsMain_Kiosk.PerformClick()
+                       Main.btnMixerStopPlayPerformClick()
+                   End Sub)
     End Sub
 
 End Class

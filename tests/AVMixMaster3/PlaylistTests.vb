@@ -86,7 +86,9 @@ Friend Module JobSetup
     Friend Sub Answer(ByVal Action As Action(Of Form))
         Dim Before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList
         Dim Ticker As New Timer With {.Interval = 100}
+        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
         AddHandler Ticker.Tick, Sub()
+                                    If Clock.ElapsedMilliseconds > 15000 Then Ticker.Stop()
                                     Dim Dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Before.Contains(f))
                                     If Dialog Is Nothing Then Exit Sub
                                     Ticker.Stop()
@@ -114,6 +116,23 @@ Friend Module JobSetup
         Dim Files As String() = NewLibrary(sName, Titles)
         Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
         Dim Handle As IntPtr = Main.lvPlayList.Handle
+        ' what an earlier test left playing or fading ends first
+        Main.btnMixerStopPlayPerformClick()
+        If Main.bgFader.IsBusy Then Main.bgFader.CancelAsync()
+        WaitFor(Function() Not Main.bgFader.IsBusy)
+        WaitFor(Function() False, 200)
+        Main.AutoFillOff()
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
+        AV_Mix_Master_3.My.MySettings.Default.FaderTotalTime = 1
+        AV_Mix_Master_3.My.MySettings.Default.FaderOutTime = 1
+        AV_Mix_Master_3.My.MySettings.Default.FaderInTime = 0
+        ' both decks hold a track of this library (an empty deck asks the playlist for one), stopped
+        For Each Deck As Integer In {1, 2}
+            Main.lvPlayList.Items.Clear()
+            Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Files(0)))
+            Main.NewMusicItem(Deck)
+        Next
+        Main.btnMixerStopPlayPerformClick()
         Main.lvPlayList.Items.Clear()
         For Each sFile As String In Files
             Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(sFile))

@@ -1,0 +1,79 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Microsoft.VisualBasic.ApplicationServices
+Imports SMSReader
+
+Public Class SMSReaderJobTests
+
+    ' An SMS-DELIVER PDU as the phone lists it, sent now from +31612345678 (alice's number, 0612345678) reading "Madonna Vogue".
+    Private Shared Function MadonnaVogue() As String
+        Dim Stamp As String = ""
+        For Each Part As Integer In {Date.UtcNow.Year Mod 100, Date.UtcNow.Month, Date.UtcNow.Day, Date.UtcNow.Hour, Date.UtcNow.Minute, Date.UtcNow.Second}
+            Stamp &= StrReverse(Part.ToString("00"))
+        Next
+        Return "07911356131313F3040B911316325476F80000" & Stamp & "000DCD30F9ED768741D6F7B95E06"
+    End Function
+
+    ' A copy of the users.mdb beside SMSReader.exe.
+    Private Shared Function Users() As String
+        Dim Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "smsreaderjobs")).FullName
+        Dim File As String = Path.Combine(Folder, "users.mdb")
+        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "users.mdb")))
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File
+    End Function
+
+    <Fact>
+    Public Sub StartShowsThePhonesStatusAndTheTimerReadsNewMessages()
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderjobphone")
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        Directory.CreateDirectory(Folder)
+        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
+        Dim Phone As Process = Nothing
+        Dim Saved As String() = {GetSetting("SMSReader", "Settings", "PortName", ""), GetSetting("SMSReader", "Settings", "Interval", "")}
+        Try
+            Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
+            Phone = Process.Start(New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder & " ""Nokia 6230i"" 80 21") With {.UseShellExecute = False,
+                .WorkingDirectory = Path.GetDirectoryName(GetType(Form1).Assembly.Location), .RedirectStandardOutput = True})
+            Threading.Thread.Sleep(1500)
+            ' the settings the reader starts with: its port, reading every 10 s (the shortest it offers)
+            SaveSetting("SMSReader", "Settings", "PortName", Folder & "/ttySMS")
+            SaveSetting("SMSReader", "Settings", "Interval", "10")
+            bIsUserRegistered = False
+            Using Reader As New Form1
+                Reader.strConn = Users()
+                Reader.Show()
+                Assert.Equal(80, Reader.progrBattery.Value)
+                Assert.Equal(21, Reader.progrAntenna.Value)
+                Assert.StartsWith("OK. Next SMS retrieval will start at", Reader.txtStatusBar.Text)
+                File.WriteAllText(Path.Combine(Folder, "01.pdu"), MadonnaVogue())
+                Dim Clock As Stopwatch = Stopwatch.StartNew()
+                Do Until Reader.txtSMS.Text.Contains("Madonna Vogue") OrElse Clock.ElapsedMilliseconds > 12000
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+                Assert.Contains("From: 31612345678", Reader.txtSMS.Text)
+                Reader.SerialPort1.Close()
+            End Using
+        Finally
+            If Saved(0) <> "" Then SaveSetting("SMSReader", "Settings", "PortName", Saved(0))
+            If Saved(1) <> "" Then SaveSetting("SMSReader", "Settings", "Interval", Saved(1))
+            If Phone IsNot Nothing Then Phone.Kill()
+            Pair.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SecondStartWithAPduIsDecodedByTheRunningReader()
+        Dim Reader As Form1 = SMSReader.My.MyProject.Forms.Form1
+        Reader.strConn = Users()
+        Reader.sSearchItems.Clear()
+        bMaskPhone = True
+        sDefaultText = "SMS Request"
+        Dim App As New SMSReader.My.MyApplication
+        GetType(SMSReader.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
+            {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({MadonnaVogue()}), False)})
+        Assert.Equal({"Madonna Vogue user=*****5678 text=SMS Request"}, Reader.sSearchItems.ToArray())
+    End Sub
+
+End Class
