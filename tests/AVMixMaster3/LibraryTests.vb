@@ -49,8 +49,8 @@ Public Class LibraryTests
                        ' as Edit Tags opens it for the one selected row
                        GeneralFunctions.PreListen(GeneralFunctions.MakeLvItem(Files(0)), 0, 0, True)
                        Dim Editor As frmPreview = Application.OpenForms.OfType(Of frmPreview).Single
-                       ' the editor's deck records the load first, as it does while the user reads the tags
-                       WaitFor(Function() CLng(Query("SELECT COUNT(*) FROM History", Library())) = 1)
+                       ' the editor's deck records the load and the album's tracks are listed first, as while the user reads the tags
+                       WaitFor(Function() CLng(Query("SELECT COUNT(*) FROM History", Library())) = 1 AndAlso Editor.cmbTrack.Items.Count = 1)
                        Editor.txtTitle.Text = "New Title"
                        Editor.btnSaveOK.PerformClick()
                        WaitFor(Function() Query("SELECT Title FROM Tracks", Library()).ToString = "New Title")

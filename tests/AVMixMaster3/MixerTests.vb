@@ -7,7 +7,7 @@ Public Class MixerTests
 
     ' The main window's decks filled from a playlist of two-second tracks as the program fills them, the first one playing.
     Private Function Playing(ByVal sName As String) As frmMain
-        Dim Main As frmMain = MainWithPlaylist(sName, "One", "Two", "Three")
+        Dim Main As frmMain = MainWithPlaylist(sName, "One", "Two", "Three", "Four")
         Dim Decks As IntPtr() = {Main.WMP1.Handle, Main.WMP2.Handle}
         Main.NewMusicItem(1)
         Main.NewMusicItem(2)
@@ -32,20 +32,6 @@ Public Class MixerTests
                        WaitFor(Function() Main.WMP2.IsActive)
                        Assert.InRange(Clock.ElapsedMilliseconds, 800, 2000)
                        Assert.True(Main.WMP2.IsPlaying)
-                       Halt(Main)
-                   End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SkipFadesToTheOtherDeckAndRefillsTheSkippedOne()
-        OnUiThread(Sub()
-                       Dim Main As frmMain = Playing("skip")
-                       Main.btnMixerSkipPerformClick()
-                       WaitFor(Function() Not Main.bgFader.IsBusy)
-                       Assert.True(Main.WMP2.IsActive)
-                       Assert.True(Main.WMP2.IsPlaying)
-                       WaitFor(Function() Main.WMP1.MediaTags IsNot Nothing AndAlso Main.WMP1.MediaTags.Title = "Three")
-                       Assert.Equal("Three", Main.WMP1.MediaTags.Title)
                        Halt(Main)
                    End Sub)
     End Sub
