@@ -73,7 +73,7 @@ Public Class SMSReaderJobTests
         Dim App As New SMSReader.My.MyApplication
         GetType(SMSReader.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
             {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({MadonnaVogue()}), False)})
-        Assert.Equal({"Madonna Vogue user=*****5678 text=SMS Request"}, Reader.sSearchItems.ToArray())
+        Assert.Equal({"Madonna Vogue user=xxxxx5678 text=SMS Request"}, Reader.sSearchItems.ToArray())
     End Sub
 
 End Class
