@@ -20,7 +20,7 @@ Public Class DeckPlayTests
         GeneralFunctions.strConn = Library("")
         Dim OutTime As Double = Settings.FaderOutTime
         Settings.FaderOutTime = 2
-        Dim Track As String = SilentMp3("three seconds.mp3", 115)
+        Dim Track As String = SilentMp3(Folder(), "three seconds.mp3", 115)
         Using Main As New frmMain
             Dim Handle As IntPtr = Main.Handle
             Assert.True(Main.WMP1.NewMedia(New GeneralFunctions.Tags(Track)))
@@ -47,7 +47,7 @@ Public Class DeckPlayTests
     <Fact>
     Public Sub VideoCountsDownInSeconds()
         GeneralFunctions.strConn = Library("")
-        Dim Tag As New GeneralFunctions.Tags(SilentMp3("video.mp3", 115)) With {.IsVideo = True}
+        Dim Tag As New GeneralFunctions.Tags(SilentMp3(Folder(), "video.mp3", 115)) With {.IsVideo = True}
         Using Host As New Form
             Dim Deck As New PlayerControl With {.ID = 3}
             Host.Controls.Add(Deck)
@@ -66,8 +66,8 @@ Public Class DeckPlayTests
 
     <Fact>
     Public Sub PlayedTrackKeepsItsStoredBpmAndATappedBpmIsStored()
-        Dim Stored As String = SilentMp3("stored bpm.mp3", 60)
-        Dim Tapped As String = SilentMp3("tapped bpm.mp3", 60)
+        Dim Stored As String = SilentMp3(Folder(), "stored bpm.mp3", 60)
+        Dim Tapped As String = SilentMp3(Folder(), "tapped bpm.mp3", 60)
         GeneralFunctions.strConn = Library("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType, BPM) VALUES " &
             "('" & Stored & "', 'A', 'Stored', 'A', 'A', 'Pop', '00:01', 0, 0, 0, '2020', 'audio', 128), ('" & Tapped & "', 'B', 'Tapped', 'B', 'B', 'Pop', '00:01', 0, 0, 0, '2020', 'audio', 0)")
         Using Host As New Form
@@ -165,17 +165,8 @@ Public Class DeckPlayTests
         Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
     End Function
 
-    ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
-    Private Function SilentMp3(ByVal sName As String, ByVal iFrames As Integer) As String
-        Dim sFile As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3deckplay")).FullName, sName)
-        Dim Frame(416) As Byte
-        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
-        Using Stream As FileStream = File.Create(sFile)
-            For i As Integer = 1 To iFrames
-                Stream.Write(Frame, 0, Frame.Length)
-            Next
-        End Using
-        Return sFile
+    Private Function Folder() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3deckplay")).FullName
     End Function
 
 End Class

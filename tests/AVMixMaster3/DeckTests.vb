@@ -18,7 +18,7 @@ Public Class DeckTests
             End Using
         End Using
         GeneralFunctions.strConn = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & Library & ";"
-        Dim Track As String = SilentMp3("two seconds.mp3", 77)
+        Dim Track As String = SilentMp3(Folder(), "two seconds.mp3", 77)
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
 
         Dim Host As New Form
@@ -46,7 +46,7 @@ Public Class DeckTests
 
     <Fact>
     Public Sub FileDroppedOnOneSamplerSlotPlaysThereAndLeavesTheOtherSlotsEmpty()
-        Dim Track As String = SilentMp3("sample.mp3", 20)
+        Dim Track As String = SilentMp3(Folder(), "sample.mp3", 20)
         Dim Sampler As New frmSamples
         Sampler.Show()
         Dim Slot As ToolStripItem = Sampler.tsSamples.Items(3)
@@ -65,19 +65,6 @@ Public Class DeckTests
     Private Sub Raise(ByVal Item As ToolStripItem, ByVal sMethod As String, ByVal e As EventArgs)
         GetType(ToolStripItem).GetMethod(sMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Item, {e})
     End Sub
-
-    ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
-    Private Function SilentMp3(ByVal sName As String, ByVal iFrames As Integer) As String
-        Dim sFile As String = Path.Combine(Folder(), sName)
-        Dim Frame(416) As Byte
-        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
-        Using Stream As FileStream = File.Create(sFile)
-            For i As Integer = 1 To iFrames
-                Stream.Write(Frame, 0, Frame.Length)
-            Next
-        End Using
-        Return sFile
-    End Function
 
     Private Function Folder() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3deck")).FullName

@@ -33,17 +33,8 @@ Public Class QueueTests
         Loop
     End Sub
 
-    ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
-    Private Shared Function SilentMp3(ByVal sName As String, ByVal iFrames As Integer) As String
-        Dim sFile As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3queue")).FullName, sName)
-        Dim Frame(416) As Byte
-        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
-        Using Stream As FileStream = File.Create(sFile)
-            For i As Integer = 1 To iFrames
-                Stream.Write(Frame, 0, Frame.Length)
-            Next
-        End Using
-        Return sFile
+    Private Shared Function Folder() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3queue")).FullName
     End Function
 
     Private Shared Function Main() As frmMain
@@ -55,8 +46,8 @@ Public Class QueueTests
 
     <Fact>
     Public Sub QueueButtonOfTheDialogQueuesItsTrackAndLeavesThePlaylistSelection()
-        Dim Track As String = SilentMp3("queued.mp3", 80)
-        Dim Other As String = SilentMp3("other.mp3", 80)
+        Dim Track As String = SilentMp3(Folder(), "queued.mp3", 80)
+        Dim Other As String = SilentMp3(Folder(), "other.mp3", 80)
         GeneralFunctions.strConn = Library("avmm3queue.mdb", Insert & Row(Track, "ABBA", "Waterloo", "A") & ", " & Row(Other, "U2", "One", "B"))
         Dim Form As frmMain = Main()
         Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Other)).Selected = True
@@ -68,7 +59,7 @@ Public Class QueueTests
 
     <Fact>
     Public Sub PlayWithOneTrackAndNoAutoFillPlaysIt()
-        Dim Track As String = SilentMp3("only.mp3", 1000)
+        Dim Track As String = SilentMp3(Folder(), "only.mp3", 1000)
         GeneralFunctions.strConn = Library("avmm3play.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
         GeneralFunctions.bAutoFillActive = False
@@ -98,7 +89,7 @@ Public Class QueueTests
 
     <Fact>
     Public Sub RequestWithoutUserOrTextKeepsThemEmpty()
-        Dim Track As String = SilentMp3("vogue.mp3", 80)
+        Dim Track As String = SilentMp3(Folder(), "vogue.mp3", 80)
         GeneralFunctions.strConn = Library("avmm3request.mdb", Insert & Row(Track, "Madonna", "Vogue", "Hits"))
         Dim Form As frmMain = Main()
         Form.ExternalSearchParse("madonna vogue")
@@ -126,8 +117,8 @@ Public Class QueueTests
 
     <Fact>
     Public Sub FadeLoadsTheQueuedTrackOnAnEmptyPlayerAndNeverReplaysAPlayedOne()
-        Dim First As String = SilentMp3("first.mp3", 80)
-        Dim Queued As String = SilentMp3("next.mp3", 80)
+        Dim First As String = SilentMp3(Folder(), "first.mp3", 80)
+        Dim Queued As String = SilentMp3(Folder(), "next.mp3", 80)
         GeneralFunctions.strConn = Library("avmm3fade.mdb", Insert & Row(First, "ABBA", "Waterloo", "A") & ", " & Row(Queued, "U2", "One", "B"))
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
         GeneralFunctions.bAutoFillActive = False
