@@ -9,27 +9,22 @@ Public Class NowPlayingTests
     Public Sub New(ByVal StandIn As InternetStandIn)
     End Sub
 
-    ' The main window's decks filled from a playlist as the program fills them, the first one playing.
-    Private Function Playing(ByVal sName As String, ParamArray Titles() As String) As frmMain
-        Dim Main As frmMain = MainWithPlaylist(sName, Titles)
-        Dim Decks As IntPtr() = {Main.WMP1.Handle, Main.WMP2.Handle}
-        Main.NewMusicItem(1)
-        Main.NewMusicItem(2)
-        Main.ActivatePlayer(Main.WMP1)
-        Main.btnMixerStartPlayPerformClick()
-        Return Main
-    End Function
-
     <Fact>
     Public Sub PlayingTrackIsWrittenToTheNowPlayingFileAndPosted()
         OnUiThread(Sub()
                        Dim Posted As String = Path.Combine(Path.GetDirectoryName(GetType(InternetStandIn).Assembly.Location), "posted.txt")
                        If File.Exists(Posted) Then File.Delete(Posted)
                        Dim Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3jobs", "nowplayingxml")).FullName
+                       Dim Main As frmMain = MainWithPlaylist("nowplaying", "Posted Song", "Next Song", "Spare")
+                       ' set once the program has read its settings (its first start upgrades them from a former version)
                        AV_Mix_Master_3.My.MySettings.Default.SerializeXML = True
                        AV_Mix_Master_3.My.MySettings.Default.SerializeXMLLocation = Folder
                        AV_Mix_Master_3.My.MySettings.Default.InternetPostSongInfo = True
-                       Dim Main As frmMain = Playing("nowplaying", "Posted Song", "Next Song", "Spare")
+                       ' the decks filled from the playlist as the program fills them, the first one playing
+                       Main.NewMusicItem(1)
+                       Main.NewMusicItem(2)
+                       Main.ActivatePlayer(Main.WMP1)
+                       Main.btnMixerStartPlayPerformClick()
                        WaitFor(Function() File.Exists(Posted))
                        Main.btnMixerStopPlayPerformClick()
                        AV_Mix_Master_3.My.MySettings.Default.SerializeXML = False
