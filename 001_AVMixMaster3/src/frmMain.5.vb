@@ -267,7 +267,7 @@ Partial Public Class frmMain
                 sResponse = WebServerSearch(HttpUtility.UrlDecode(sParams))
             Case "playnext"
                 lvi = New ListViewItem
-                sParams = HttpUtility.UrlDecode(sParams).Replace("/", "\")
+                sParams = HttpUtility.UrlDecode(sParams).Replace("/", IO.Path.DirectorySeparatorChar)
                 If File.Exists(sParams) Then
                     lvi = MakeLvItem(sParams)
                     Me.PlayNext(CType(lvi.Clone, ListViewItem))
