@@ -51,4 +51,32 @@ Public Class StartTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub WebPageSearchLinkQueuesTheFoundTrackAsNext()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = MainWithPlaylist("webremote", "Harbor Lights", "Waterloo")
+                       Dim Waiting As PlayerControl = If(Main.WMP1.IsActive, Main.WMP2, Main.WMP1)
+                       Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+                       Free.Start() : AV_Mix_Master_3.My.MySettings.Default.WebserverPort = CType(Free.LocalEndpoint, Net.IPEndPoint).Port : Free.Stop()
+                       AV_Mix_Master_3.My.MySettings.Default.RunWebServer = True
+                       WebServerStart()
+                       Try
+                           Dim Search As New Uri("http://localhost:" & AV_Mix_Master_3.My.MySettings.Default.WebserverPort & "/search?title=waterloo")
+                           Dim Link As String = Net.WebUtility.HtmlDecode(Text.RegularExpressions.Regex.Match(Page(Search), "href=""([^""]*)""").Groups(1).Value)
+                           Assert.StartsWith("Artist will be played next.", Page(New Uri(Search, Link)))
+                           Assert.Equal({"Artist", "Waterloo"}, {Waiting.MediaTags.Artist, Waiting.MediaTags.Title})
+                       Finally
+                           AV_Mix_Master_3.My.MySettings.Default.RunWebServer = False
+                           WebServerStart()
+                       End Try
+                   End Sub)
+    End Sub
+
+    ' The page at Address, fetched while the program's messages are pumped (its server hands each command to the main window).
+    Private Shared Function Page(ByVal Address As Uri) As String
+        Dim Reply As Threading.Tasks.Task(Of String) = New Net.WebClient With {.Proxy = Nothing}.DownloadStringTaskAsync(Address)
+        WaitFor(Function() Reply.IsCompleted, 10000)
+        Return Reply.Result
+    End Function
+
 End Class
