@@ -5,9 +5,12 @@ Imports AV_Mix_Master_3
 
 Public Class MixerTests
 
-    ' The main window's decks filled from a playlist of two-second tracks as the program fills them, the first one playing.
-    Private Function Playing(ByVal sName As String) As frmMain
+    ' The main window's decks filled from a playlist of two-second tracks (or of iFrames silent frames) as the program fills them, the first one playing.
+    Private Function Playing(ByVal sName As String, Optional ByVal iFrames As Integer = 77) As frmMain
         Dim Main As frmMain = MainWithPlaylist(sName, "One", "Two", "Three", "Four")
+        For Each Item As ListViewItem In Main.lvPlayList.Items
+            SilentMp3(Path.GetDirectoryName(Item.Tag), Path.GetFileName(Item.Tag), iFrames)
+        Next
         Dim Decks As IntPtr() = {Main.WMP1.Handle, Main.WMP2.Handle}
         Main.NewMusicItem(1)
         Main.NewMusicItem(2)
@@ -32,6 +35,23 @@ Public Class MixerTests
                        WaitFor(Function() Main.WMP2.IsActive)
                        Assert.InRange(Clock.ElapsedMilliseconds, 800, 2000)
                        Assert.True(Main.WMP2.IsPlaying)
+                       Halt(Main)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SkipFadesToTheOtherDeckAtOnceAndRefillsTheSkippedOne()
+        OnUiThread(Sub()
+                       ' ten-second tracks: the decks' own fade, one second before the end, can't come during the test
+                       Dim Main As frmMain = Playing("skip", 385)
+                       Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                       Main.btnMixerSkipPerformClick()
+                       WaitFor(Function() Main.WMP2.IsActive)
+                       Assert.InRange(Clock.ElapsedMilliseconds, 0, 500)
+                       WaitFor(Function() Not Main.bgFader.IsBusy)
+                       Assert.True(Main.WMP2.IsActive AndAlso Main.WMP2.IsPlaying)
+                       Assert.Equal("Three", Main.WMP1.MediaTags.Title)
+                       Assert.False(Main.WMP1.IsPlaying)
                        Halt(Main)
                    End Sub)
     End Sub
