@@ -1,4 +1,5 @@
 Imports System.Collections.ObjectModel
+Imports System.Linq
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
@@ -18,6 +19,21 @@ Public Class StartTests
             End Using
         End If
         Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
+    End Function
+
+    ' Waits until a shown window (form or control) of the given text is on the test's display, then runs the xdotool
+    ' commands on it (%1); returns its text.
+    Private Shared Function OnWindow(ByVal sText As String, ByVal sCommands As String, Optional ByVal sSearch As String = "") As String
+        Dim Clock As Stopwatch = Stopwatch.StartNew()
+        Do
+            Using Tool As Process = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible " & sSearch & " --name ""^(" & sText & ")$"" getwindowname %1 " & sCommands) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim sShown As String = Tool.StandardOutput.ReadToEnd().Trim
+                If sShown <> "" Then Return sShown
+            End Using
+            Assert.True(Clock.ElapsedMilliseconds < 60000, sText & " was not shown")
+            Threading.Thread.Sleep(200)
+        Loop
     End Function
 
     <Fact>
@@ -49,6 +65,34 @@ Public Class StartTests
                        Assert.Equal("/music/queen.mp3", Main.lvPlayList.Items(0).Tag)
                        Assert.Equal("External Search Finished", Main.panelInfo_lblTitle.Text)
                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub QuitUnregisteredShowsTheQuitDialogSavesTheWindowPlaceAndEnds()
+        ' the player in a process of its own (its quit ends the process), under a home of the test's own
+        Dim Home As String = Path.Combine(Path.GetTempPath(), "avmm3quit")
+        If Directory.Exists(Home) Then Directory.Delete(Home, True)
+        Dim Start As New ProcessStartInfo("mono", """AV Mix Master 3.exe""") With {.UseShellExecute = False, .WorkingDirectory = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)}
+        Start.EnvironmentVariables("HOME") = Home
+        Start.EnvironmentVariables("MONO_IOMAP") = "all"
+        ' the runner holds the display open: an X server that resets when its last client leaves (xvfb-run's) could not be
+        ' opened by the player while resetting after an xdotool call
+        OnUiThread(Sub() Exit Sub)
+        Using Player As Process = Process.Start(Start)
+            Try
+                ' the first-run wizard (over an empty library) cancelled, the unregistered splash continued
+                Do Until OnWindow("Cancel|Continue", "mousemove --window %1 5 5 click 1") = "Continue" : Loop
+                ' the main window moved, then its Quit button (top right) clicked
+                OnWindow("AV Mix Master 3", "windowmove %1 0 33 mousemove --window %1 1251 19 click 1", "--maxdepth 1")
+                OnWindow("AV Mix Master is not registered", "")
+                OnWindow("Close", "mousemove --window %1 5 5 click 1")
+                Assert.True(Player.WaitForExit(10000), "the player did not end")
+            Finally
+                If Not Player.HasExited Then Player.Kill()
+            End Try
+        End Using
+        Dim Config As XDocument = XDocument.Load(Directory.GetFiles(Home, "user.config", SearchOption.AllDirectories).Single)
+        Assert.Equal("0, 33, 1279, 815", Config...<setting>.Single(Function(s) s.@name = "FormBounds").<value>.Value)
     End Sub
 
 End Class
