@@ -335,6 +335,7 @@ Public Class WebPages
             Dim ac As Encoding = Encoding.GetEncoding("utf-8")
             Dim sr As New StreamReader(urlStream, ac)
             sReturn = sr.ReadToEnd()
+            response.Close()
             pCallback.Invoke(sReturn)
         Catch ex As Exception
             sReturn = ""

@@ -52,7 +52,8 @@ Public Class InternetTests
                 "('/music/1.mp3', 'Nova Lane', 'Summer Radio', 'City of Glass', 'Nova Lane', 'Pop', '03:10', 0, 0, 0, '2020', 'audio'), " &
                 "('/music/2.mp3', 'Kite Parade', 'Balloon Song', 'Balloons', 'Kite Parade', 'Pop', '02:50', 0, 0, 0, '2021', 'audio')", Con).ExecuteNonQuery()
         End Using
-        GeneralFunctions.strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File & ";"
+        ' the program's module (and the windows it makes) comes up on the program's UI thread, as in the program
+        OnUiThread(Sub() GeneralFunctions.strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File & ";")
     End Sub
 
     <Fact>
@@ -118,6 +119,23 @@ Public Class InternetTests
         Dim Chart As GeneralFunctions.XMLTrack() = Nothing
         Call New InternetSuggestions(Lists(1).URL, Sub(x) Chart = x).GetXMLTracks()
         Assert.Equal({"2 Red Canyon - Dust and Chrome"}, Chart.Where(Function(t) t.Position = 2).Select(Function(t) t.Position & " " & t.Artist & " - " & t.Title).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub NewerVersionOnTheUpdateServerBringsTheUpdatePromptAtEachCheck()
+        OnUiThread(Sub()
+                       ' checked at start, then twice from the Options dialog's Check Now
+                       For iCheck As Integer = 1 To 3
+                           Dim Prompt As String = Nothing
+                           Answer(Sub(Box)
+                                      Prompt = Box.Text
+                                      Box.DialogResult = DialogResult.No
+                                  End Sub)
+                           GeneralFunctions.CheckForUpdates()
+                           WaitFor(Function() Prompt IsNot Nothing, 10000)
+                           Assert.Equal("Update available", Prompt)
+                       Next
+                   End Sub)
     End Sub
 
 End Class
