@@ -3,7 +3,7 @@ Imports AV_Mix_Master_3
 Public Class AddInTests
 
     ' The ids of the running processes whose command line holds the given program file.
-    Private Shared Function Running(ByVal Program As String) As Integer()
+    Friend Shared Function Running(ByVal Program As String) As Integer()
         Dim Ids As New List(Of Integer)
         For Each Other As Process In Process.GetProcesses()
             Try

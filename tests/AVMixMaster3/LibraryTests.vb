@@ -111,4 +111,77 @@ Public Class LibraryTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LibraryMovedInTheOptionsIsReadFromItsNewFolderNamedInTheGlobalSettings()
+        OnUiThread(Sub()
+                       NewLibrary("movelibrary", "Moved Along")
+                       Dim Old As String = Library()
+                       Dim Moved As String = Path.Combine(Path.GetDirectoryName(Old), "moved", "medialibrary.mdb")
+                       Directory.CreateDirectory(Path.GetDirectoryName(Moved))
+                       Dim Settings As Byte() = File.ReadAllBytes(GeneralFunctions.strGlobalSettings)
+                       Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Add-ins"))
+                       Try
+                           ' Settings, Media Library, the "..." of the database location
+                           Using Options As New frmOptions
+                               Options.Show()
+                               Options.tvSelectPanel.SelectedNode = Options.tvSelectPanel.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Media Library")
+                               ' the new file named in the file dialog, then Open
+                               Answer(Sub(Dialog)
+                                          Dialog.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "medialibrary.mdb").Text = Moved
+                                          Dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick()
+                                      End Sub)
+                               Options.btnDBLocationChange.PerformClick()
+                               Options.btnOK.PerformClick()
+                           End Using
+                           Assert.Equal(Moved, GeneralFunctions.LoadGlobalSetting("DBLoc"))
+                           ' the track, now only in the moved library, is found by the main window's search
+                           Query("DELETE FROM Tracks", Old)
+                           Assert.Equal("Moved Along", Found("Moved Along").MediaPanel.lvSearch.Items(0).SubItems(1).Text)
+                       Finally
+                           File.WriteAllBytes(GeneralFunctions.strGlobalSettings, Settings)
+                       End Try
+                   End Sub)
+    End Sub
+
+    ' Mono takes the program's folder (Application.StartupPath) from the process's first argument, here the test runner's.
+    Private Declare Ansi Function mono_runtime_set_main_args Lib "__Internal" (ByVal argc As Integer, ByVal argv As String()) As Integer
+
+    <Fact>
+    Public Sub AddFolderFromTheMenuHasMusicLibraryDatabaseAddItsTaggedFiles()
+        OnUiThread(Sub()
+                       NewLibrary("addfolder")
+                       Dim Player As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "AV Mix Master 3.exe")
+                       ' a folder in the Music folder, where the dialog opens (Mono's dialog finds no folder outside the home folder)
+                       Dim Picked As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyMusic), "avmm3addfolder" & Process.GetCurrentProcess().Id)
+                       Directory.CreateDirectory(Picked)
+                       Using Tagged As TagLib.File = TagLib.File.Create(SilentMp3(Picked, "a.mp3", 77))
+                           Tagged.Tag.Title = "Picked Song"
+                           Tagged.Save()
+                       End Using
+                       Dim Settings As Byte() = File.ReadAllBytes(GeneralFunctions.strGlobalSettings)
+                       Dim Args As String() = Environment.GetCommandLineArgs()
+                       ' the library named in the global settings as the player's start writes it, the player started from its folder
+                       GeneralFunctions.SaveGlobalSetting("DBLoc", Library())
+                       mono_runtime_set_main_args(1, {Player})
+                       Try
+                           Answer(Sub(Dialog)
+                                      CObj(Dialog.Controls.OfType(Of TreeView).Single).SelectedPath = Picked
+                                      Dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                                  End Sub)
+                           AV_Mix_Master_3.My.MyProject.Forms.frmMain.tsMainAddFolder.PerformClick()
+                           WaitFor(Function() CLng(Query("SELECT COUNT(*) FROM Tracks", Library())) = 1, 20000)
+                           Assert.Equal("Picked Song", Query("SELECT Title FROM Tracks", Library()))
+                       Finally
+                           mono_runtime_set_main_args(Args.Length, Args)
+                           ' Music Library Database reports back by starting the player, which is no second start here: it is ended
+                           WaitFor(Function() AddInTests.Running(Player).Length > 0, 10000)
+                           For Each Id As Integer In AddInTests.Running(Player).Concat(AddInTests.Running(Path.Combine(Path.GetDirectoryName(Player), "MusicLibraryDatabase.exe")))
+                               Process.GetProcessById(Id).Kill()
+                           Next
+                           File.WriteAllBytes(GeneralFunctions.strGlobalSettings, Settings)
+                           Directory.Delete(Picked, True)
+                       End Try
+                   End Sub)
+    End Sub
+
 End Class
