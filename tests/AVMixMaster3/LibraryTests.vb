@@ -89,7 +89,6 @@ Public Class LibraryTests
         OnUiThread(Sub()
                        NewLibrary("history", "One")
                        Query("INSERT INTO History (TrackID, Artist, Title, PlayDate) VALUES (1, 'Artist', 'Old', datetime('now', '-40 days')), (1, 'Artist', 'New', datetime('now', '-20 days'))", Library())
-                       Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Add-ins"))
                        Using Options As New frmOptions
                            Options.Show()
                            Options.tvSelectPanel.SelectedNode = Options.tvSelectPanel.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Media Library")
@@ -119,7 +118,6 @@ Public Class LibraryTests
                        Dim Moved As String = Path.Combine(Path.GetDirectoryName(Old), "moved", "medialibrary.mdb")
                        Directory.CreateDirectory(Path.GetDirectoryName(Moved))
                        Dim Settings As Byte() = File.ReadAllBytes(GeneralFunctions.strGlobalSettings)
-                       Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Add-ins"))
                        Try
                            ' Settings, Media Library, the "..." of the database location
                            Using Options As New frmOptions
