@@ -17,7 +17,7 @@ Public Class DeckPlayTests
 
     <Fact>
     Public Sub GaplessTurnedOnWithATrackLoadedPlaysItToItsEnd()
-        GeneralFunctions.strConn = Library("")
+        GeneralFunctions.strConn = Library("avmm3deckplay.mdb", "")
         Dim OutTime As Double = Settings.FaderOutTime
         Settings.FaderOutTime = 2
         Dim Track As String = SilentMp3(Folder(), "three seconds.mp3", 115)
@@ -46,7 +46,7 @@ Public Class DeckPlayTests
 
     <Fact>
     Public Sub VideoCountsDownInSeconds()
-        GeneralFunctions.strConn = Library("")
+        GeneralFunctions.strConn = Library("avmm3deckplay.mdb", "")
         Dim Tag As New GeneralFunctions.Tags(SilentMp3(Folder(), "video.mp3", 115)) With {.IsVideo = True}
         Using Host As New Form
             Dim Deck As New PlayerControl With {.ID = 3}
@@ -68,7 +68,7 @@ Public Class DeckPlayTests
     Public Sub PlayedTrackKeepsItsStoredBpmAndATappedBpmIsStored()
         Dim Stored As String = SilentMp3(Folder(), "stored bpm.mp3", 60)
         Dim Tapped As String = SilentMp3(Folder(), "tapped bpm.mp3", 60)
-        GeneralFunctions.strConn = Library("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType, BPM) VALUES " &
+        GeneralFunctions.strConn = Library("avmm3deckplay.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType, BPM) VALUES " &
             "('" & Stored & "', 'A', 'Stored', 'A', 'A', 'Pop', '00:01', 0, 0, 0, '2020', 'audio', 128), ('" & Tapped & "', 'B', 'Tapped', 'B', 'B', 'Pop', '00:01', 0, 0, 0, '2020', 'audio', 0)")
         Using Host As New Form
             Dim Deck As New PlayerControl With {.ID = 3}
@@ -105,7 +105,7 @@ Public Class DeckPlayTests
 
     <Fact>
     Public Sub FaderGraphsWithAllFadeTimesZeroAreDrawn()
-        GeneralFunctions.strConn = Library("")
+        GeneralFunctions.strConn = Library("avmm3deckplay.mdb", "")
         Dim Times As Double() = {Settings.FaderInTime, Settings.FaderOutTime, Settings.FaderTotalTime}
         Using Main As New frmMain, Options As New frmOptions
             Settings.FaderInTime = 0
@@ -150,19 +150,6 @@ Public Class DeckPlayTests
             Command.Parameters.AddWithValue("@URL", sURL)
             Return CInt(Command.ExecuteScalar())
         End Using
-    End Function
-
-    ' A copy of the library template the build puts beside the program, holding the given rows.
-    Private Function Library(ByVal Rows As String) As String
-        Dim File As String = Path.Combine(Path.GetTempPath(), "avmm3deckplay.mdb")
-        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
-        If Rows <> "" Then
-            Using Con As New SqliteConnection("Data Source=" & File)
-                Con.Open()
-                Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
-            End Using
-        End If
-        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
     End Function
 
     Private Function Folder() As String

@@ -2,7 +2,6 @@ Imports System.Data
 Imports System.Linq
 Imports System.Net
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports AV_Mix_Master_3
 
 ' The internet stand-in (Internet.exe beside the tests) on a free port, made the web proxy of the test run as http_proxy
@@ -44,16 +43,11 @@ Public Class InternetTests
     Implements IClassFixture(Of InternetStandIn)
 
     Public Sub New(ByVal StandIn As InternetStandIn)
-        Dim File As String = Path.Combine(Path.GetTempPath(), "avmm3internet.mdb")
-        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
-        Using Con As New SqliteConnection("Data Source=" & File)
-            Con.Open()
-            Call New SqliteCommand("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &
-                "('/music/1.mp3', 'Nova Lane', 'Summer Radio', 'City of Glass', 'Nova Lane', 'Pop', '03:10', 0, 0, 0, '2020', 'audio'), " &
-                "('/music/2.mp3', 'Kite Parade', 'Balloon Song', 'Balloons', 'Kite Parade', 'Pop', '02:50', 0, 0, 0, '2021', 'audio')", Con).ExecuteNonQuery()
-        End Using
+        Dim Connection As String = Library("avmm3internet.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &
+            "('/music/1.mp3', 'Nova Lane', 'Summer Radio', 'City of Glass', 'Nova Lane', 'Pop', '03:10', 0, 0, 0, '2020', 'audio'), " &
+            "('/music/2.mp3', 'Kite Parade', 'Balloon Song', 'Balloons', 'Kite Parade', 'Pop', '02:50', 0, 0, 0, '2021', 'audio')")
         ' the program's module (and the windows it makes) comes up on the program's UI thread, as in the program
-        OnUiThread(Sub() GeneralFunctions.strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File & ";")
+        OnUiThread(Sub() GeneralFunctions.strConn = Connection)
     End Sub
 
     <Fact>

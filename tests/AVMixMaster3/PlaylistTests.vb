@@ -36,6 +36,19 @@ Friend Module JobSetup
         If Failure IsNot Nothing Then Failure.Throw()
     End Sub
 
+    ' A copy of the library template the build puts beside the program, holding the given rows; its connection string.
+    Friend Function Library(ByVal Name As String, ByVal Rows As String) As String
+        Dim File As String = Path.Combine(Path.GetTempPath(), Name)
+        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
+        If Rows <> "" Then
+            Using Con As New SqliteConnection("Data Source=" & File)
+                Con.Open()
+                Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
+            End Using
+        End If
+        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
+    End Function
+
     ''' <summary>A copy of the library template beside the program, made the program's library, with a row for each title,
     ''' each a silent MP3 of two seconds by "Artist"; returns the tracks' files.</summary>
     Friend Function NewLibrary(ByVal sName As String, ParamArray Titles() As String) As String()

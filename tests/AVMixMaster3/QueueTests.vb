@@ -2,22 +2,10 @@ Imports System.Collections.Generic
 Imports System.Linq
 Imports System.Reflection
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports AV_Mix_Master_3
 
 ' The queue dialog, a short playlist started with /play, request text, and duplicates in the search list.
 Public Class QueueTests
-
-    ' A copy of the library template the build puts beside the program, holding the given rows.
-    Private Shared Function Library(ByVal Name As String, ByVal Rows As String) As String
-        Dim File As String = Path.Combine(Path.GetTempPath(), Name)
-        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
-        Using Con As New SqliteConnection("Data Source=" & File)
-            Con.Open()
-            Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
-        End Using
-        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
-    End Function
 
     Private Shared Function Row(ByVal sURL As String, ByVal sArtist As String, ByVal sTitle As String, ByVal sAlbum As String) As String
         Return "('" & sURL & "', '" & sArtist & "', '" & sTitle & "', '" & sAlbum & "', '" & sArtist & "', 'Pop', '00:02', 0, 0, 0, '1990', 'audio')"

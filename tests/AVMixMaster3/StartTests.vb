@@ -2,24 +2,10 @@ Imports System.Collections.ObjectModel
 Imports System.Linq
 Imports System.Reflection
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports Microsoft.VisualBasic.ApplicationServices
 Imports AV_Mix_Master_3
 
 Public Class StartTests
-
-    ' A copy of the library template the build puts beside the program, holding the given rows.
-    Private Shared Function Library(ByVal Name As String, ByVal Rows As String) As String
-        Dim File As String = Path.Combine(Path.GetTempPath(), Name)
-        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
-        If Rows <> "" Then
-            Using Con As New SqliteConnection("Data Source=" & File)
-                Con.Open()
-                Call New SqliteCommand(Rows, Con).ExecuteNonQuery()
-            End Using
-        End If
-        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & File & ";"
-    End Function
 
     ' Waits until a shown window (form or control) of the given text is on the test's display, then runs the xdotool
     ' commands on it (%1); returns its text.

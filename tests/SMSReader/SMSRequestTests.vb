@@ -1,7 +1,6 @@
 Imports System.Linq
 Imports System.Reflection
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports SMSReader
 Imports AV_Mix_Master_3
 
@@ -31,15 +30,9 @@ Public Class SMSRequestTests
 
     ' The request handed to a player's parser; the user shown in the playlist row it queued for the file, or Nothing.
     Private Shared Function Queued(ByVal Request As String, ByVal URL As String) As String
-        Dim File As String = Path.Combine(Path.GetTempPath(), "avmm3smsrequests.mdb")
-        IO.File.WriteAllBytes(File, IO.File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
-        Using Con As New SqliteConnection("Data Source=" & File)
-            Con.Open()
-            Call New SqliteCommand("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &
-                "('/music/vogue.mp3', 'Madonna', 'Vogue', 'I''m Breathless', 'Madonna', 'Pop', '04:50', 0, 0, 0, '1990', 'audio'), " &
-                "('/music/waterloo.mp3', 'ABBA', 'Waterloo', 'Waterloo', 'ABBA', 'Pop', '02:47', 0, 0, 0, '1974', 'audio')", Con).ExecuteNonQuery()
-        End Using
-        GeneralFunctions.strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File & ";"
+        GeneralFunctions.strConn = Library("avmm3smsrequests.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &
+            "('/music/vogue.mp3', 'Madonna', 'Vogue', 'I''m Breathless', 'Madonna', 'Pop', '04:50', 0, 0, 0, '1990', 'audio'), " &
+            "('/music/waterloo.mp3', 'ABBA', 'Waterloo', 'Waterloo', 'ABBA', 'Pop', '02:47', 0, 0, 0, '1974', 'audio')")
         Using Main As New frmMain
             Dim Handle As IntPtr = Main.Handle
             Main.ExternalSearchParse(Request)
