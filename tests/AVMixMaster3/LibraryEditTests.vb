@@ -17,9 +17,7 @@ Public Class LibraryEditTests
     Public Sub New(ByVal StandIn As InternetStandIn)
         File.WriteAllBytes(Library, File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
         For Each sTrack As String In Tracks
-            Dim Frame(416) As Byte
-            Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90
-            File.WriteAllBytes(sTrack, Enumerable.Repeat(Frame, 20).SelectMany(Function(f) f).ToArray)
+            SilentMp3(Folder, Path.GetFileName(sTrack), 20)
         Next
         Sql("INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES " &
             "('" & Tracks(0) & "', 'Nova Lane', 'Summer Radio', 'City of Glass', 'Nova Lane', 'Pop', '03:10', 0, 50, 0, '2020', 'audio'), " &

@@ -1,7 +1,6 @@
 Imports System.Data
 Imports System.Linq
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports AV_Mix_Master_3
 
 ' AV Mix Master keeps its library up to date: Search for New Files, and the watched folders' monitor.
@@ -86,22 +85,12 @@ Public Class LibraryUpkeepTests
     End Function
 
     Private Function Query(ByVal Sql As String) As DataTable
-        Dim Result As New DataTable
-        Using Connection As New SqliteConnection("Data Source=" & Library)
-            Connection.Open()
-            Result.Load(New SqliteCommand(Sql, Connection).ExecuteReader())
-        End Using
-        Return Result
+        Return Table(Sql, Library)
     End Function
 
     ' Silent MPEG-1 layer III frames under Music, titled with TagLib; returns the full path.
     Private Function Mp3(ByVal Name As String, ByVal Title As String) As String
-        Dim FullPath As String = Path.Combine(Music, Name)
-        Dim Frame(416) As Byte
-        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90 : Frame(3) = &HC4
-        Using Stream As New FileStream(FullPath, FileMode.Create)
-            For i As Integer = 1 To 40 : Stream.Write(Frame, 0, Frame.Length) : Next
-        End Using
+        Dim FullPath As String = SilentMp3(Music, Name, 40)
         Using Tagged As TagLib.File = TagLib.File.Create(FullPath)
             Tagged.Tag.Title = Title
             Tagged.Save()

@@ -69,6 +69,16 @@ Friend Module JobSetup
         Return Files.ToArray
     End Function
 
+    ''' <summary>What Sql reads from the library file, as a table.</summary>
+    Friend Function Table(ByVal Sql As String, ByVal Library As String) As DataTable
+        Dim Result As New DataTable
+        Using Connection As New SqliteConnection("Data Source=" & Library)
+            Connection.Open()
+            Result.Load(New SqliteCommand(Sql, Connection).ExecuteReader())
+        End Using
+        Return Result
+    End Function
+
     Friend Function Query(ByVal Sql As String, ByVal Library As String, ParamArray Values() As Object) As Object
         Using Con As New SqliteConnection("Data Source=" & Library)
             Con.Open()

@@ -1,7 +1,6 @@
 Imports System.Collections.ObjectModel
 Imports System.Data
 Imports System.Reflection
-Imports Mono.Data.Sqlite
 Imports MusicLibraryDatabase
 
 Public Class MusicLibraryDatabaseTests
@@ -27,12 +26,7 @@ Public Class MusicLibraryDatabaseTests
     End Sub
 
     Private Function Query(ByVal Sql As String) As DataTable
-        Dim Result As New DataTable
-        Using Connection As New SqliteConnection("Data Source=" & Library)
-            Connection.Open()
-            Result.Load(New SqliteCommand(Sql, Connection).ExecuteReader())
-        End Using
-        Return Result
+        Return Table(Sql, Library)
     End Function
 
     ''' <summary>The global settings file as AV Mix Master writes it, naming the library.</summary>
@@ -44,11 +38,7 @@ Public Class MusicLibraryDatabaseTests
     ''' <summary>Three seconds of silent MPEG-1 layer III frames, tagged with TagLib.</summary>
     Private Shared Sub MakeMp3(ByVal File As String, ByVal Artist As String, ByVal Title As String, ByVal Album As String, ByVal AlbumArtist As String,
                                ByVal Genre As String, ByVal Track As UInteger, ByVal Year As UInteger, Optional ByVal Popularity As Byte = 0)
-        Dim Frame(416) As Byte
-        Frame(0) = &HFF : Frame(1) = &HFB : Frame(2) = &H90 : Frame(3) = &HC4
-        Using Stream As New FileStream(File, FileMode.Create)
-            For i As Integer = 1 To 116 : Stream.Write(Frame, 0, Frame.Length) : Next
-        End Using
+        SilentMp3(Path.GetDirectoryName(File), Path.GetFileName(File), 116)
         Using Tagged As TagLib.File = TagLib.File.Create(File)
             Tagged.Tag.Performers = {Artist}
             Tagged.Tag.Title = Title
