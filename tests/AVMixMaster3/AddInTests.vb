@@ -24,20 +24,16 @@ Public Class AddInTests
         Dim Settings As String = Path.Combine(Folder, ".mono/registry/CurrentUser/software/vb and vba program settings/smsreader/settings")
         Directory.CreateDirectory(Settings)
         File.WriteAllText(Path.Combine(Settings, "values.xml"), "<values><value name=""PortName"" type=""string"">" & Folder & "/ttySMS</value></values>")
-        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
-        Dim Phone As Process = Nothing
+        Dim Phone As Process() = PhoneOnPair(Folder)
         Dim Home As String = Environment.GetEnvironmentVariable("HOME")
         Try
-            Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
-            Phone = Process.Start(New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder) With {.UseShellExecute = False,
-                .WorkingDirectory = Bin, .RedirectStandardOutput = True})
             Using Main As New frmMain
                 AV_Mix_Master_3.My.MySettings.Default.AddinFolders = "SMSReader;"
                 Environment.SetEnvironmentVariable("HOME", Folder)
                 Main.AddInStart()
                 Environment.SetEnvironmentVariable("HOME", Home)
                 ' the reader runs and asks the phone for its model
-                Dim Line As Threading.Tasks.Task(Of String) = Phone.StandardOutput.ReadLineAsync()
+                Dim Line As Threading.Tasks.Task(Of String) = Phone(1).StandardOutput.ReadLineAsync()
                 Assert.True(Line.Wait(30000), "the add-in did not start")
                 Assert.Equal("phone < AT+GMM", Line.Result)
                 Assert.Single(Running(Reader))
@@ -50,8 +46,7 @@ Public Class AddInTests
             Environment.SetEnvironmentVariable("HOME", Home)
             AV_Mix_Master_3.My.MySettings.Default.AddinFolders = ""
             For Each Id As Integer In Running(Reader) : Process.GetProcessById(Id).Kill() : Next
-            If Phone IsNot Nothing Then Phone.Kill()
-            Pair.Kill()
+            For Each Part As Process In Phone : Part.Kill() : Next
         End Try
     End Sub
 

@@ -91,6 +91,15 @@ Friend Module JobSetup
         End Using
     End Function
 
+    ' The phone stand-in on a pseudo-terminal pair that socat makes in Folder (the reader's end Folder/ttySMS), answering
+    ' from the *.pdu files in Folder; sArgs adds its model, battery and signal. Returns socat and the phone.
+    Friend Function PhoneOnPair(ByVal Folder As String, Optional ByVal sArgs As String = "") As Process()
+        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
+        Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
+        Return {Pair, Process.Start(New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder & sArgs) With {.UseShellExecute = False,
+            .WorkingDirectory = Path.GetDirectoryName(GetType(frmMain).Assembly.Location), .RedirectStandardOutput = True})}
+    End Function
+
     ' Silent MPEG-1 Layer III frames (128 kbit/s, 44.1 kHz, 417 bytes, 26 ms each).
     Friend Function SilentMp3(ByVal Folder As String, ByVal sName As String, ByVal iFrames As Integer) As String
         Dim sFile As String = Path.Combine(Folder, sName)

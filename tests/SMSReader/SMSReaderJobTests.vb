@@ -28,13 +28,9 @@ Public Class SMSReaderJobTests
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderjobphone")
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
-        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
-        Dim Phone As Process = Nothing
+        Dim Phone As Process() = PhoneOnPair(Folder, " ""Nokia 6230i"" 80 21")
         Dim Saved As String() = {GetSetting("SMSReader", "Settings", "PortName", ""), GetSetting("SMSReader", "Settings", "Interval", "")}
         Try
-            Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
-            Phone = Process.Start(New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder & " ""Nokia 6230i"" 80 21") With {.UseShellExecute = False,
-                .WorkingDirectory = Path.GetDirectoryName(GetType(Form1).Assembly.Location), .RedirectStandardOutput = True})
             Threading.Thread.Sleep(1500)
             ' the settings the reader starts with: its port, reading every 10 s (the shortest it offers)
             SaveSetting("SMSReader", "Settings", "PortName", Folder & "/ttySMS")
@@ -58,8 +54,7 @@ Public Class SMSReaderJobTests
         Finally
             If Saved(0) <> "" Then SaveSetting("SMSReader", "Settings", "PortName", Saved(0))
             If Saved(1) <> "" Then SaveSetting("SMSReader", "Settings", "Interval", Saved(1))
-            If Phone IsNot Nothing Then Phone.Kill()
-            Pair.Kill()
+            For Each Part As Process In Phone : Part.Kill() : Next
         End Try
     End Sub
 

@@ -71,13 +71,8 @@ Public Class SMSReaderTests
         Directory.CreateDirectory(Folder)
         File.WriteAllText(Path.Combine(Folder, "01.pdu"), Pdu("1316325476F8", Date.UtcNow, MadonnaVogue).Trim())
         ' the phone stand-in on a pseudo-terminal pair
-        Dim Pair As Process = Process.Start("socat", "PTY,link=" & Folder & "/ttySMS,raw,echo=0 PTY,link=" & Folder & "/ttyPhone,raw,echo=0")
-        Dim Phone As Process = Nothing
+        Dim Phone As Process() = PhoneOnPair(Folder)
         Try
-            Do Until File.Exists(Folder & "/ttyPhone") : Threading.Thread.Sleep(50) : Loop
-            Dim Start As New ProcessStartInfo("mono", "Phone.exe " & Folder & "/ttyPhone " & Folder) With {.UseShellExecute = False,
-                .WorkingDirectory = Path.GetDirectoryName(GetType(Form1).Assembly.Location), .RedirectStandardOutput = True}
-            Phone = Process.Start(Start)
             Threading.Thread.Sleep(1500)
             bIsUserRegistered = False
             Using Reader As Form1 = NewReader(UsersDatabase())
@@ -91,8 +86,7 @@ Public Class SMSReaderTests
             End Using
             Assert.True(File.Exists(Path.Combine(Folder, "01.pdu")))
         Finally
-            If Phone IsNot Nothing Then Phone.Kill()
-            Pair.Kill()
+            For Each Part As Process In Phone : Part.Kill() : Next
         End Try
     End Sub
 
