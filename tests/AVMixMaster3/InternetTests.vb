@@ -76,16 +76,16 @@ Public Class InternetTests
     End Sub
 
     <Fact>
-    Public Sub AlbumArtSearchListsTheImagesFound()
+    Public Sub AlbumArtSearchWithThreeResultsListsThemAll()
         Using Images As New frmImages
-            Images.tsSearchText.Text = "Nova Lane City of Glass"
+            Images.tsSearchText.Text = "nova lane"
             Images.tsSearchGo.PerformClick()
             Dim Clock As Stopwatch = Stopwatch.StartNew()
-            Do Until Images.tsSearchGo.Enabled OrElse Clock.ElapsedMilliseconds > 10000
+            Do Until Images.tsSearchGo.Enabled OrElse Clock.ElapsedMilliseconds > 15000
                 Application.DoEvents()
             Loop
-            Assert.Equal("2 items found", Images.lblInfo.Text)
-            Assert.Equal(2, Images.lowresImageList.Images.Count)
+            Assert.Equal("3 items found", Images.lblInfo.Text)
+            Assert.Equal(3, Images.lowresImageList.Images.Count)
         End Using
     End Sub
 

@@ -43,19 +43,6 @@ Public Class LibraryEditTests
     End Sub
 
     <Fact>
-    Public Sub AlbumArtSearchWithThreeResultsListsThemAll()
-        Using Images As New frmImages
-            Images.tsSearchText.Text = "nova lane"
-            Images.tsSearchGo.PerformClick()
-            Dim Clock As Stopwatch = Stopwatch.StartNew()
-            Do Until Images.tsSearchGo.Enabled OrElse Clock.ElapsedMilliseconds > 15000
-                Application.DoEvents()
-            Loop
-            Assert.Equal("3 items found", Images.lblInfo.Text)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub PlaylistRestoredAfterAnAbnormalEndIsCountedInTheStatusLine()
         Dim Saved As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "AVMM3.m3u")
         File.WriteAllLines(Saved, Tracks)
