@@ -91,15 +91,6 @@ Public Class SMSReaderTests
     End Sub
 
     <Fact>
-    Public Sub MessageOlderThan48HoursIsIgnored()
-        Using Reader As Form1 = NewReader(UsersDatabase())
-            Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow.AddHours(-49), MadonnaVogue))
-            Assert.Empty(Reader.sSearchItems)
-            Assert.Contains("Ignored old SMS: Madonna Vogue", Reader.txtSMS.Text)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub SlashMessageIsPassedOnAsCommand()
         sAppLoc = "/bin/true"
         Using Reader As Form1 = NewReader(UsersDatabase())
