@@ -418,7 +418,7 @@ Partial Public Class PlayerControl
             bIsUserPaused = True
 
             ' Pausing a cued deck returns to the Manual Cue marker if it exists, otherwise to the
-            ' " Cue" marker.
+            ' "Cue" marker.
             If _cued Then
 
                 _cued = False
@@ -431,8 +431,8 @@ Partial Public Class PlayerControl
 
                     Bass.BASS_ChannelSetPosition(strm, WF.GetMarker("Manual Cue"))
 
-                ElseIf WF.GetMarker(" Cue") <> -1 Then
-                    Bass.BASS_ChannelSetPosition(strm, WF.GetMarker(" Cue"))
+                ElseIf WF.GetMarker("Cue") <> -1 Then
+                    Bass.BASS_ChannelSetPosition(strm, WF.GetMarker("Cue"))
 
                 End If
 

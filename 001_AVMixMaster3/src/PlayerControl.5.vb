@@ -56,7 +56,7 @@ Partial Public Class PlayerControl
                     Bass.BASS_ChannelSetPosition(strm, mouseClickByte)
                     beginpos = mouseClickByte
                     ' In cue mode a left click also records a "Manual Cue" marker, which the cue
-                    ' button prefers over " Cue".
+                    ' button prefers over "Cue".
                     If _cued Then
                         WF.AddMarker("Manual Cue", mouseClickByte)
                         DrawWaveNOW(True)
@@ -338,11 +338,11 @@ Partial Public Class PlayerControl
                 Dim bytes As Long
 
                 ' GetMarker returns -1 when the marker is absent. A "Manual Cue" set by clicking
-                ' the waveform in cue mode takes precedence over the " Cue" marker.
+                ' the waveform in cue mode takes precedence over the "Cue" marker.
                 If WF.GetMarker("Manual Cue") <> -1 Then
                     bytes = WF.GetMarker("Manual Cue")
                 Else
-                    bytes = WF.GetMarker(" Cue")
+                    bytes = WF.GetMarker("Cue")
                 End If
 
                 Bass.BASS_ChannelSetPosition(strm, bytes)
@@ -774,8 +774,8 @@ Partial Public Class PlayerControl
     End Sub
 
     Private Sub cmbMarkers_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMarkers.SelectionChangeCommitted
-        ' " Cue" and " End" carry a leading space and cannot be removed.
-        If cmbMarkers.SelectedItem = " Cue" Or cmbMarkers.SelectedItem = " End" Then
+        ' "Cue" and "End" cannot be removed.
+        If cmbMarkers.SelectedItem = "Cue" Or cmbMarkers.SelectedItem = "End" Then
             Me.btnMarkerRemove.Enabled = False
         Else
             Me.btnMarkerRemove.Enabled = True

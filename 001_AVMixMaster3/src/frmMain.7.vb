@@ -207,8 +207,6 @@ Partial Public Class frmMain
         ' last activated Tags object does nothing, which keeps the frequent calls during random
         ' fill cheap.
         If tagLastActivated Is Player.MediaTags Then Exit Sub ' player already active, get out of here!
-        ' A player whose track has ended (waiting for a new one) has nothing to play.
-        If Player.bMediaEnded Then Exit Sub
 
         tagLastActivated = Player.MediaTags
 
@@ -233,7 +231,8 @@ Partial Public Class frmMain
             iActivePlayer = .ID
             .IsActive = True
             If .PlayMode = 1 Then
-                .PlayNow()
+                ' A player whose track has ended (waiting for a new one) is active, with nothing to play.
+                If Not .bMediaEnded Then .PlayNow()
                 If (bFadeInProgress = False) Then
                     If (.Volume = 0) Then .Volume = 100
                 End If
@@ -918,7 +917,13 @@ Partial Public Class frmMain
         While Me.lvPlayList.Items.Count <= 1 And GeneralFunctions.bAutoFillActive
             Application.DoEvents()
         End While
-        If lvPlayList.Items.Count = 0 Then Exit Sub
+        If lvPlayList.Items.Count = 0 Then
+            ' Nothing to load: the decks no longer read "Loading", and a track waiting on player 2 is the one played.
+            WMP1.lblCountDown.Text = "- 00:00"
+            WMP2.lblCountDown.Text = If(WMP2.URL Is Nothing, "- 00:00", "- " & WMP2.MediaTags.Duration)
+            If WMP2.URL IsNot Nothing Then iActivePlayer = 2
+            Exit Sub
+        End If
 
         ' start playing player1
         PlayNow(lvPlayList.Items(0))

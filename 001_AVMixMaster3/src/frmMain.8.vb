@@ -321,6 +321,9 @@ Partial Public Class frmMain
         ' With no track loaded in WMP1, StartAutoPlay runs before the active player is started.
         If WMP1.URL Is Nothing Then
             StartAutoPlay()
+        ElseIf If(iActivePlayer = 1, WMP1, WMP2).bMediaEnded And lvPlayList.Items.Count > 0 Then
+            ' The active player's track has ended: the playlist's next track plays on it.
+            PlayNow(lvPlayList.Items(0))
         End If
 
         If iActivePlayer = 1 Then

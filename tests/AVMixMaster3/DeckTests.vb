@@ -62,6 +62,37 @@ Public Class DeckTests
         Sampler.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub CueAgainAndPauseOnACuedDeckGoBackToTheCuePoint()
+        Dim Track As String = NewLibrary("cue", "Cue")(0)
+        SilentMp3(Path.GetDirectoryName(Track), "Cue.mp3", 385)
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = True
+        Dim Host As New Form
+        Dim Deck As New PlayerControl With {.ID = 3}
+        Host.Controls.Add(Deck)
+        Host.Show()
+        Assert.True(Deck.NewMedia(New GeneralFunctions.Tags(Track)))
+        ' the waveform drawn, with its markers
+        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        Do Until Deck.PictureBoxWave.Image IsNot Nothing OrElse Clock.ElapsedMilliseconds > 5000
+            Application.DoEvents()
+        Loop
+        Dim CuePressed As Action = Sub() GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Deck.btnCue, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Dim Position As Func(Of Long) = Function() Un4seen.Bass.Bass.BASS_ChannelGetPosition(Deck.BassChannel)
+        ' the first Cue plays from the cue point (the start)
+        CuePressed()
+        Dim CuePoint As Long = Position()
+        WaitFor(Function() False, 600)
+        Assert.True(Position() > CuePoint)
+        ' again, and paused: back to the cue point each time
+        CuePressed()
+        Assert.InRange(Position(), 0, CuePoint + 20000)
+        WaitFor(Function() False, 600)
+        Deck.btnPlay.PerformClick()
+        Assert.InRange(Position(), 0, CuePoint + 20000)
+        Host.Close()
+    End Sub
+
     Private Sub Raise(ByVal Item As ToolStripItem, ByVal sMethod As String, ByVal e As EventArgs)
         GetType(ToolStripItem).GetMethod(sMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Item, {e})
     End Sub
