@@ -512,6 +512,7 @@ Public Class Form1
 
     Private Sub btnFormUserDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFormUserDB.Click
         Dim frmDB As New frmDB
+        frmDB.UsersTableAdapter.Connection.ConnectionString = strConn
         frmDB.ShowDialog()
 
     End Sub

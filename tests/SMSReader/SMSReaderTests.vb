@@ -1,5 +1,6 @@
 Imports System.Linq
 Imports Mono.Data.Sqlite
+Imports System.Windows.Forms
 Imports SMSReader
 
 Public Class SMSReaderTests
@@ -112,14 +113,20 @@ Public Class SMSReaderTests
     End Sub
 
     <Fact>
-    Public Sub UserDatabaseWindowListsUsersAndSavesEditOnClosing()
+    Public Sub UserDatabaseWindowListsTheSenderJustStoredAndSavesEditOnClosing()
         Dim Users As String = UsersDatabase()
-        SMSReader.My.MySettings.Default("usersConnectionString") = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Users
-        Dim Window As New frmDB
-        Window.Show()
-        Assert.Equal("alice", Window.DataGridView1.Rows(0).Cells(1).Value)
-        Window.UsersDataSet.Users(0).User = "carol"
-        Window.Close()
+        Dim Listed As String() = Nothing
+        Using Reader As Form1 = NewReader(Users)
+            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, QueenForBob))
+            Answer(Sub(Window)
+                       Listed = CType(Window, frmDB).DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray()
+                       CType(Window, frmDB).UsersDataSet.Users(0).User = "carol"
+                       Window.Close()
+                   End Sub)
+            ' the reader's button handler (its window is not shown: a hidden button takes no click)
+            GetType(Form1).GetMethod("btnFormUserDB_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Reader, {Reader.btnFormUserDB, EventArgs.Empty})
+        End Using
+        Assert.Equal({"alice", "bob"}, Listed)
         Assert.Equal("carol", Query(Users, "SELECT [User] FROM Users WHERE Phone = '0612345678'"))
     End Sub
 
