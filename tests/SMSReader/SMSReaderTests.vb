@@ -56,16 +56,6 @@ Public Class SMSReaderTests
     End Sub
 
     <Fact>
-    Public Sub UnknownNumberIsMaskedAndNotStored()
-        Dim Users As String = UsersDatabase()
-        Using Reader As Form1 = NewReader(Users)
-            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, MadonnaVogue))
-            Assert.Equal({"Madonna Vogue user=xxxxx4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
-        End Using
-        Assert.Equal(1L, Query(Users, "SELECT COUNT(*) FROM Users"))
-    End Sub
-
-    <Fact>
     Public Sub ListedMessageFromKnownNumberBecomesEntryAndStaysOnPhoneUnregistered()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderphone")
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
@@ -128,19 +118,6 @@ Public Class SMSReaderTests
         End Using
         Assert.Equal({"alice", "bob"}, Listed)
         Assert.Equal("carol", Query(Users, "SELECT [User] FROM Users WHERE Phone = '0612345678'"))
-    End Sub
-
-    <Fact>
-    Public Sub TestRequestIsPlacedFirst()
-        Dim Reader As Form1 = SMSReader.My.MyProject.Forms.Form1
-        sDefaultText = "SMS Request"
-        Reader.sSearchItems.Add("ABBA user=alice")
-        Using Request As New frmSendRequest
-            Request.Show()
-            Request.TextBox2.Text = "Queen"
-            Request.btnRequest.PerformClick()
-        End Using
-        Assert.Equal("Queen user SMSUser text SMS Request", Reader.sSearchItems(0))
     End Sub
 
 End Class

@@ -51,8 +51,11 @@ Public Class SMSRequestTests
         Using Reader As Form1 = NewReader()
             bMaskPhone = True
             Reader.DecodeSMS(Pdu("04", "1386674523F1", "00", Date.UtcNow, "0D" & "CD30F9ED768741D6F7B95E06"))
+            Assert.Equal({"Madonna Vogue user=xxxxx4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
             Assert.Equal("xxxxx4321", Queued(Reader.sSearchItems(0), "/music/vogue.mp3"))
         End Using
+        ' the unknown number is not stored
+        Assert.Null(Query("SELECT [User] FROM Users WHERE Phone = '0687654321'", Path.Combine(Path.GetTempPath(), "smsrequestusers.mdb")))
     End Sub
 
     <Fact>
@@ -77,19 +80,22 @@ Public Class SMSRequestTests
     End Sub
 
     <Fact>
-    Public Sub TestRequestWithTheDefaultUserIsQueuedAndAnEmptyOneIsNotSent()
+    Public Sub TestRequestWithTheDefaultUserIsPlacedFirstAndQueuedAndAnEmptyOneIsNotSent()
         Dim Reader As Form1 = SMSReader.My.MyProject.Forms.Form1
         Reader.sSearchItems.Clear()
+        sDefaultText = "SMS Request"
         Using Request As New frmSendRequest
             Request.Show()
             Request.btnRequest.PerformClick()
         End Using
         Assert.Empty(Reader.sSearchItems)
+        Reader.sSearchItems.Add("Queen user=alice")
         Using Request As New frmSendRequest
             Request.Show()
             Request.TextBox2.Text = "ABBA Waterloo"
             Request.btnRequest.PerformClick()
         End Using
+        Assert.Equal({"ABBA Waterloo user SMSUser text SMS Request", "Queen user=alice"}, Reader.sSearchItems.ToArray())
         Assert.Equal("SMSUser", Queued(Reader.sSearchItems(0), "/music/waterloo.mp3"))
     End Sub
 
