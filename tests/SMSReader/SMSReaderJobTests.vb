@@ -23,13 +23,22 @@ Public Class SMSReaderJobTests
         Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & File
     End Function
 
+    ''' <summary>Puts back the reader's settings as GetAllSettings read them before a test (Nothing: none, nor their key): the reader
+    ''' in the test process saves them to the runner's own registry (~/.mono), where its user keeps theirs.</summary>
+    Friend Shared Sub PutBackSettings(ByVal Saved As String(,))
+        If GetAllSettings("SMSReader", "Settings") IsNot Nothing Then DeleteSetting("SMSReader", If(Saved Is Nothing, Nothing, "Settings"))
+        For i As Integer = 0 To If(Saved Is Nothing, -1, Saved.GetUpperBound(0))
+            SaveSetting("SMSReader", "Settings", Saved(i, 0), Saved(i, 1))
+        Next
+    End Sub
+
     <Fact>
     Public Sub StartShowsThePhonesStatusAndTheTimerReadsNewMessages()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderjobphone")
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
         Dim Phone As Process() = PhoneOnPair(Folder, " ""Nokia 6230i"" 80 21")
-        Dim Saved As String() = {GetSetting("SMSReader", "Settings", "PortName", ""), GetSetting("SMSReader", "Settings", "Interval", "")}
+        Dim Saved As String(,) = GetAllSettings("SMSReader", "Settings")
         Try
             Threading.Thread.Sleep(1500)
             ' the settings the reader starts with: its port, reading every 10 s (the shortest it offers)
@@ -52,8 +61,7 @@ Public Class SMSReaderJobTests
                 Reader.SerialPort1.Close()
             End Using
         Finally
-            If Saved(0) <> "" Then SaveSetting("SMSReader", "Settings", "PortName", Saved(0))
-            If Saved(1) <> "" Then SaveSetting("SMSReader", "Settings", "Interval", Saved(1))
+            PutBackSettings(Saved)
             For Each Part As Process In Phone : Part.Kill() : Next
         End Try
     End Sub

@@ -101,13 +101,18 @@ Public Class SMSRequestTests
 
     <Fact>
     Public Sub ChangedReadingIntervalIsSavedOnClosing()
-        Using Reader As Form1 = NewReader()
-            Reader.numInterval.Value = 30
-            GetType(Form1).GetMethod("Form1_FormClosing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Reader,
-                {Reader, New FormClosingEventArgs(CloseReason.UserClosing, False)})
-        End Using
-        ' under the reader's own name, as its next start reads it
-        Assert.Equal("30", GetSetting("SMSReader", "Settings", "Interval"))
+        Dim Saved As String(,) = GetAllSettings("SMSReader", "Settings")
+        Try
+            Using Reader As Form1 = NewReader()
+                Reader.numInterval.Value = 30
+                GetType(Form1).GetMethod("Form1_FormClosing", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Reader,
+                    {Reader, New FormClosingEventArgs(CloseReason.UserClosing, False)})
+            End Using
+            ' under the reader's own name, as its next start reads it
+            Assert.Equal("30", GetSetting("SMSReader", "Settings", "Interval"))
+        Finally
+            SMSReaderJobTests.PutBackSettings(Saved)
+        End Try
     End Sub
 
 End Class
