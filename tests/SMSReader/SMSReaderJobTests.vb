@@ -6,7 +6,7 @@ Imports SMSReader
 
 Public Class SMSReaderJobTests
 
-    ' An SMS-DELIVER PDU as the phone lists it, sent now from +31612345678 (alice's number, 0612345678) reading "Madonna Vogue".
+    ' An SMS-DELIVER PDU as the phone lists it, sent now from +31612345678 (0612345678, not in its users database) reading "Madonna Vogue".
     Private Shared Function MadonnaVogue() As String
         Dim Stamp As String = ""
         For Each Part As Integer In {Date.UtcNow.Year Mod 100, Date.UtcNow.Month, Date.UtcNow.Day, Date.UtcNow.Hour, Date.UtcNow.Minute, Date.UtcNow.Second}
