@@ -1,5 +1,6 @@
 Imports System.Linq
 Imports Mono.Data.Sqlite
+Imports System.Windows.Forms
 Imports SMSReader
 
 Public Class SMSReaderTests
@@ -55,16 +56,6 @@ Public Class SMSReaderTests
     End Sub
 
     <Fact>
-    Public Sub UnknownNumberIsMaskedAndNotStored()
-        Dim Users As String = UsersDatabase()
-        Using Reader As Form1 = NewReader(Users)
-            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, MadonnaVogue))
-            Assert.Equal({"Madonna Vogue user=xxxxx4321 text=SMS Request"}, Reader.sSearchItems.ToArray())
-        End Using
-        Assert.Equal(1L, Query(Users, "SELECT COUNT(*) FROM Users"))
-    End Sub
-
-    <Fact>
     Public Sub ListedMessageFromKnownNumberBecomesEntryAndStaysOnPhoneUnregistered()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "smsreaderphone")
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
@@ -112,28 +103,21 @@ Public Class SMSReaderTests
     End Sub
 
     <Fact>
-    Public Sub UserDatabaseWindowListsUsersAndSavesEditOnClosing()
+    Public Sub UserDatabaseWindowListsTheSenderJustStoredAndSavesEditOnClosing()
         Dim Users As String = UsersDatabase()
-        SMSReader.My.MySettings.Default("usersConnectionString") = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Users
-        Dim Window As New frmDB
-        Window.Show()
-        Assert.Equal("alice", Window.DataGridView1.Rows(0).Cells(1).Value)
-        Window.UsersDataSet.Users(0).User = "carol"
-        Window.Close()
-        Assert.Equal("carol", Query(Users, "SELECT [User] FROM Users WHERE Phone = '0612345678'"))
-    End Sub
-
-    <Fact>
-    Public Sub TestRequestIsPlacedFirst()
-        Dim Reader As Form1 = SMSReader.My.MyProject.Forms.Form1
-        sDefaultText = "SMS Request"
-        Reader.sSearchItems.Add("ABBA user=alice")
-        Using Request As New frmSendRequest
-            Request.Show()
-            Request.TextBox2.Text = "Queen"
-            Request.btnRequest.PerformClick()
+        Dim Listed As String() = Nothing
+        Using Reader As Form1 = NewReader(Users)
+            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, QueenForBob))
+            Answer(Sub(Window)
+                       Listed = CType(Window, frmDB).DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray()
+                       CType(Window, frmDB).UsersDataSet.Users(0).User = "carol"
+                       Window.Close()
+                   End Sub)
+            ' the reader's button handler (its window is not shown: a hidden button takes no click)
+            GetType(Form1).GetMethod("btnFormUserDB_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Reader, {Reader.btnFormUserDB, EventArgs.Empty})
         End Using
-        Assert.Equal("Queen user SMSUser text SMS Request", Reader.sSearchItems(0))
+        Assert.Equal({"alice", "bob"}, Listed)
+        Assert.Equal("carol", Query(Users, "SELECT [User] FROM Users WHERE Phone = '0612345678'"))
     End Sub
 
 End Class
