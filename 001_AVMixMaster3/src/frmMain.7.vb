@@ -207,6 +207,9 @@ Partial Public Class frmMain
         ' last activated Tags object does nothing, which keeps the frequent calls during random
         ' fill cheap.
         If tagLastActivated Is Player.MediaTags Then Exit Sub ' player already active, get out of here!
+        ' A player whose track has ended (waiting for a new one) has nothing to play: a fade does not make it active, only
+        ' the end of the other player's track (which sets its IsActive first) does, without playing it again.
+        If Player.bMediaEnded And Not Player.IsActive Then Exit Sub
 
         tagLastActivated = Player.MediaTags
 
@@ -231,7 +234,6 @@ Partial Public Class frmMain
             iActivePlayer = .ID
             .IsActive = True
             If .PlayMode = 1 Then
-                ' A player whose track has ended (waiting for a new one) is active, with nothing to play.
                 If Not .bMediaEnded Then .PlayNow()
                 If (bFadeInProgress = False) Then
                     If (.Volume = 0) Then .Volume = 100

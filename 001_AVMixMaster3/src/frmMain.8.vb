@@ -321,8 +321,8 @@ Partial Public Class frmMain
         ' With no track loaded in WMP1, StartAutoPlay runs before the active player is started.
         If WMP1.URL Is Nothing Then
             StartAutoPlay()
-        ElseIf If(iActivePlayer = 1, WMP1, WMP2).bMediaEnded And lvPlayList.Items.Count > 0 Then
-            ' The active player's track has ended: the playlist's next track plays on it.
+        ElseIf lvPlayList.Items.Count > 0 AndAlso (If(iActivePlayer = 1, WMP1, WMP2).bMediaEnded Or If(iActivePlayer = 1, WMP1, WMP2).URL Is Nothing) Then
+            ' The active player has no track to play (it has ended, or none was loaded): the playlist's next track plays on it.
             PlayNow(lvPlayList.Items(0))
         End If
 

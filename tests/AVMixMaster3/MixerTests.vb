@@ -6,7 +6,7 @@ Imports AV_Mix_Master_3
 Public Class MixerTests
 
     ' The main window's decks filled from a playlist of two-second tracks (or of iFrames silent frames) as the program fills them, the first one playing.
-    Private Function Playing(ByVal sName As String, Optional ByVal iFrames As Integer = 77) As frmMain
+    Friend Shared Function Playing(ByVal sName As String, Optional ByVal iFrames As Integer = 77) As frmMain
         Dim Main As frmMain = MainWithPlaylist(sName, "One", "Two", "Three", "Four")
         For Each Item As ListViewItem In Main.lvPlayList.Items
             SilentMp3(Path.GetDirectoryName(Item.Tag), Path.GetFileName(Item.Tag), iFrames)
@@ -19,7 +19,7 @@ Public Class MixerTests
         Return Main
     End Function
 
-    Private Sub Halt(ByVal Main As frmMain)
+    Friend Shared Sub Halt(ByVal Main As frmMain)
         Main.btnMixerStopPlayPerformClick()
         WaitFor(Function() Not Main.bgFader.IsBusy)
     End Sub
@@ -53,70 +53,6 @@ Public Class MixerTests
                        Assert.Equal("Three", Main.WMP1.MediaTags.Title)
                        Assert.False(Main.WMP1.IsPlaying)
                        Halt(Main)
-                   End Sub)
-    End Sub
-
-    ' The main window after its playlist ran out: "Two" skipped to, then "Three" played on the first deck; "Four" and then
-    ' "One" queued again.
-    Private Function BothEnded(ByVal sName As String) As frmMain
-        Dim Main As frmMain = Playing(sName)
-        Main.btnMixerSkipPerformClick()
-        WaitFor(Function() Not Main.bgFader.IsBusy)
-        Dim Queued As ListViewItem() = Main.lvPlayList.Items.Cast(Of ListViewItem).ToArray
-        Main.lvPlayList.Items.Clear()
-        WaitFor(Function() Main.WMP1.bMediaEnded And Main.WMP2.bMediaEnded, 10000)
-        Main.lvPlayList.Items.AddRange(Queued)
-        Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Path.Combine(Path.GetDirectoryName(Main.WMP1.URL), "One.mp3")))
-        Return Main
-    End Function
-
-    <Fact>
-    Public Sub PlayNowAfterBothDecksEndedPlaysOnTheActiveDeckWithoutRequeueingTheEndedTrack()
-        OnUiThread(Sub()
-                       Dim Main As frmMain = BothEnded("playnowended")
-                       Main.PlayNow(Main.lvPlayList.Items(1))
-                       Assert.Equal({"Four"}, Titles(Main.lvPlayList))
-                       Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "One", Main.WMP1, Main.WMP2)
-                       Assert.True(Deck.IsActive AndAlso Deck.IsPlaying)
-                       Assert.Equal("Player " & Deck.ID & ": Active", If(Deck Is Main.WMP1, Main.lblPlayer1ActivityStatus, Main.lblPlayer2ActivityStatus).Text)
-                       Halt(Main)
-                   End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub PlayAfterBothDecksEndedPlaysTheQueuedTracksInOrder()
-        OnUiThread(Sub()
-                       Dim Main As frmMain = BothEnded("playended")
-                       Main.btnMixerStartPlayPerformClick()
-                       Dim Deck As PlayerControl = If(Main.WMP1.IsActive, Main.WMP1, Main.WMP2)
-                       Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
-                       Assert.Equal("Four", Deck.MediaTags.Title)
-                       Assert.True(Deck.IsPlaying)
-                       ' the next one follows on the other deck before the end
-                       WaitFor(Function() Other.MediaTags.Title = "One")
-                       Assert.Equal("One", Other.MediaTags.Title)
-                       Assert.Empty(Main.lvPlayList.Items)
-                       Halt(Main)
-                   End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub PlayWithPlayer1EmptyPlaysTheTrackWaitingOnPlayer2()
-        OnUiThread(Sub()
-                       Dim Track As String = NewLibrary("waiting", "One")(0)
-                       GeneralFunctions.bAutoFillActive = False
-                       ' Kept, not disposed: its players' syncs may still call on it later.
-                       Dim Main As New frmMain
-                       RemoveHandler Main.Load, AddressOf Main.frmMain_load
-                       Dim Handle As IntPtr = Main.Handle
-                       ' player 1 is the active one, as at the program's start
-                       GetType(frmMain).GetField("iActivePlayer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, 1)
-                       Main.PlayNext(GeneralFunctions.MakeLvItem(Track))
-                       Main.btnMixerStartPlayPerformClick()
-                       Assert.True(Main.WMP2.IsPlaying)
-                       Assert.DoesNotContain("Loading", {Main.WMP1.lblCountDown.Text, Main.WMP2.lblCountDown.Text})
-                       Main.WMP2.StopNow()
-                       Main.Hide()
                    End Sub)
     End Sub
 

@@ -76,6 +76,26 @@ Public Class QueueTests
     End Sub
 
     <Fact>
+    Public Sub PlayWithPlayer1EmptyPlaysTheTrackWaitingOnPlayer2()
+        Dim Track As String = SilentMp3(Folder(), "waiting.mp3", 80)
+        GeneralFunctions.strConn = Library("avmm3waiting.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
+        GeneralFunctions.bAutoFillActive = False
+        ' Kept, not disposed: its players' syncs may still call on it later.
+        Dim Form As New frmMain
+        RemoveHandler Form.Load, AddressOf Form.frmMain_load
+        Dim Handle As IntPtr = Form.Handle
+        ' player 1 is the active one, as at the program's start
+        GetType(frmMain).GetField("iActivePlayer", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, 1)
+        Form.PlayNext(GeneralFunctions.MakeLvItem(Track))
+        Form.btnMixerStartPlayPerformClick()
+        Assert.True(Form.WMP2.IsPlaying)
+        Assert.DoesNotContain("Loading", {Form.WMP1.lblCountDown.Text, Form.WMP2.lblCountDown.Text})
+        Form.WMP2.StopNow()
+        Form.Hide()
+    End Sub
+
+    <Fact>
     Public Sub RequestWithoutUserOrTextKeepsThemEmpty()
         Dim Track As String = SilentMp3(Folder(), "vogue.mp3", 80)
         GeneralFunctions.strConn = Library("avmm3request.mdb", Insert & Row(Track, "Madonna", "Vogue", "Hits"))

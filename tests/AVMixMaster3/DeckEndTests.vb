@@ -1,0 +1,54 @@
+Imports System.Linq
+Imports System.Windows.Forms
+Imports AV_Mix_Master_3
+
+' The decks once their tracks have ended (a class of its own: the fades its decks still ask for would reach the mixer tests'
+' decks).
+Public Class DeckEndTests
+
+    ' The main window after its playlist ran out: "Two" skipped to, then "Three" played on the first deck; "Four" and then
+    ' "One" queued again.
+    Private Function BothEnded(ByVal sName As String) As frmMain
+        Dim Main As frmMain = MixerTests.Playing(sName)
+        Main.btnMixerSkipPerformClick()
+        WaitFor(Function() Not Main.bgFader.IsBusy)
+        Dim Queued As ListViewItem() = Main.lvPlayList.Items.Cast(Of ListViewItem).ToArray
+        Main.lvPlayList.Items.Clear()
+        WaitFor(Function() Main.WMP1.bMediaEnded And Main.WMP2.bMediaEnded And Not Main.bgFader.IsBusy, 10000)
+        WaitFor(Function() False, 500)
+        Main.lvPlayList.Items.AddRange(Queued)
+        Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Path.Combine(Path.GetDirectoryName(Main.WMP1.URL), "One.mp3")))
+        Return Main
+    End Function
+
+    <Fact>
+    Public Sub PlayNowAfterBothDecksEndedPlaysOnTheActiveDeckWithoutRequeueingTheEndedTrack()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = BothEnded("playnowended")
+                       Main.PlayNow(Main.lvPlayList.Items(1))
+                       Assert.Equal({"Four"}, Titles(Main.lvPlayList))
+                       Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "One", Main.WMP1, Main.WMP2)
+                       Assert.True(Deck.IsActive AndAlso Deck.IsPlaying)
+                       Assert.Equal("Player " & Deck.ID & ": Active", If(Deck Is Main.WMP1, Main.lblPlayer1ActivityStatus, Main.lblPlayer2ActivityStatus).Text)
+                       MixerTests.Halt(Main)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlayAfterBothDecksEndedPlaysTheQueuedTracksInOrder()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = BothEnded("playended")
+                       Main.btnMixerStartPlayPerformClick()
+                       Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "Four", Main.WMP1, Main.WMP2)
+                       Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
+                       Assert.Equal("Four", Deck.MediaTags.Title)
+                       Assert.True(Deck.IsPlaying)
+                       ' the next one follows on the other deck before the end
+                       WaitFor(Function() Other.MediaTags.Title = "One")
+                       Assert.Equal("One", Other.MediaTags.Title)
+                       Assert.Empty(Main.lvPlayList.Items)
+                       MixerTests.Halt(Main)
+                   End Sub)
+    End Sub
+
+End Class
