@@ -274,7 +274,7 @@ Partial Public Class frmOptions
 	End Sub
 	''' <summary>
 	''' Draws the fade curves into a new bitmap sized to picFader. The fade-in line is light blue
-	''' and the fade-out line is orange-red. Both are scaled against numFaderStart.
+	''' and the fade-out line is orange-red. Both are scaled against h, the largest of the three values.
 	''' </summary>
 	Private Sub DrawFaderPic()
 		Dim fadestartbit As Bitmap
@@ -323,7 +323,7 @@ Partial Public Class frmOptions
 
 		Dim X12 As Integer = borderpixels
 		' This is where the fade-in reaches full level: the picture width times InSpan/h,
-		' inset by the border. For example, width 200, InSpan 2000 and Start 10000 give 10 + 40 -
+		' inset by the border. For example, width 200, InSpan 2 and h 10 give 10 + 40 -
 		' 2 = 48.
 		Dim y12 As Integer = borderpixels + CInt(((xa * (numFaderInSpan.Value / h)))) - 2
 		Dim x22 As Integer = (fadestartbit.Height) - borderpixels
@@ -335,7 +335,7 @@ Partial Public Class frmOptions
 		g.DrawLine(p, y12, y22, fadestartbit.Width - borderpixels, y22)
 
 		' This is where the fade-out begins: width minus width times Span/h, minus the border.
-		' For example, width 200, Span 5000 and Start 10000 give 200 - 100 - 10 = 90.
+		' For example, width 200, Span 5 and h 10 give 200 - 100 - 10 = 90.
 		Dim x1b As Integer = xa - CInt(xa * (numFaderSpan.Value / h)) - borderpixels
 		Dim y1b As Integer = CInt(xa - borderpixels)
 		Dim x2b As Integer = borderpixels

@@ -118,7 +118,7 @@ Public Class InternetTests
     <Fact>
     Public Sub NewerVersionOnTheUpdateServerBringsTheUpdatePromptAtEachCheck()
         OnUiThread(Sub()
-                       ' checked at start, then twice from the Options dialog's Check Now
+                       ' three checks, as at start and then twice from the Options dialog's Check Now
                        For iCheck As Integer = 1 To 3
                            Dim Prompt As String = Nothing
                            Answer(Sub(Box)
