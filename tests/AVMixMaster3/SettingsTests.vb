@@ -4,10 +4,9 @@ Imports AV_Mix_Master_3
 
 Public Class SettingsTests
 
-    ' The Options dialog over a new library, with the Add-ins folder that an installed program has beside it (its Add-ins page lists it).
+    ' The Options dialog over a new library.
     Private Function Options(ByVal sName As String) As frmOptions
         NewLibrary(sName)
-        Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Add-ins"))
         Dim Dialog As New frmOptions
         Dialog.Show()
         Return Dialog
@@ -22,6 +21,27 @@ Public Class SettingsTests
                        Dialog.btnOK.PerformClick()
                        AV_Mix_Master_3.My.MySettings.Default.Reload()
                        Assert.Equal(Seconds, AV_Mix_Master_3.My.MySettings.Default.KioskShowTimeInSeconds)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddInTickedOnItsPageIsStoredOnOK()
+        OnUiThread(Sub()
+                       Dim Before As String = AV_Mix_Master_3.My.MySettings.Default.AddinFolders
+                       Dim Settings As Byte() = File.ReadAllBytes(GeneralFunctions.strGlobalSettings)
+                       Try
+                           Dim Dialog As frmOptions = Options("addins")
+                           Dialog.tvSelectPanel.SelectedNode = Dialog.tvSelectPanel.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Add-Ins")
+                           ' the reader that the build puts in the Add-ins folder
+                           Assert.Equal({"SMSReader"}, Dialog.lstAddins.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray)
+                           Dialog.lstAddins.SetItemChecked(0, True)
+                           Dialog.btnOK.PerformClick()
+                           Assert.Equal("SMSReader;", AV_Mix_Master_3.My.MySettings.Default.AddinFolders)
+                       Finally
+                           AV_Mix_Master_3.My.MySettings.Default.AddinFolders = Before
+                           AV_Mix_Master_3.My.MySettings.Default.Save()
+                           File.WriteAllBytes(GeneralFunctions.strGlobalSettings, Settings)
+                       End Try
                    End Sub)
     End Sub
 
