@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports AV_Mix_Master_3
 
-' The queue dialog, a short playlist started with /play, request text, and duplicates in the search list.
+' The queue dialog, a short playlist started with /play, and duplicates in the search list.
 Public Class QueueTests
 
     Private Shared Function Row(ByVal sURL As String, ByVal sArtist As String, ByVal sTitle As String, ByVal sAlbum As String) As String
@@ -73,20 +73,6 @@ Public Class QueueTests
         Form.WMP1.StopNow()
         Form.WMP2.StopNow()
         Form.Hide()
-    End Sub
-
-    <Fact>
-    Public Sub RequestWithoutUserOrTextKeepsThemEmpty()
-        Dim Track As String = SilentMp3(Folder(), "vogue.mp3", 80)
-        GeneralFunctions.strConn = Library("avmm3request.mdb", Insert & Row(Track, "Madonna", "Vogue", "Hits"))
-        Dim Form As frmMain = Main()
-        Form.ExternalSearchParse("madonna vogue")
-        WaitFor(Function() Form.lvPlayList.Items.Count > 0)
-        Dim sLine As String = Form.lvPlayList.Items(0).SubItems(7).Text
-        Assert.Equal("", GeneralFunctions.GetParam(sLine, "user", "[", "]"))
-        Assert.Equal("", GeneralFunctions.GetParam(sLine, "text", "[", "]"))
-        Assert.Equal("madonna vogue", GeneralFunctions.GetParam(sLine, "search", "[", "]").Trim)
-        Form.lvPlayList.Items.Clear()
     End Sub
 
     <Fact>

@@ -33,23 +33,42 @@ Public Class StartTests
         End Using
     End Sub
 
+    ' The running player's handling of a second start with the given command line.
+    Private Shared Sub SecondStart(ParamArray CommandLine() As String)
+        Dim App As New AV_Mix_Master_3.My.MyApplication
+        GetType(AV_Mix_Master_3.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
+            {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)(CommandLine), False)})
+    End Sub
+
     <Fact>
     Public Sub SecondStartWithSearchQueuesTheFoundTrackInTheRunningPlayer()
         OnUiThread(Sub()
-                       GeneralFunctions.strConn = Library("avmm3search.mdb", "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) " &
-                           "VALUES ('/music/queen.mp3', 'Queen', 'Bohemian Rhapsody', 'Opera', 'Queen', 'Rock', '05:55', 0, 0, 0, '1975', 'audio'), ('/music/abba.mp3', 'ABBA', 'Waterloo', 'Waterloo', 'ABBA', 'Pop', '02:47', 0, 0, 0, '1974', 'audio')")
-                       Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
-                       Dim Handle As IntPtr = Main.Handle
+                       Dim Main As frmMain = MainWithPlaylist("search", "Bohemian Rhapsody", "Waterloo")
+                       Dim Found As Object = Main.lvPlayList.Items(1).Tag
                        Main.lvPlayList.Items.Clear()
-                       Dim App As New AV_Mix_Master_3.My.MyApplication
-                       GetType(AV_Mix_Master_3.My.MyApplication).GetMethod("MyApplication_StartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(App,
-                           {App, New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({"/search", "queen"}), False)})
-                       Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-                       Do Until Main.lvPlayList.Items.Count > 0 OrElse Clock.ElapsedMilliseconds > 5000
-                           Application.DoEvents()
-                       Loop
-                       Assert.Equal("/music/queen.mp3", Main.lvPlayList.Items(0).Tag)
+                       SecondStart("/search", "waterloo")
+                       WaitFor(Function() Main.lvPlayList.Items.Count > 0)
+                       Assert.Equal(Found, Main.lvPlayList.Items(0).Tag)
                        Assert.Equal("External Search Finished", Main.panelInfo_lblTitle.Text)
+                       ' the deck that loads the request reads its user and text, here none
+                       Dim Waiting As PlayerControl = If(Main.WMP1.IsActive, Main.WMP2, Main.WMP1)
+                       Main.NewMusicItem(Waiting.ID)
+                       Assert.Equal({"Waterloo", "", ""}, {Waiting.MediaTags.Title, Waiting.MediaTags.RequestUser, Waiting.MediaTags.RequestText})
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SecondStartWithReportbackListsTheTracksAddedSinceTheStart()
+        OnUiThread(Sub()
+                       NewLibrary("reportback", "Known", "Added")
+                       ' the library's last track when the player started, as its splash reads it
+                       GeneralFunctions.iDBLatestID = 1
+                       Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+                       Dim Windows As IntPtr() = {Main.Handle, Main.MediaPanel.Handle, Main.MediaPanel.lvSearch.Handle}
+                       ' as Music Library Database reports back after adding to the library
+                       SecondStart("reportback", "1 files were added")
+                       WaitFor(Function() Main.MediaPanel.lvSearch.VirtualListSize = 1)
+                       Assert.Equal("Added", Main.MediaPanel.lvSearch.Items(0).SubItems(1).Text)
                    End Sub)
     End Sub
 
