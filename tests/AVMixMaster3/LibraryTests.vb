@@ -43,7 +43,7 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
-    Public Sub TagEditorSavesAnEditedTitle()
+    Public Sub TagEditorSavesAnEditedTitleLeavingTheRatingAndThenAClickedStar()
         OnUiThread(Sub()
                        Dim Files As String() = NewLibrary("tageditor", "Old Title")
                        ' as Edit Tags opens it for the one selected row
@@ -54,18 +54,24 @@ Public Class LibraryTests
                        Editor.txtTitle.Text = "New Title"
                        Editor.btnSaveOK.PerformClick()
                        WaitFor(Function() Query("SELECT Title FROM Tracks", Library()).ToString = "New Title")
-                       Assert.Equal("New Title", Query("SELECT Title FROM Tracks", Library()))
+                       ' the unrated track stays unrated, with its effective rating
+                       Assert.Equal("New Title 0 50", Query("SELECT Title || ' ' || UserRating || ' ' || UserEffectiveRating FROM Tracks", Library()))
+                       GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Editor.UserRatings1.picRating5, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                       Editor.btnSaveOK.PerformClick()
+                       WaitFor(Function() CLng(Query("SELECT UserRating FROM Tracks", Library())) = 99)
+                       Assert.Equal(99L, Query("SELECT UserRating FROM Tracks", Library()))
                        Editor.Dispose()
                    End Sub)
     End Sub
 
     <Fact>
-    Public Sub SearchListDeleteRemovesTheTrackFromLibraryAndDisk()
+    Public Sub MainMenuDeleteRemovesTheSelectedSearchRowFromLibraryAndDisk()
         OnUiThread(Sub()
                        Dim Files As String() = NewLibrary("delete", "Keep", "Gone")
                        Dim Main As frmMain = Found("Gone")
                        Answer(Sub(Box) Box.DialogResult = DialogResult.Yes)
-                       Main.MediaPanel.DeleteToolStripMenuItem.PerformClick()
+                       ' the main window's Delete... (the playlist not focused) runs the search list's Delete
+                       Main.DeleteToolStripMenuItem.PerformClick()
                        Assert.False(File.Exists(Files(1)))
                        Assert.True(File.Exists(Files(0)))
                        Assert.Equal("Keep", Query("SELECT group_concat(Title) FROM Tracks", Library()))
