@@ -137,10 +137,15 @@ Public Class DeckPlayTests
 
     <Fact>
     Public Sub YouTubeVideosFoundTakeTheirLengthFromTheFeed()
-        Dim Found As DataSet = Nothing
-        Call New YouTubeSearch(GeneralFunctions.BuildDataTable(), "nova lane summer radio", Sub(n, sError, ds, r, sThread) Found = ds, False, True).RetrieveYouTubeVideos()
-        Assert.Equal({"Nova Lane Summer Radio (Official Video) 03:25", "Nova Lane Summer Radio (live) 03:51", "Summer Radio Nova Lane cover 03:18"},
-                     Found.Tables("Tracks").Rows.Cast(Of DataRow).Select(Function(r) r("Artist") & " " & r("Title") & " " & r("Duration")).ToArray)
+        OnUiThread(Sub()
+                       Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+                       Dim Windows As IntPtr() = {Main.Handle, Main.MediaPanel.Handle, Main.MediaPanel.lvSearch.Handle}
+                       ' the search list's YouTube view, as its Find Youtube match opens it for a row
+                       Main.MediaPanel.YoutubeView("Nova Lane Summer Radio")
+                       WaitFor(Function() Main.MediaPanel.lvSearch.VirtualListSize = 3, 10000)
+                       Assert.Equal({"Nova Lane Summer Radio (Official Video) 03:25", "Nova Lane Summer Radio (live) 03:51", "Summer Radio Nova Lane cover 03:18"},
+                                    Enumerable.Range(0, 3).Select(Function(i) String.Join(" ", Main.MediaPanel.lvSearch.Items(i).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(3).Select(Function(c) c.Text))).ToArray)
+                   End Sub)
     End Sub
 
     Private Function Bpm(ByVal sURL As String) As Integer

@@ -51,28 +51,48 @@ Public Class InternetTests
     End Sub
 
     <Fact>
-    Public Sub RadioChannelsListAndFillFromAllPagesOfTheChannel()
-        Dim Channels As RadioChannels.Channels = Nothing
-        Call New RadioChannels(Sub(c, sError) Channels = c).GetChannels()
-        Assert.Equal({"Pop Hits", "Rock Classics", "Chill Out"}, Channels.Items.Select(Function(c) c.Name).ToArray)
-
-        Dim Filled As DataSet = Nothing
-        Call New RadioChannelMatching("Pop Hits", Nothing, Sub(n, sError, ds, r, sThread) Filled = ds, True, False, 10).GetChannel()
-        Assert.Equal({"/music/1.mp3", "/music/2.mp3"}, Filled.Tables("Tracks").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("URL"))).ToArray)
+    Public Sub RadioChannelsAreListedInTheSearchListAndShowTheLibrarysTracksFromAllPagesOfTheChannel()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+                       Dim Windows As IntPtr() = {Main.Handle, Main.MediaPanel.Handle, Main.MediaPanel.lvSearch.Handle}
+                       ' the channels are fetched as the main window loads its AutoFill genres
+                       Main.LoadGenres()
+                       Dim Channels As ToolStripItemCollection = Main.MediaPanel.InternetSuggestToolStripMenuItem.DropDownItems
+                       WaitFor(Function() Channels.Count = 3, 10000)
+                       Assert.Equal({"Pop Hits", "Rock Classics", "Chill Out"}, Channels.Cast(Of ToolStripItem).Select(Function(c) c.Text).ToArray)
+                       ' Suggest, Internet Suggest, Pop Hits
+                       Channels(0).PerformClick()
+                       WaitFor(Function() Main.MediaPanel.lvSearch.VirtualListSize = 2, 10000)
+                       Assert.Equal({"/music/1.mp3", "/music/2.mp3"}, {CStr(Main.MediaPanel.lvSearch.Items(0).Tag), CStr(Main.MediaPanel.lvSearch.Items(1).Tag)})
+                   End Sub)
     End Sub
 
     <Fact>
-    Public Sub RequestPlacedOnTheRequestPageIsHandedOnOnce()
-        Using Client As New WebClient
-            Client.UploadString("http://www.softwarevendor.example/music/default.aspx?ID=Club42", "Search=harbor+lights&User=bob&Priority=next")
-        End Using
-        Dim Listener As New RequestMusicByTarget With {.TargetID = "Club42", .Interval = 100}
-        Dim Got As New List(Of String)
-        AddHandler Listener.NewRequest, Sub() Got.AddRange(Listener.RequestList)
-        Listener.StartListening()
-        Threading.Thread.Sleep(1500)
-        Listener.StopListening()
-        Assert.Equal({"harbor lights user=bob -next"}, Got)
+    Public Sub RequestPlacedOnTheRequestPageIsQueuedOnce()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = MainWithPlaylist("requests", "Paper Boats", "Harbor Lights")
+                       Main.lvPlayList.Items.Clear()
+                       Using Client As New WebClient
+                           Client.UploadString("http://www.softwarevendor.example/music/default.aspx?ID=Club42", "Search=harbor+lights&User=bob")
+                       End Using
+                       Dim Settings As AV_Mix_Master_3.My.MySettings = AV_Mix_Master_3.My.MySettings.Default
+                       Dim Saved As Object() = {Settings.RequestMusicAutoStart, Settings.RequestMusicTargetID}
+                       Try
+                           Settings.RequestMusicAutoStart = True
+                           Settings.RequestMusicTargetID = "Club42"
+                           ' as the main window starts fetching the requests (every 10 s) at its load
+                           Main.StartRequests()
+                           WaitFor(Function() Main.lvPlayList.Items.Count > 0, 15000)
+                           ' and after the next fetch
+                           WaitFor(Function() False, 11000)
+                           Assert.Equal({"Harbor Lights"}, Titles(Main.lvPlayList))
+                       Finally
+                           Settings.RequestMusicAutoStart = False
+                           Main.StartRequests()
+                           Settings.RequestMusicAutoStart = CBool(Saved(0))
+                           Settings.RequestMusicTargetID = CStr(Saved(1))
+                       End Try
+                   End Sub)
     End Sub
 
     <Fact>
