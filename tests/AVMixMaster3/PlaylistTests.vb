@@ -184,6 +184,7 @@ Friend Module JobSetup
 End Module
 
 Public Class PlaylistTests
+    Implements IClassFixture(Of InternetStandIn)
 
     <Fact>
     Public Sub QueueAsNextMovesTheSelectedRowsToTheTopInTheirOrder()
@@ -232,6 +233,26 @@ Public Class PlaylistTests
                        Next
                        Assert.NotEqual(Order, Shuffled)
                        Assert.Equal(Order.OrderBy(Function(t) t), Shuffled.OrderBy(Function(t) t))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AutoFillRulePickedFromTheMenuFillsThePlaylistWithItsTracks()
+        OnUiThread(Sub()
+                       Dim Main As frmMain = MainWithPlaylist("autofill", "One", "Two", "Three")
+                       Dim Windows As IntPtr() = {Main.MediaPanel.Handle, Main.MediaPanel.lvSearch.Handle}
+                       Dim Genre As String = AV_Mix_Master_3.My.MySettings.Default.LastAutoFillGenre
+                       ' a rule for the Rock tracks, as the Options dialog's AutoFill page saves it
+                       Query("UPDATE Tracks SET Genre = 'Rock' WHERE Title <> 'Two'", GeneralFunctions.sMediaLibDB)
+                       Query("INSERT INTO AutoFill (Title, GenreList, IncludeGenres, MinimumRating, Sort, Random, UserRatingOnly, Prefetch, PreviousDays, SQLQuery) VALUES ('Rock Night', '~~Rock~~;', 1, 50, 1, 1, 0, 100, 0, @p0)", GeneralFunctions.sMediaLibDB,
+                             "SELECT * FROM (SELECT TOP 250 * FROM [Tracks] WHERE [UserEffectiveRating] >=50 AND (((InStr(""~~Rock~~;"",""~~"" & [Genre] & ""~~""))>0)) AND ([AutoPlayCount]<>-1) ORDER BY [LastPlayed]) ORDER BY Rnd(-1*[ID]*%RANDOM%)")
+                       ' the AutoFill menu as the main window loads it (with the internet stand-in's radio channels), the rule picked
+                       Main.LoadGenres()
+                       Main.plbtnAutoFill.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Rock Night").PerformClick()
+                       WaitFor(Function() Main.lvPlayList.Items.Count = 2)
+                       Main.AutoFillOff()
+                       AV_Mix_Master_3.My.MySettings.Default.LastAutoFillGenre = Genre
+                       Assert.Equal({"One", "Three"}, Titles(Main.lvPlayList).OrderBy(Function(t) t).ToArray)
                    End Sub)
     End Sub
 
