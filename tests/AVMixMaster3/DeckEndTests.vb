@@ -6,18 +6,18 @@ Imports AV_Mix_Master_3
 ' decks).
 Public Class DeckEndTests
 
-    ' The main window after its playlist ran out: "Two" skipped to, then "Three" played on the first deck; "Four" and then
-    ' "One" queued again.
+    ' The main window after its playlist ran out: "Two" skipped to, then what was left played to its end on the two decks;
+    ' "Four" and "One" queued again.
     Private Function BothEnded(ByVal sName As String) As frmMain
         Dim Main As frmMain = MixerTests.Playing(sName)
         Main.btnMixerSkipPerformClick()
         WaitFor(Function() Not Main.bgFader.IsBusy)
-        Dim Queued As ListViewItem() = Main.lvPlayList.Items.Cast(Of ListViewItem).ToArray
         Main.lvPlayList.Items.Clear()
         WaitFor(Function() Main.WMP1.bMediaEnded And Main.WMP2.bMediaEnded And Not Main.bgFader.IsBusy, 10000)
         WaitFor(Function() False, 500)
-        Main.lvPlayList.Items.AddRange(Queued)
-        Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Path.Combine(Path.GetDirectoryName(Main.WMP1.URL), "One.mp3")))
+        For Each sTitle As String In {"Four", "One"}
+            Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Path.Combine(Path.GetDirectoryName(Main.WMP1.URL), sTitle & ".mp3")))
+        Next
         Return Main
     End Function
 
@@ -28,6 +28,8 @@ Public Class DeckEndTests
                        Main.PlayNow(Main.lvPlayList.Items(1))
                        Assert.Equal({"Four"}, Titles(Main.lvPlayList))
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "One", Main.WMP1, Main.WMP2)
+                       ' (the deck may start only once the track has loaded)
+                       WaitFor(Function() Deck.IsPlaying)
                        Assert.True(Deck.IsActive AndAlso Deck.IsPlaying)
                        Assert.Equal("Player " & Deck.ID & ": Active", If(Deck Is Main.WMP1, Main.lblPlayer1ActivityStatus, Main.lblPlayer2ActivityStatus).Text)
                        MixerTests.Halt(Main)
@@ -42,6 +44,7 @@ Public Class DeckEndTests
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "Four", Main.WMP1, Main.WMP2)
                        Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
                        Assert.Equal("Four", Deck.MediaTags.Title)
+                       WaitFor(Function() Deck.IsPlaying)
                        Assert.True(Deck.IsPlaying)
                        ' the next one follows on the other deck before the end
                        WaitFor(Function() Other.MediaTags.Title = "One")
