@@ -26,7 +26,7 @@ Public Class frmKiosk
 
     Private sYouTubeSearchText As String = ""
     ''' <summary>
-    ''' Both counters count OnPaint calls, not time.
+    ''' iShowInfoTimer counts OnPaint calls, not time; iShowInfoTimer2 counts timer ticks.
     ''' </summary>
     Private iShowInfoTimer As Integer = 0
     Private iShowInfoTimer2 As Integer = 0
@@ -97,6 +97,39 @@ Public Class frmKiosk
     Private Sub timerMoveColors_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerMoveColors.Tick
         Static sPrevCountDown As String
         Static iPrevCountDownMinute As Integer
+
+        ' iShowInfoTimer2 alternates the two request images. While it is positive it
+        ' counts down from 15 with picInfo (the requester) shown. At zero it jumps to -1
+        ' and counts down with picInfo2 (the request text) shown, until -15 resets it to
+        ' 15. Starting from 15 that gives 15 ticks (seconds) of picInfo, then 14 of picInfo2.
+        ' Zero means no alternation. Counted here, not in OnPaint: OnPaint also runs for each
+        ' transparent control's background, and a Visible change there repaints without end.
+        ' A ShowInfo message on picInfo holds the alternation, as it did in OnPaint.
+        If iShowInfoTimer > 0 Then
+        ElseIf iShowInfoTimer2 > 0 Then
+
+            iShowInfoTimer2 -= 1
+
+            If iShowInfoTimer2 = 0 Then iShowInfoTimer2 = -1
+
+            If Not picInfo.Visible Then picInfo.Visible = True
+            If picInfo2.Visible Then picInfo2.Visible = False
+
+
+        ElseIf iShowInfoTimer2 < 0 Then
+
+            If picInfo.Visible Then picInfo.Visible = False
+            If Not picInfo2.Visible Then
+                picInfo2.Visible = True
+            End If
+
+            iShowInfoTimer2 -= 1
+
+            If iShowInfoTimer2 = -15 Then
+                iShowInfoTimer2 = 15
+            End If
+
+        End If
 
         If sPrevCountDown = mCountDown Then
             Exit Sub
@@ -236,37 +269,6 @@ Public Class frmKiosk
                     picInfo.Visible = False
                     GetInfo()
                 End If
-
-                ' iShowInfoTimer2 alternates the two request images. While it is positive it
-                ' counts down from 15 with picInfo (the requester) shown. At zero it jumps to -1
-                ' and counts down with picInfo2 (the request text) shown, until -15 resets it to
-                ' 15. Starting from 15 that gives 15 paints of picInfo, then 14 of picInfo2. Zero
-                ' means no alternation.
-                If iShowInfoTimer2 > 0 Then
-
-                    iShowInfoTimer2 -= 1
-
-                    If iShowInfoTimer2 = 0 Then iShowInfoTimer2 = -1
-
-                    If Not picInfo.Visible Then picInfo.Visible = True
-                    If picInfo2.Visible Then picInfo2.Visible = False
-
-
-                ElseIf iShowInfoTimer2 < 0 Then
-
-                    If picInfo.Visible Then picInfo.Visible = False
-                    If Not picInfo2.Visible Then
-                        picInfo2.Visible = True
-                    End If
-
-                    iShowInfoTimer2 -= 1
-
-                    If iShowInfoTimer2 = -15 Then
-                        iShowInfoTimer2 = 15
-                    End If
-
-                End If
-
 
                 If My.Settings.KioskShowUpcoming Then
 
