@@ -31,10 +31,7 @@ Public Class DeckPlayTests
                 AddHandler Main.WMP1.MediaEnded, Sub() Ended = True
                 Main.WMP1.PlayNow()
                 Dim Clock As Stopwatch = Stopwatch.StartNew()
-                Do Until Ended OrElse Clock.ElapsedMilliseconds > 6000
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(20)
-                Loop
+                WaitFor(Function() Ended, 6000)
                 Assert.True(Ended)
                 Assert.InRange(Clock.ElapsedMilliseconds, 2500, 4500)
             Finally
@@ -54,11 +51,7 @@ Public Class DeckPlayTests
             Host.Show()
             Assert.True(Deck.NewMedia(Tag))
             Deck.PlayNow()
-            Dim Clock As Stopwatch = Stopwatch.StartNew()
-            Do Until Clock.ElapsedMilliseconds > 500
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Loop
+            WaitFor(Function() False, 500)
             Assert.Matches("^- 00:0[23]$", Deck.lblCountDown.Text)
             Deck.ReleaseMedia()
         End Using

@@ -34,10 +34,7 @@ Public Class DeckTests
 
         Deck.PlayNow()
         Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        Do Until Ended OrElse Clock.ElapsedMilliseconds > 6000
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        WaitFor(Function() Ended, 6000)
         Assert.True(Ended)
         Assert.InRange(Clock.ElapsedMilliseconds, 1000, 3000)
         Assert.Equal("Finished", Deck.lblStatus.Text)
@@ -73,10 +70,7 @@ Public Class DeckTests
         Host.Show()
         Assert.True(Deck.NewMedia(New GeneralFunctions.Tags(Track)))
         ' the waveform drawn, with its markers
-        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        Do Until Deck.PictureBoxWave.Image IsNot Nothing OrElse Clock.ElapsedMilliseconds > 5000
-            Application.DoEvents()
-        Loop
+        WaitFor(Function() Deck.PictureBoxWave.Image IsNot Nothing)
         Dim CuePressed As Action = Sub() GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Deck.btnCue, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
         Dim Position As Func(Of Long) = Function() Un4seen.Bass.Bass.BASS_ChannelGetPosition(Deck.BassChannel)
         ' the first Cue plays from the cue point (the start)

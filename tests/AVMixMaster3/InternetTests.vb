@@ -100,10 +100,7 @@ Public Class InternetTests
         Using Images As New frmImages
             Images.tsSearchText.Text = "nova lane"
             Images.tsSearchGo.PerformClick()
-            Dim Clock As Stopwatch = Stopwatch.StartNew()
-            Do Until Images.tsSearchGo.Enabled OrElse Clock.ElapsedMilliseconds > 15000
-                Application.DoEvents()
-            Loop
+            WaitFor(Function() Images.tsSearchGo.Enabled, 15000)
             Assert.Equal("3 items found", Images.lblInfo.Text)
             Assert.Equal(3, Images.lowresImageList.Images.Count)
         End Using

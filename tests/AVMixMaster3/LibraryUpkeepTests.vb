@@ -71,11 +71,7 @@ Public Class LibraryUpkeepTests
     End Sub
 
     Private Sub Wait(ByVal Done As Func(Of Boolean))
-        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        Do Until Done() OrElse Clock.ElapsedMilliseconds > 10000
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
+        WaitFor(Done, 10000)
         Threading.Thread.Sleep(500)
         Application.DoEvents()
     End Sub

@@ -12,10 +12,7 @@ Public Class MixerTests
             SilentMp3(Path.GetDirectoryName(Item.Tag), Path.GetFileName(Item.Tag), iFrames)
         Next
         Dim Decks As IntPtr() = {Main.WMP1.Handle, Main.WMP2.Handle}
-        Main.NewMusicItem(1)
-        Main.NewMusicItem(2)
-        Main.ActivatePlayer(Main.WMP1)
-        Main.btnMixerStartPlayPerformClick()
+        PlayFromPlaylist(Main)
         Return Main
     End Function
 

@@ -21,11 +21,7 @@ Public Class NowPlayingTests
                        AV_Mix_Master_3.My.MySettings.Default.SerializeXML = True
                        AV_Mix_Master_3.My.MySettings.Default.SerializeXMLLocation = Folder
                        AV_Mix_Master_3.My.MySettings.Default.InternetPostSongInfo = True
-                       ' the decks filled from the playlist as the program fills them, the first one playing
-                       Main.NewMusicItem(1)
-                       Main.NewMusicItem(2)
-                       Main.ActivatePlayer(Main.WMP1)
-                       Main.btnMixerStartPlayPerformClick()
+                       PlayFromPlaylist(Main)
                        WaitFor(Function() File.Exists(Posted))
                        Main.btnMixerStopPlayPerformClick()
                        AV_Mix_Master_3.My.MySettings.Default.SerializeXML = False
@@ -45,10 +41,7 @@ Public Class NowPlayingTests
                        For Each Item As ListViewItem In Main.lvPlayList.Items
                            SilentMp3(Path.GetDirectoryName(Item.Tag), Path.GetFileName(Item.Tag), 192)
                        Next
-                       Main.NewMusicItem(1)
-                       Main.NewMusicItem(2)
-                       Main.ActivatePlayer(Main.WMP1)
-                       Main.btnMixerStartPlayPerformClick()
+                       PlayFromPlaylist(Main)
                        Main.tsMain_Kiosk.PerformClick()
                        Kiosk = Application.OpenForms.OfType(Of frmKiosk).Single
                    End Sub)
@@ -67,9 +60,7 @@ Public Class NowPlayingTests
         Dim Kiosk As frmKiosk = Nothing
         OnUiThread(Sub()
                        Main = Requested("kiosktext", 0, "Summer Radio", "Two")
-                       Main.NewMusicItem(1)
-                       Main.NewMusicItem(2)
-                       Main.ActivatePlayer(Main.WMP1)
+                       PlayFromPlaylist(Main)
                        Main.btnMixerStopPlayPerformClick()
                        Main.tsMain_Kiosk.PerformClick()
                        Kiosk = Application.OpenForms.OfType(Of frmKiosk).Single

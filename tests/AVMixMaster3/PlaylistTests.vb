@@ -172,6 +172,14 @@ Friend Module JobSetup
         Return Main
     End Function
 
+    ''' <summary>The main window's decks filled from its playlist as the program fills them, the first one playing.</summary>
+    Friend Sub PlayFromPlaylist(ByVal Main As frmMain)
+        Main.NewMusicItem(1)
+        Main.NewMusicItem(2)
+        Main.ActivatePlayer(Main.WMP1)
+        Main.btnMixerStartPlayPerformClick()
+    End Sub
+
     Friend Function Titles(ByVal List As ListView) As String()
         Return List.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray
     End Function

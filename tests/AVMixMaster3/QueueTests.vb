@@ -13,14 +13,6 @@ Public Class QueueTests
 
     Private Const Insert As String = "INSERT INTO Tracks (URL, Artist, Title, Album, AlbumArtist, Genre, Duration, UserRating, UserEffectiveRating, PlayCount, ReleaseYear, MediaType) VALUES "
 
-    Private Shared Sub WaitFor(ByVal Done As Func(Of Boolean))
-        Dim Clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-        Do Until Done() OrElse Clock.ElapsedMilliseconds > 12000
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
     Private Shared Function Folder() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3queue")).FullName
     End Function
@@ -29,6 +21,18 @@ Public Class QueueTests
         Dim Form As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
         Dim Handle As IntPtr = Form.Handle
         Form.lvPlayList.Items.Clear()
+        Return Form
+    End Function
+
+    ' A main window of its own over a library of Track, as /play shows it but without its start-up (splash, web server,
+    ' requests), no AutoFill. Kept, not disposed: its players' syncs and workers may still call on it later.
+    Private Shared Function OwnMain(ByVal sLibrary As String, ByVal Track As String) As frmMain
+        GeneralFunctions.strConn = Library(sLibrary, Insert & Row(Track, "Queen", "One Vision", "A"))
+        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
+        GeneralFunctions.bAutoFillActive = False
+        Dim Form As New frmMain
+        RemoveHandler Form.Load, AddressOf Form.frmMain_load
+        Dim Handle As IntPtr = Form.Handle
         Return Form
     End Function
 
@@ -48,13 +52,7 @@ Public Class QueueTests
     <Fact>
     Public Sub PlayWithOneTrackAndNoAutoFillPlaysIt()
         Dim Track As String = SilentMp3(Folder(), "only.mp3", 1000)
-        GeneralFunctions.strConn = Library("avmm3play.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
-        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
-        GeneralFunctions.bAutoFillActive = False
-        ' Kept, not disposed: its players' syncs and workers may still call on it later.
-        Dim Form As New frmMain
-        ' /play shows the window; its start-up (splash, web server, requests) is left out here.
-        RemoveHandler Form.Load, AddressOf Form.frmMain_load
+        Dim Form As frmMain = OwnMain("avmm3play.mdb", Track)
         Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
         ' Were /play still waiting for a second track, this gives it one after 5 s.
         Dim Waited As Boolean = False
@@ -78,13 +76,7 @@ Public Class QueueTests
     <Fact>
     Public Sub PlayWithPlayer1EmptyPlaysTheTrackWaitingOnPlayer2()
         Dim Track As String = SilentMp3(Folder(), "waiting.mp3", 80)
-        GeneralFunctions.strConn = Library("avmm3waiting.mdb", Insert & Row(Track, "Queen", "One Vision", "A"))
-        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
-        GeneralFunctions.bAutoFillActive = False
-        ' Kept, not disposed: its players' syncs may still call on it later.
-        Dim Form As New frmMain
-        RemoveHandler Form.Load, AddressOf Form.frmMain_load
-        Dim Handle As IntPtr = Form.Handle
+        Dim Form As frmMain = OwnMain("avmm3waiting.mdb", Track)
         ' player 1 is the active one, as at the program's start
         GetType(frmMain).GetField("iActivePlayer", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, 1)
         Form.PlayNext(GeneralFunctions.MakeLvItem(Track))
@@ -127,11 +119,11 @@ Public Class QueueTests
         If Played Is Form.WMP1 Then Form.WMP1FadeRequired() Else Form.WMP2FadeRequired()
         Assert.Equal(Queued, Other.URL)
         ' When the queued track ends too, the played one must not start again.
-        WaitFor(Function() Other.lblStatus.Text = "Waiting")
+        WaitFor(Function() Other.lblStatus.Text = "Waiting", 12000)
         Application.DoEvents()
         Assert.Equal("Waiting", Other.lblStatus.Text)
         Assert.NotEqual("Playing", Played.lblStatus.Text)
-        WaitFor(Function() Not Form.bgFader.IsBusy)
+        WaitFor(Function() Not Form.bgFader.IsBusy, 12000)
     End Sub
 
     <Fact>
@@ -143,7 +135,7 @@ Public Class QueueTests
             Host.Controls.Add(Panel)
             Host.Show()
             Panel.SearchSQL("SELECT * FROM Tracks")
-            WaitFor(Function() Panel.lvSearch.VirtualListSize = 5)
+            WaitFor(Function() Panel.lvSearch.VirtualListSize = 5, 12000)
             Panel.lvSearch.Items(0).Selected = True
             Panel.DuplicatesArtistTitleToolStripMenuItem.PerformClick()
             Assert.Equal({2, 4}, Panel.lvSearch.SelectedIndices.Cast(Of Integer).ToArray)

@@ -52,11 +52,7 @@ Public Class SMSReaderJobTests
                 Assert.Equal(21, Reader.progrAntenna.Value)
                 Assert.StartsWith("OK. Next SMS retrieval will start at", Reader.txtStatusBar.Text)
                 File.WriteAllText(Path.Combine(Folder, "01.pdu"), MadonnaVogue())
-                Dim Clock As Stopwatch = Stopwatch.StartNew()
-                Do Until Reader.txtSMS.Text.Contains("Madonna Vogue") OrElse Clock.ElapsedMilliseconds > 12000
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(20)
-                Loop
+                WaitFor(Function() Reader.txtSMS.Text.Contains("Madonna Vogue"), 12000)
                 Assert.Contains("From: 31612345678", Reader.txtSMS.Text)
                 Reader.SerialPort1.Close()
             End Using
