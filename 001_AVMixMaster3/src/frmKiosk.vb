@@ -102,9 +102,9 @@ Public Class frmKiosk
         ' counts down from 15 with picInfo (the requester) shown. At zero it jumps to -1
         ' and counts down with picInfo2 (the request text) shown, until -15 resets it to
         ' 15. Starting from 15 that gives 15 ticks (seconds) of picInfo, then 14 of picInfo2.
-        ' Zero means no alternation. Counted here, not in OnPaint: OnPaint also runs for each
-        ' transparent control's background, and a Visible change there repaints without end.
-        ' A ShowInfo message on picInfo holds the alternation, as it did in OnPaint.
+        ' Zero means no alternation. It is counted on this tick because OnPaint also runs for
+        ' each transparent control's background, and a Visible change there would repaint without
+        ' end. A ShowInfo message on picInfo holds the alternation.
         If iShowInfoTimer > 0 Then
         ElseIf iShowInfoTimer2 > 0 Then
 
@@ -270,7 +270,7 @@ Public Class frmKiosk
                     GetInfo()
                 End If
 
-                If My.Settings.KioskShowUpcoming Then
+                If My.Settings.KioskShowUpcoming AndAlso m2Tag IsNot Nothing Then
 
                     If pe.Graphics.MeasureString(m2Tag.Title, fntTitle).Width > pe.Graphics.MeasureString(m2Tag.Artist, fntTitle).Width Then
                         iWidth = CInt(pe.Graphics.MeasureString(m2Tag.Title, fntTitle).Width)
@@ -321,8 +321,9 @@ Public Class frmKiosk
 
     ''' <summary>
     ''' The active player is treated as the current track and the other player as the next one.
-    ''' Returns False when either player has no MediaTags. strm is reset to 0 only for the first
-    ''' player, and a zero strm keeps the visualisation from starting.
+    ''' Returns False when either player has no MediaTags, or the other player's track has ended.
+    ''' strm is reset to 0 only for the first player, and a zero strm keeps the visualisation from
+    ''' starting.
     ''' </summary>
     Public Function GetInfo() As Boolean
         Dim WMP1Block, WMP2BLock As PlayerControl
@@ -364,7 +365,7 @@ Public Class frmKiosk
                     picAlbum.Image = mTag.AlbumImage
 
                     ' A request shows the requester in picInfo and the request text in picInfo2,
-                    ' starting the alternation from 15 (see OnPaint).
+                    ' starting the alternation from 15 (see timerMoveColors_Tick).
                     If mTag.IsUserRequest Then
                         picInfo.Image = GeneralFunctions.CreateBitmap("Requested by " & mTag.RequestUser, False)
                         picInfo2.Image = GeneralFunctions.CreateBitmap(mTag.RequestText, False)
@@ -432,7 +433,12 @@ Public Class frmKiosk
 
             ' Second Block (currently playing from list)
             With WMP2BLock
-                If .MediaTags Is Nothing Then
+                ' A track that has ended does not play again: as for a player with no track, nothing
+                ' is shown as coming up.
+                If .MediaTags Is Nothing Or .bMediaEnded Then
+                    m2Tag = Nothing
+                    picComingUp.Visible = False
+                    Me.Invalidate()
                     Return False
                 End If
 

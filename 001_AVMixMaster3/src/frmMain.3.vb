@@ -485,6 +485,8 @@ Partial Public Class frmMain
         btnMixerSkip.Image = My.Resources.ResourcesImages.SkipForwardNormal
         If Not (fKiosk Is Nothing) Then
             fKiosk.btnEject.Image = My.Resources.ResourcesImages.SkipForwardNormal
+            ' The kiosk labels the next track "Coming Up:" again once the fade has ended.
+            fKiosk.Invalidate()
         End If
         ' The repaint swaps the player colors to match the new active player; clearing Image
         ' removes the progress overlay.

@@ -207,8 +207,9 @@ Partial Public Class frmMain
         ' last activated Tags object does nothing, which keeps the frequent calls during random
         ' fill cheap.
         If tagLastActivated Is Player.MediaTags Then Exit Sub ' player already active, get out of here!
-        ' A player whose track has ended (waiting for a new one) has nothing to play: a fade does not make it active, only
-        ' the end of the other player's track (which sets its IsActive first) does, without playing it again.
+        ' A player whose track has ended (waiting for a new one) has nothing to play: a fade does
+        ' not make it active, only the end of the other player's track (which sets its IsActive
+        ' first) does, without playing it again.
         If Player.bMediaEnded And Not Player.IsActive Then Exit Sub
 
         tagLastActivated = Player.MediaTags
@@ -493,6 +494,9 @@ Partial Public Class frmMain
             NewMusicItem(2)
 
         End If
+
+        ' With neither player playing (the playlist has run out), Start Play is enabled again.
+        DisableMixerKeys()
 
         If GeneralFunctions.fKiosk.Visible Then
             GeneralFunctions.fKiosk.GetInfo()
@@ -909,6 +913,7 @@ Partial Public Class frmMain
         ShowGeneralInfo("AutoPlay", "AutoPlay is starting. Please wait while AutoFill fills the playlist. Playing will start momentarily.", "", "")
 
         ' fillup list if nessecary (no music loaded yet)
+        Dim sCountDown1 As String = WMP1.lblCountDown.Text, sCountDown2 As String = WMP2.lblCountDown.Text
         If lvPlayList.Items.Count < 2 Then
             WMP1.lblCountDown.Text = "Loading"
             WMP2.lblCountDown.Text = "Loading"
@@ -920,9 +925,10 @@ Partial Public Class frmMain
             Application.DoEvents()
         End While
         If lvPlayList.Items.Count = 0 Then
-            ' Nothing to load: the decks no longer read "Loading", and a track waiting on player 2 is the one played.
-            WMP1.lblCountDown.Text = "- 00:00"
-            WMP2.lblCountDown.Text = If(WMP2.URL Is Nothing, "- 00:00", "- " & WMP2.MediaTags.Duration)
+            ' Nothing to load: the players read what they read before "Loading", and a track waiting
+            ' on player 2 is the one played.
+            WMP1.lblCountDown.Text = sCountDown1
+            WMP2.lblCountDown.Text = sCountDown2
             If WMP2.URL IsNot Nothing Then iActivePlayer = 2
             Exit Sub
         End If
@@ -941,8 +947,10 @@ Partial Public Class frmMain
             End While
         End If
 
-        ' load next player
+        ' load next player; a player that gets no track reads what it read before "Loading"
         If lvPlayList.Items.Count > 0 Then PlayNext(lvPlayList.Items(0))
+        If WMP1.lblCountDown.Text = "Loading" Then WMP1.lblCountDown.Text = sCountDown1
+        If WMP2.lblCountDown.Text = "Loading" Then WMP2.lblCountDown.Text = sCountDown2
 
     End Sub
 

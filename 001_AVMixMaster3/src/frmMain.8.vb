@@ -319,11 +319,12 @@ Partial Public Class frmMain
 
     Public Sub btnMixerStartPlayPerformClick()
         ' With no track loaded in WMP1, StartAutoPlay runs before the active player is started.
-        Dim Active As PlayerControl = If(iActivePlayer = 1, WMP1, WMP2)
+        Dim Active As PlayerControl = IIf(iActivePlayer = 1, WMP1, WMP2)
         If WMP1.URL Is Nothing Then
             StartAutoPlay()
         ElseIf lvPlayList.Items.Count > 0 AndAlso (Active.bMediaEnded Or Active.URL Is Nothing) Then
-            ' The active player has no track to play (it has ended, or none was loaded): the playlist's next track plays on it.
+            ' The active player has no track to play (it has ended, or none was loaded): the
+            ' playlist's next track plays on it.
             PlayNow(lvPlayList.Items(0))
         End If
 
