@@ -433,8 +433,8 @@ Public Class frmKiosk
 
             ' Second Block (currently playing from list)
             With WMP2BLock
-                ' A track that has ended does not play again: as for a player with no track, nothing
-                ' is shown as coming up.
+                ' A track that has ended does not play again: as for a player with no track,
+                ' nothing is shown as coming up.
                 If .MediaTags Is Nothing Or .bMediaEnded Then
                     m2Tag = Nothing
                     picComingUp.Visible = False

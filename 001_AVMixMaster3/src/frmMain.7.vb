@@ -925,8 +925,8 @@ Partial Public Class frmMain
             Application.DoEvents()
         End While
         If lvPlayList.Items.Count = 0 Then
-            ' Nothing to load: the players read what they read before "Loading", and a track waiting
-            ' on player 2 is the one played.
+            ' Nothing to load: the players read what they read before "Loading", and a track
+            ' waiting on player 2 is the one played.
             WMP1.lblCountDown.Text = sCountDown1
             WMP2.lblCountDown.Text = sCountDown2
             If WMP2.URL IsNot Nothing Then iActivePlayer = 2
