@@ -1,7 +1,3 @@
-Imports System.Data
-Imports System.Linq
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 Imports AV_Mix_Master_3
 
@@ -12,7 +8,7 @@ Public Class LibraryEditTests
     Private ReadOnly Library As String = Path.Combine(Folder, "medialibrary.mdb")
     Private ReadOnly Tracks As String() = {Path.Combine(Folder, "summer radio.mp3"), Path.Combine(Folder, "paper boats.mp3")}
 
-    ' A copy of the library template holding the two tracks (unrated, effective rating 50), with their files.
+    ' A copy of the library template holding the two tracks of the saved playlist, with their files.
     Public Sub New()
         File.WriteAllBytes(Library, File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "medialibrary_empty.mdb")))
         For Each sTrack As String In Tracks
