@@ -28,6 +28,7 @@ Public Class DeckEndTests
                        Main.PlayNow(Main.lvPlayList.Items(1))
                        Assert.Equal({"Four"}, Titles(Main.lvPlayList))
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "One", Main.WMP1, Main.WMP2)
+                       Assert.Equal("One", Deck.MediaTags.Title)
                        ' (the deck may start only once the track has loaded)
                        WaitFor(Function() Deck.IsPlaying)
                        Assert.True(Deck.IsActive AndAlso Deck.IsPlaying)
@@ -40,7 +41,9 @@ Public Class DeckEndTests
     Public Sub PlayAfterBothDecksEndedPlaysTheQueuedTracksInOrder()
         OnUiThread(Sub()
                        Dim Main As frmMain = BothEnded("playended")
-                       Main.btnMixerStartPlayPerformClick()
+                       ' Start Play clicked: a disabled button takes no click
+                       Assert.True(Main.btnMixerStartPlay.Enabled)
+                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerStartPlay, {EventArgs.Empty})
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "Four", Main.WMP1, Main.WMP2)
                        Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
                        Assert.Equal("Four", Deck.MediaTags.Title)
