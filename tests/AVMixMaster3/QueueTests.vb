@@ -68,6 +68,8 @@ Public Class QueueTests
         Assert.False(Waited)
         Assert.Contains(Track, {Form.WMP1.URL, Form.WMP2.URL})
         Assert.Equal(0, Form.lvPlayList.Items.Count)
+        ' the deck that got no track does not go on reading "Loading"
+        Assert.DoesNotContain("Loading", {Form.WMP1.lblCountDown.Text, Form.WMP2.lblCountDown.Text})
         Form.WMP1.StopNow()
         Form.WMP2.StopNow()
         Form.Hide()
