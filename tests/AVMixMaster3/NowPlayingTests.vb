@@ -47,11 +47,29 @@ Public Class NowPlayingTests
                    End Sub)
         ' "One" fades into the request and its deck takes "Three"
         Dim Shown As Boolean = Seen(Function() Main.WMP1.MediaTags.Title = "Three" AndAlso Kiosk.picComingUp.Image Is Main.WMP1.MediaTags.AlbumImage, 8000)
+        ' Once the fade has ended, the screen shows the label over it ("Coming Up:") as a repaint draws it. The kiosk's
+        ' tick, which repaints it all after a change of the active player, is held meanwhile.
+        OnUiThread(Sub() Kiosk.timerMoveColors.Stop())
+        Seen(Function() Not Main.bgFader.IsBusy, 3000)
+        Dim Repainted As Boolean
+        OnUiThread(Sub()
+                       Dim Label As New Rectangle(Kiosk.picComingUp.Left - 200, Kiosk.picComingUp.Top, 200, 40)
+                       WaitFor(Function() False, 300)
+                       Dim Before As Color() = Pixels(Kiosk, Label)
+                       Kiosk.Refresh()
+                       WaitFor(Function() False, 300)
+                       Repainted = Before.SequenceEqual(Pixels(Kiosk, Label))
+                       Kiosk.timerMoveColors.Start()
+                   End Sub)
+        ' "Three" plays on; the request's deck has ended and nothing is left to come up
+        Dim Hidden As Boolean = Seen(Function() Main.WMP2.bMediaEnded AndAlso Not Kiosk.picComingUp.Visible, 8000)
         OnUiThread(Sub()
                        Main.tsMain_Kiosk.PerformClick()
                        Main.btnMixerStopPlayPerformClick()
                    End Sub)
         Assert.True(Shown)
+        Assert.True(Repainted)
+        Assert.True(Hidden)
     End Sub
 
     <Fact>
@@ -93,6 +111,15 @@ Public Class NowPlayingTests
             OnUiThread(Sub() Result = Done())
         Loop
         Return Result
+    End Function
+
+    ' The screen's pixels over Area of the control, row by row.
+    Private Function Pixels(ByVal Box As Control, ByVal Area As Rectangle) As Color()
+        Dim Shown As New Bitmap(Area.Width, Area.Height)
+        Using Screen As Graphics = Graphics.FromImage(Shown)
+            Screen.CopyFromScreen(Box.PointToScreen(Area.Location), Point.Empty, Area.Size)
+        End Using
+        Return Enumerable.Range(0, Area.Width * Area.Height).Select(Function(i) Shown.GetPixel(i Mod Area.Width, i \ Area.Width)).ToArray
     End Function
 
     ' Whether the screen shows what the control draws where it stands (nine in ten of a grid of its pixels alike).
