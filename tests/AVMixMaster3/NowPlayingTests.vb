@@ -55,10 +55,11 @@ Public Class NowPlayingTests
         OnUiThread(Sub()
                        Dim Label As New Rectangle(Kiosk.picComingUp.Left - 200, Kiosk.picComingUp.Top, 200, 40)
                        WaitFor(Function() False, 300)
-                       Dim Before As Color() = Pixels(Kiosk, Label)
+                       Dim Before As Bitmap = Captured(Kiosk, Label)
                        Kiosk.Refresh()
                        WaitFor(Function() False, 300)
-                       Repainted = Before.SequenceEqual(Pixels(Kiosk, Label))
+                       Dim After As Bitmap = Captured(Kiosk, Label)
+                       Repainted = Enumerable.Range(0, Label.Width * Label.Height).All(Function(i) Before.GetPixel(i Mod Label.Width, i \ Label.Width) = After.GetPixel(i Mod Label.Width, i \ Label.Width))
                        Kiosk.timerMoveColors.Start()
                    End Sub)
         ' "Three" plays on; the request's deck has ended and nothing is left to come up
@@ -113,23 +114,20 @@ Public Class NowPlayingTests
         Return Result
     End Function
 
-    ' The screen's pixels over Area of the control, row by row.
-    Private Function Pixels(ByVal Box As Control, ByVal Area As Rectangle) As Color()
+    ' What the screen shows over Area of the control.
+    Private Function Captured(ByVal Box As Control, ByVal Area As Rectangle) As Bitmap
         Dim Shown As New Bitmap(Area.Width, Area.Height)
         Using Screen As Graphics = Graphics.FromImage(Shown)
             Screen.CopyFromScreen(Box.PointToScreen(Area.Location), Point.Empty, Area.Size)
         End Using
-        Return Enumerable.Range(0, Area.Width * Area.Height).Select(Function(i) Shown.GetPixel(i Mod Area.Width, i \ Area.Width)).ToArray
+        Return Shown
     End Function
 
     ' Whether the screen shows what the control draws where it stands (nine in ten of a grid of its pixels alike).
     Private Function OnScreen(ByVal Box As Control) As Boolean
         Dim Drawn As New Bitmap(Box.Width, Box.Height)
-        Dim Shown As New Bitmap(Box.Width, Box.Height)
         Box.DrawToBitmap(Drawn, New Rectangle(0, 0, Box.Width, Box.Height))
-        Using Screen As Graphics = Graphics.FromImage(Shown)
-            Screen.CopyFromScreen(Box.PointToScreen(Point.Empty), Point.Empty, Box.Size)
-        End Using
+        Dim Shown As Bitmap = Captured(Box, New Rectangle(Point.Empty, Box.Size))
         Dim Alike, All As Integer
         For x As Integer = 0 To Box.Width - 1 Step 8
             For y As Integer = 0 To Box.Height - 1 Step 8
