@@ -106,7 +106,8 @@ Public Class QueueTests
     <Fact>
     Public Sub FadeLoadsTheQueuedTrackOnAnEmptyPlayerAndNeverReplaysAPlayedOne()
         Dim First As String = SilentMp3(Folder(), "first.mp3", 80)
-        Dim Queued As String = SilentMp3(Folder(), "next.mp3", 80)
+        ' A second longer, so that the queued track ends after the played one whatever the players' ticks.
+        Dim Queued As String = SilentMp3(Folder(), "next.mp3", 120)
         GeneralFunctions.strConn = Library("avmm3fade.mdb", Insert & Row(First, "ABBA", "Waterloo", "A") & ", " & Row(Queued, "U2", "One", "B"))
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
         GeneralFunctions.bAutoFillActive = False
