@@ -327,6 +327,9 @@ Partial Public Class frmMain
             ' playlist's next track plays on it.
             PlayNow(lvPlayList.Items(0))
         End If
+        ' Nothing is queued and neither player has a track to play (each has ended, or none was
+        ' loaded): nothing starts.
+        If (WMP1.bMediaEnded Or WMP1.URL Is Nothing) And (WMP2.bMediaEnded Or WMP2.URL Is Nothing) Then Exit Sub
 
         If iActivePlayer = 1 Then
             With WMP1

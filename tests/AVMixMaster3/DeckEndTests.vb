@@ -5,6 +5,10 @@ Imports AV_Mix_Master_3
 ' The decks once their tracks have ended (a class of its own: the fades its decks still ask for would reach the mixer tests'
 ' decks).
 Public Class DeckEndTests
+    Implements IClassFixture(Of InternetStandIn)
+
+    Public Sub New(ByVal StandIn As InternetStandIn)
+    End Sub
 
     ' The main window after its playlist ran out: "Two" skipped to, then what was left played to its end on the two decks;
     ' "Four" and "One" queued again.
@@ -40,10 +44,23 @@ Public Class DeckEndTests
     <Fact>
     Public Sub PlayAfterBothDecksEndedPlaysTheQueuedTracksInOrder()
         OnUiThread(Sub()
+                       AV_Mix_Master_3.My.MySettings.Default.InternetPostSongInfo = True
                        Dim Main As frmMain = BothEnded("playended")
                        ' Start Play clicked: a disabled button takes no click
                        Assert.True(Main.btnMixerStartPlay.Enabled)
-                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerStartPlay, {EventArgs.Empty})
+                       Dim Click As Action = Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerStartPlay, {EventArgs.Empty})
+                       ' first with nothing queued: the ended track is not played and posted again, and the active deck stays
+                       Dim Queued As ListViewItem() = Main.lvPlayList.Items.Cast(Of ListViewItem).ToArray
+                       Main.lvPlayList.Items.Clear()
+                       Dim Posted As String = Path.Combine(Path.GetDirectoryName(GetType(InternetStandIn).Assembly.Location), "posted.txt")
+                       If File.Exists(Posted) Then File.Delete(Posted)
+                       Dim Active As String = Main.lblPlayer1ActivityStatus.Text
+                       Click()
+                       WaitFor(Function() False, 1000)
+                       Assert.False(File.Exists(Posted))
+                       Assert.Equal(Active, Main.lblPlayer1ActivityStatus.Text)
+                       Main.lvPlayList.Items.AddRange(Queued)
+                       Click()
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "Four", Main.WMP1, Main.WMP2)
                        Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
                        Assert.Equal("Four", Deck.MediaTags.Title)

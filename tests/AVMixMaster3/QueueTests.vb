@@ -53,6 +53,9 @@ Public Class QueueTests
     Public Sub PlayWithOneTrackAndNoAutoFillPlaysIt()
         Dim Track As String = SilentMp3(Folder(), "only.mp3", 1000)
         Dim Form As frmMain = OwnMain("avmm3play.mdb", Track)
+        ' with nothing queued and no track on a player, nothing starts
+        Form.RC_Play()
+        Assert.NotEqual("Playback resumed", Form.panelInfo_lblTitle.Text)
         Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Track))
         ' Were /play still waiting for a second track, this gives it one after 5 s.
         Dim Waited As Boolean = False
