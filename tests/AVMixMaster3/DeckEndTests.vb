@@ -52,7 +52,7 @@ Public Class DeckEndTests
                        ' first with nothing queued: the ended track is not played and posted again, and the active deck stays
                        Dim Queued As ListViewItem() = Main.lvPlayList.Items.Cast(Of ListViewItem).ToArray
                        Main.lvPlayList.Items.Clear()
-                       Dim Posted As String = Path.Combine(Path.GetDirectoryName(GetType(InternetStandIn).Assembly.Location), "posted.txt")
+                       Dim Posted As String = InternetStandIn.Posted
                        If File.Exists(Posted) Then File.Delete(Posted)
                        Dim Active As String = Main.lblPlayer1ActivityStatus.Text
                        Click()

@@ -11,6 +11,8 @@ Public Class InternetStandIn
 
     Private ReadOnly Server As Process
     Private ReadOnly OldProxy As IWebProxy = WebRequest.DefaultWebProxy
+    ' Where the stand-in records the songs posted to it.
+    Friend Shared ReadOnly Posted As String = Path.Combine(Path.GetDirectoryName(GetType(InternetStandIn).Assembly.Location), "posted.txt")
 
     Public Sub New()
         Dim Free As New Sockets.TcpListener(IPAddress.Loopback, 0)

@@ -13,7 +13,7 @@ Public Class NowPlayingTests
     <Fact>
     Public Sub PlayingTrackIsWrittenToTheNowPlayingFileAndPosted()
         OnUiThread(Sub()
-                       Dim Posted As String = Path.Combine(Path.GetDirectoryName(GetType(InternetStandIn).Assembly.Location), "posted.txt")
+                       Dim Posted As String = InternetStandIn.Posted
                        If File.Exists(Posted) Then File.Delete(Posted)
                        Dim Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "avmm3jobs", "nowplayingxml")).FullName
                        Dim Main As frmMain = MainWithPlaylist("nowplaying", "Posted Song", "Next Song", "Spare")
