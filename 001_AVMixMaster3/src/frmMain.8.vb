@@ -330,6 +330,10 @@ Partial Public Class frmMain
         ' Nothing is queued and neither player has a track to play (each has ended, or none was
         ' loaded): nothing starts.
         If (WMP1.bMediaEnded Or WMP1.URL Is Nothing) And (WMP2.bMediaEnded Or WMP2.URL Is Nothing) Then Exit Sub
+        ' The active player still has no track to play: the track waiting on the other player is
+        ' the one played.
+        Active = IIf(iActivePlayer = 1, WMP1, WMP2)
+        If Active.bMediaEnded Or Active.URL Is Nothing Then iActivePlayer = IIf(iActivePlayer = 1, 2, 1)
 
         If iActivePlayer = 1 Then
             With WMP1

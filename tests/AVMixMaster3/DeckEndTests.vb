@@ -25,6 +25,38 @@ Public Class DeckEndTests
         Return Main
     End Function
 
+    ' Start Play clicked: a disabled button takes no click.
+    Private Shared Sub ClickStartPlay(ByVal Main As frmMain)
+        Assert.True(Main.btnMixerStartPlay.Enabled)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerStartPlay, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub PlayAfterALoneTrackRanOutPlaysTheTrackWaitingOnTheOtherDeck()
+        OnUiThread(Sub()
+                       ' the decks' tests' library and settings, then a main window of its own that /play starts with one track queued:
+                       ' its player 2 never holds a track, and the fade makes it the active one
+                       Dim Main As frmMain = MainWithPlaylist("ranout", "One", "Two")
+                       Dim Files As String() = Main.lvPlayList.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).ToArray
+                       Main = New frmMain
+                       RemoveHandler Main.Load, AddressOf Main.frmMain_load
+                       Dim Handle As IntPtr = Main.Handle
+                       Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Files(0)))
+                       Main.RC_Play()
+                       WaitFor(Function() Main.WMP1.bMediaEnded And Not Main.bgFader.IsBusy, 10000)
+                       ' Play Next puts "Two" on the deck that is not active, player 1, and the ended track back in the playlist, emptied
+                       Main.PlayNext(GeneralFunctions.MakeLvItem(Files(1)))
+                       Main.lvPlayList.Items.Clear()
+                       ClickStartPlay(Main)
+                       Assert.Equal("Two", Main.WMP1.MediaTags.Title)
+                       WaitFor(Function() Main.WMP1.IsPlaying)
+                       Assert.True(Main.WMP1.IsActive AndAlso Main.WMP1.IsPlaying)
+                       Assert.Equal("Player 1: Active", Main.lblPlayer1ActivityStatus.Text)
+                       MixerTests.Halt(Main)
+                       Main.Hide()
+                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub PlayNowAfterBothDecksEndedPlaysOnTheActiveDeckWithoutRequeueingTheEndedTrack()
         OnUiThread(Sub()
@@ -46,21 +78,18 @@ Public Class DeckEndTests
         OnUiThread(Sub()
                        AV_Mix_Master_3.My.MySettings.Default.InternetPostSongInfo = True
                        Dim Main As frmMain = BothEnded("playended")
-                       ' Start Play clicked: a disabled button takes no click
-                       Assert.True(Main.btnMixerStartPlay.Enabled)
-                       Dim Click As Action = Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerStartPlay, {EventArgs.Empty})
                        ' first with nothing queued: the ended track is not played and posted again, and the active deck stays
                        Dim Queued As ListViewItem() = Main.lvPlayList.Items.Cast(Of ListViewItem).ToArray
                        Main.lvPlayList.Items.Clear()
                        Dim Posted As String = InternetStandIn.Posted
                        If File.Exists(Posted) Then File.Delete(Posted)
                        Dim Active As String = Main.lblPlayer1ActivityStatus.Text
-                       Click()
+                       ClickStartPlay(Main)
                        WaitFor(Function() False, 1000)
                        Assert.False(File.Exists(Posted))
                        Assert.Equal(Active, Main.lblPlayer1ActivityStatus.Text)
                        Main.lvPlayList.Items.AddRange(Queued)
-                       Click()
+                       ClickStartPlay(Main)
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "Four", Main.WMP1, Main.WMP2)
                        Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
                        Assert.Equal("Four", Deck.MediaTags.Title)
