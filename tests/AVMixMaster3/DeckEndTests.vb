@@ -38,9 +38,7 @@ Public Class DeckEndTests
                        ' its player 2 never holds a track, and the fade makes it the active one
                        Dim Main As frmMain = MainWithPlaylist("ranout", "One", "Two")
                        Dim Files As String() = Main.lvPlayList.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).ToArray
-                       Main = New frmMain
-                       RemoveHandler Main.Load, AddressOf Main.frmMain_load
-                       Dim Handle As IntPtr = Main.Handle
+                       Main = QueueTests.OwnMain()
                        Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Files(0)))
                        Main.RC_Play()
                        WaitFor(Function() Main.WMP1.bMediaEnded And Not Main.bgFader.IsBusy, 10000)

@@ -24,10 +24,15 @@ Public Class QueueTests
         Return Form
     End Function
 
-    ' A main window of its own over a library of Track, as /play shows it but without its start-up (splash, web server,
-    ' requests), no AutoFill. Kept, not disposed: its players' syncs and workers may still call on it later.
+    ' A main window of its own over a library of Track.
     Private Shared Function OwnMain(ByVal sLibrary As String, ByVal Track As String) As frmMain
         GeneralFunctions.strConn = Library(sLibrary, Insert & Row(Track, "Queen", "One Vision", "A"))
+        Return OwnMain()
+    End Function
+
+    ' A main window of its own over the library in use, as /play shows it but without its start-up (splash, web server,
+    ' requests), no AutoFill. Kept, not disposed: its players' syncs and workers may still call on it later.
+    Friend Shared Function OwnMain() As frmMain
         AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
         GeneralFunctions.bAutoFillActive = False
         Dim Form As New frmMain
@@ -112,11 +117,7 @@ Public Class QueueTests
         ' A second longer, so that the queued track ends after the played one whatever the players' ticks.
         Dim Queued As String = SilentMp3(Folder(), "next.mp3", 120)
         GeneralFunctions.strConn = Library("avmm3fade.mdb", Insert & Row(First, "ABBA", "Waterloo", "A") & ", " & Row(Queued, "U2", "One", "B"))
-        AV_Mix_Master_3.My.MySettings.Default.RenderWaveForm = False
-        GeneralFunctions.bAutoFillActive = False
-        ' Kept, not disposed: its players' syncs and workers may still call on it later.
-        Dim Form As New frmMain
-        Dim Handle As IntPtr = Form.Handle
+        Dim Form As frmMain = OwnMain()
         Form.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Queued))
         Form.PlayNow(GeneralFunctions.MakeLvItem(First))
         Dim Played As PlayerControl = If(Form.WMP1.URL = First, Form.WMP1, Form.WMP2)
