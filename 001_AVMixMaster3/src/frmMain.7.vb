@@ -235,7 +235,8 @@ Partial Public Class frmMain
             iActivePlayer = .ID
             .IsActive = True
             If .PlayMode = 1 Then
-                If Not .bMediaEnded Then .PlayNow()
+                ' A player whose track has ended, or that never held one, has nothing to play.
+                If Not (.bMediaEnded Or .URL Is Nothing) Then .PlayNow()
                 If (bFadeInProgress = False) Then
                     If (.Volume = 0) Then .Volume = 100
                 End If

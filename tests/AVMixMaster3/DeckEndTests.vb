@@ -8,6 +8,8 @@ Public Class DeckEndTests
     Implements IClassFixture(Of InternetStandIn)
 
     Public Sub New(ByVal StandIn As InternetStandIn)
+        ' the lone-track test turns gapless on
+        GeneralFunctions.bGapless = False
     End Sub
 
     ' The main window after its playlist ran out: "Two" skipped to, then what was left played to its end on the two decks;
@@ -45,11 +47,20 @@ Public Class DeckEndTests
                        ' Play Next puts "Two" on the deck that is not active, player 1, and the ended track back in the playlist, emptied
                        Main.PlayNext(GeneralFunctions.MakeLvItem(Files(1)))
                        Main.lvPlayList.Items.Clear()
+                       ' gapless on: "Two" ends with no crossfade, player 2 still never having held a track
+                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerGapless, {EventArgs.Empty})
                        ClickStartPlay(Main)
                        Assert.Equal("Two", Main.WMP1.MediaTags.Title)
                        WaitFor(Function() Main.WMP1.IsPlaying)
                        Assert.True(Main.WMP1.IsActive AndAlso Main.WMP1.IsPlaying)
                        Assert.Equal("Player 1: Active", Main.lblPlayer1ActivityStatus.Text)
+                       ' at its end the empty player 2 becomes the active one, and a track queued then plays on it from Start Play
+                       WaitFor(Function() Main.lblPlayer2ActivityStatus.Text = "Player 2: Active")
+                       Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Files(0)))
+                       ClickStartPlay(Main)
+                       Assert.Equal("One", Main.WMP2.MediaTags.Title)
+                       WaitFor(Function() Main.WMP2.IsPlaying)
+                       Assert.True(Main.WMP2.IsActive AndAlso Main.WMP2.IsPlaying)
                        MixerTests.Halt(Main)
                        Main.Hide()
                    End Sub)
