@@ -27,12 +27,6 @@ Public Class DeckEndTests
         Return Main
     End Function
 
-    ' Start Play clicked: a disabled button takes no click.
-    Private Shared Sub ClickStartPlay(ByVal Main As frmMain)
-        Assert.True(Main.btnMixerStartPlay.Enabled)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerStartPlay, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub PlayAfterALoneTrackRanOutPlaysTheTrackWaitingOnTheOtherDeck()
         OnUiThread(Sub()
@@ -48,8 +42,8 @@ Public Class DeckEndTests
                        Main.PlayNext(GeneralFunctions.MakeLvItem(Files(1)))
                        Main.lvPlayList.Items.Clear()
                        ' gapless on: "Two" ends with no crossfade, player 2 still never having held a track
-                       GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.btnMixerGapless, {EventArgs.Empty})
-                       ClickStartPlay(Main)
+                       Click(Main.btnMixerGapless)
+                       Click(Main.btnMixerStartPlay)
                        Assert.Equal("Two", Main.WMP1.MediaTags.Title)
                        WaitFor(Function() Main.WMP1.IsPlaying)
                        Assert.True(Main.WMP1.IsActive AndAlso Main.WMP1.IsPlaying)
@@ -57,7 +51,7 @@ Public Class DeckEndTests
                        ' at its end the empty player 2 becomes the active one, and a track queued then plays on it from Start Play
                        WaitFor(Function() Main.lblPlayer2ActivityStatus.Text = "Player 2: Active")
                        Main.lvPlayList.Items.Add(GeneralFunctions.MakeLvItem(Files(0)))
-                       ClickStartPlay(Main)
+                       Click(Main.btnMixerStartPlay)
                        Assert.Equal("One", Main.WMP2.MediaTags.Title)
                        WaitFor(Function() Main.WMP2.IsPlaying)
                        Assert.True(Main.WMP2.IsActive AndAlso Main.WMP2.IsPlaying)
@@ -93,12 +87,12 @@ Public Class DeckEndTests
                        Dim Posted As String = InternetStandIn.Posted
                        If File.Exists(Posted) Then File.Delete(Posted)
                        Dim Active As String = Main.lblPlayer1ActivityStatus.Text
-                       ClickStartPlay(Main)
+                       Click(Main.btnMixerStartPlay)
                        WaitFor(Function() False, 1000)
                        Assert.False(File.Exists(Posted))
                        Assert.Equal(Active, Main.lblPlayer1ActivityStatus.Text)
                        Main.lvPlayList.Items.AddRange(Queued)
-                       ClickStartPlay(Main)
+                       Click(Main.btnMixerStartPlay)
                        Dim Deck As PlayerControl = If(Main.WMP1.MediaTags.Title = "Four", Main.WMP1, Main.WMP2)
                        Dim Other As PlayerControl = If(Deck Is Main.WMP1, Main.WMP2, Main.WMP1)
                        Assert.Equal("Four", Deck.MediaTags.Title)

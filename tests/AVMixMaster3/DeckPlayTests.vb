@@ -24,7 +24,7 @@ Public Class DeckPlayTests
         Using Main As New frmMain
             Dim Handle As IntPtr = Main.Handle
             Assert.True(Main.WMP1.NewMedia(New GeneralFunctions.Tags(Track)))
-            GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.btnMixerGapless, {EventArgs.Empty})
+            Click(Main.btnMixerGapless)
             Try
                 Assert.True(GeneralFunctions.bGapless)
                 Dim Ended As Boolean = False

@@ -143,6 +143,12 @@ Friend Module JobSetup
         Loop
     End Sub
 
+    ''' <summary>Clicks Target as the user does, in a window shown or not: a disabled control takes no click.</summary>
+    Friend Sub Click(ByVal Target As Control)
+        Assert.True(Target.Enabled)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>The running player's main window over a new library of the given titles, its playlist holding them in order.</summary>
     Friend Function MainWithPlaylist(ByVal sName As String, ParamArray Titles() As String) As frmMain
         Dim Files As String() = NewLibrary(sName, Titles)
