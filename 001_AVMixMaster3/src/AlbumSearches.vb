@@ -174,6 +174,7 @@ Public Class AlbumSearches
         ' With zero rows these ReDims produce empty arrays of length 0.
         ReDim bm(iAlbumCount - 1)
         ReDim mLVItem(iAlbumCount - 1)
+        If mPlayListToMake.Tables.Contains("Tracks") Then
         For Each mRow In mPlayListToMake.Tables("Tracks").Rows
             If mRow.Item("Album") IsNot System.DBNull.Value Then
                 strAl = mRow.Item("Album")
@@ -205,6 +206,7 @@ Public Class AlbumSearches
             iIndexCount += 1
 
         Next
+        End If
 
           Me.CallBackMethod.Invoke(iAlbumCount, strError, mLVItem, bm, Threading.Thread.CurrentThread.Name)
 
@@ -638,6 +640,9 @@ Public Class GoogleSuggest
 
                 Catch ex As Exception
                     'eat exception for now. I do not want to check for a valid internet connection
+                Finally
+                    If oReader IsNot Nothing Then oReader.Dispose()
+                    If oWebResponse IsNot Nothing Then oWebResponse.Close()
                 End Try
 
             End If
