@@ -33,7 +33,7 @@ Public Class AudioMetering
         Try
             'Create stream
             st = Bass.BASS_StreamCreateFile(sFile, 0, 0, BASSFlag.BASS_STREAM_DECODE)
-            If st = 0 Then Exit Sub
+            If st = 0 Then pCallback.Invoke(0, 0, 0) : Exit Sub
 
 
             ' Get start silence
@@ -45,7 +45,7 @@ Public Class AudioMetering
                 ' n starts at 1, so the first sample of each chunk is never tested.
                 Do
                     n += 1
-                Loop While n < len And Math.Abs(buffer(n)) <= threshold
+                Loop While n < len And Math.Abs(CInt(buffer(n))) <= threshold
                 ' Get bytes position
                 start += n * 2
 
@@ -54,7 +54,7 @@ Public Class AudioMetering
                     Do
                         n -= 1
                         start -= 2
-                    Loop While n And Math.Abs(buffer(n)) > (threshold / 4)
+                    Loop While n And Math.Abs(CInt(buffer(n))) > (threshold / 4)
 
                     Exit Do
                 End If
@@ -79,7 +79,7 @@ Public Class AudioMetering
                 i = len
                 Do
                     i -= 1
-                Loop While i >= 0 AndAlso Math.Abs(buffer(i)) <= (threshold / 2)
+                Loop While i >= 0 AndAlso Math.Abs(CInt(buffer(i))) <= (threshold / 2)
 
                 If i > 0 Then
                     ' found sound -> search again
@@ -105,6 +105,7 @@ Public Class AudioMetering
 
         Catch ex As Exception
             Console.WriteLine("DEBUG: Silence Detection: " & ex.Message)
+            If st <> 0 Then Bass.BASS_StreamFree(st)
 
             ' Any exception reports 0, 0, 0 so the caller can tell detection did not succeed.
             pCallback.Invoke(0, 0, 0)
