@@ -29,7 +29,7 @@ Public Class FillTreeViewNodes
             con.Dispose()
             Dim sPlayListName As String
             Dim NodeNames() As System.Windows.Forms.TreeNode
-            ' When the query returns no rows, the callback is not invoked. Errors are also dropped
+            ' When the query returns no rows, the callback is not invoked. Errors are traced
             ' without a callback.
             If dset.Tables("Tracks").Rows.Count > 0 Then
 
@@ -50,7 +50,7 @@ Public Class FillTreeViewNodes
             End If
 
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError("FillTreeViewNodes.GetNodes failed: " & ex.ToString())
         End Try
 
     End Sub
