@@ -114,7 +114,7 @@ Public Module GeneralFunctions
                 sNewFile = IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.CommonApplicationData), "AV Soft\medialibrary.mdb")
                 Try
                     If Not My.Computer.FileSystem.DirectoryExists(IO.Path.GetDirectoryName(sNewFile)) Then My.Computer.FileSystem.CreateDirectory(IO.Path.GetDirectoryName(sNewFile))
-                    File.Copy(sGlobalConfigFile, sNewFile)
+                    If Not IO.File.Exists(sNewFile) Then File.Copy(sGlobalConfigFile, sNewFile)
                     sMediaLibDB = sNewFile
                 Catch ex As Exception
                     MsgBox("Error creating new database")
@@ -209,13 +209,17 @@ Public Module GeneralFunctions
         Dim myCommand As New OleDbCommand
 
         myConnect.ConnectionString = strConn
-        myConnect.Open()
-        myCommand.Connection = myConnect
-        myCommand.CommandText = sSQL
-        myCommand.ExecuteNonQuery()
-        myConnect.Close()
-        myConnect.Dispose()
-        myCommand.Dispose()
+        Try
+            myConnect.Open()
+            myCommand.Connection = myConnect
+            myCommand.CommandText = sSQL
+            myCommand.ExecuteNonQuery()
+            Return True
+        Finally
+            myConnect.Close()
+            myConnect.Dispose()
+            myCommand.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -332,6 +336,8 @@ Public Module GeneralFunctions
                 myMemoryStream.WriteByte(CByte(ibyte))
                 ibyte = myStream.ReadByte
             Loop
+            myStream.Close()
+            sw.Dispose()
             myMemoryStream.Seek(0, SeekOrigin.Begin)
             If myMemoryStream.Length > 0 Then
                 Try
@@ -740,7 +746,7 @@ Public Module GeneralFunctions
                         End If
                         Integer.TryParse(TAG.NativeTag("WM/SharedUserRating"), iParsedRating)
                         If iParsedRating = 0 Then
-                            Select Case TAG.rating.ToLower
+                            Select Case TAG.NativeTag("WM/SharedUserRating").ToLower
                                 Case "medium"
                                     '2 stars?
                                     iRatingFromTAG = 50
@@ -1131,7 +1137,9 @@ Public Module GeneralFunctions
 
                 Dim imag As Image
                 Dim fs As New FileStream(sURL, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                imag = System.Drawing.Image.FromStream(fs)
+                Dim imagFromStream As Image = System.Drawing.Image.FromStream(fs)
+                imag = New Bitmap(imagFromStream)
+                imagFromStream.Dispose()
                 fs.Close()
                 fs.Dispose()
                 myImage = imag
@@ -1176,6 +1184,7 @@ Public Module GeneralFunctions
                 myGraphics.FillRectangle(myBrush, New RectangleF(0, 0, myBitmap.Width, myBitmap.Height))
                 myGraphics.DrawString(sArtist, myFont, Brushes.White, New Rectangle(0, 0, 200, 100))
                 Dim flags As TextFormatFlags = TextFormatFlags.Bottom Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix Or TextFormatFlags.Right Or TextFormatFlags.WordBreak
+                myFont.Dispose()
                 myFont = New Font("Tahoma", 18, FontStyle.Italic)
                 Dim myTextRect As New Rectangle(0, 100, 200, 100)
                 TextRenderer.DrawText(myGraphics, sTitle, myFont, myTextRect, Color.LightGray, flags)
@@ -1185,6 +1194,8 @@ Public Module GeneralFunctions
 
                 myGraphics.Dispose()
                 myBitmap.Dispose()
+                myFont.Dispose()
+                myBrush.Dispose()
             End If
 
         End If
@@ -1250,6 +1261,8 @@ Public Module GeneralFunctions
         Dim myImage As Image = New Bitmap(myBitmap, myBitmap.Width, myBitmap.Height)
         myGraphics.Dispose()
         myBitmap.Dispose()
+        myFont.Dispose()
+        myBrush.Dispose()
         Return myImage
     End Function
 
@@ -1360,7 +1373,7 @@ Public Module GeneralFunctions
                            Optional ByVal Unique As Boolean = True) _
                            As Integer()
         Dim RandNum As New Random()
-        If HowMany > (Upper + 1 - (Lower - 1)) Then Return Nothing
+        If HowMany > (Upper + 1 - (Lower - 1)) OrElse (Unique AndAlso HowMany > (Upper + 1 - Lower)) Then Return Nothing
         Dim strList As Microsoft.VisualBasic.Collection
         Dim vEntry As Integer
         Dim vID As Integer
@@ -1765,6 +1778,7 @@ Public Module GeneralFunctions
     Friend Sub GetVersionNumberUpgrade(ByVal sVersion As String)
         Dim sCurVersion As String = My.Application.Info.Version.ToString
         sVersion = sVersion.Trim
+        Dim sOfferedVersion As String = sVersion
         If sVersion.Length > sCurVersion.Length Then
             sCurVersion = sCurVersion.PadRight(sVersion.Length, "9")
         End If
@@ -1773,7 +1787,7 @@ Public Module GeneralFunctions
         End If
         Try
             If sVersion.Length > 0 And sVersion.Length < 20 Then
-                If GetNumberFromString(sVersion) > GetNumberFromString(sCurVersion) Then
+                If CompareVersionParts(sOfferedVersion, My.Application.Info.Version.ToString) > 0 Then
                     If MsgBox("A newer version is available on the internet. Would you like to download and install that one?" & Chr(13) & Chr(10) & _
                               Chr(13) & Chr(10) & "Current version: " & My.Application.Info.Version.ToString & Chr(13) & Chr(10) & "Newer version: " & sVersion & _
                               Chr(13) & Chr(10) & Chr(13) & Chr(10) & "NOTE: Clicking Yes will quit AV Mix Master in order to upgrade.", MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "Update available") = MsgBoxResult.Yes Then
@@ -1784,6 +1798,19 @@ Public Module GeneralFunctions
         Catch ex As Exception
         End Try
     End Sub
+
+    Private Function CompareVersionParts(ByVal sA As String, ByVal sB As String) As Integer
+        Dim aParts() As String = sA.Split("."c)
+        Dim bParts() As String = sB.Split("."c)
+        For i As Integer = 0 To Math.Max(aParts.Length, bParts.Length) - 1
+            Dim iA As Integer = 0
+            Dim iB As Integer = 0
+            If i < aParts.Length Then Integer.TryParse(aParts(i), iA)
+            If i < bParts.Length Then Integer.TryParse(bParts(i), iB)
+            If iA <> iB Then Return iA.CompareTo(iB)
+        Next
+        Return 0
+    End Function
 
     Public Sub UpgradeNow()
         Try
@@ -1917,6 +1944,10 @@ Public Module GeneralFunctions
                 If bExists = False Then
                     sArtist = "File does not exist!"
                     pAlbum = CreateBitmap("ERROR")
+                    myConnect.Close()
+                    myConnect.Dispose()
+                    myCommand.Dispose()
+                    myBuilder.Dispose()
                     Exit Sub
                 End If
                 iTrackID = CInt(myDataRow.Item("ID"))
@@ -2017,6 +2048,10 @@ Public Module GeneralFunctions
                 If bExists = False Then
                     sArtist = "File does not exist!"
                     pAlbum = CreateBitmap("ERROR")
+                    myConnect.Close()
+                    myConnect.Dispose()
+                    myCommand.Dispose()
+                    myBuilder.Dispose()
                     Exit Sub
                 End If
                 ' -1 marks a track that is not in the library.
@@ -2477,6 +2512,9 @@ Public Module GeneralFunctions
 
             Catch ex As Exception
 
+            Finally
+                myConnect.Close()
+                myConnect.Dispose()
             End Try
         End Sub
         Public ReadOnly Property AlbumArtArbitrary() As String
