@@ -45,7 +45,7 @@ Public Class GetFilesInDataset
             ' Only the top level is scanned. Subfolders are ignored.
             AudioFileArray = My.Computer.FileSystem.GetFiles(sFolderPath, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*.*"})
             For Each foundFile As String In AudioFileArray
-                If sSupportedExtensions.Contains(System.IO.Path.GetExtension(foundFile).ToLower) Then
+                If System.IO.Path.GetExtension(foundFile) <> "" AndAlso sSupportedExtensions.Contains(System.IO.Path.GetExtension(foundFile).ToLower) Then
                     chan = Bass.BASS_StreamCreateFile(foundFile, 0, 0, 0) ' create the stream 
                     tAGi = New TAG_INFO(foundFile)
                     BassTags.BASS_TAG_GetFromFile(chan, tAGi)
@@ -68,6 +68,7 @@ Public Class GetFilesInDataset
 
 
                     drTrackToAdd.Item("Duration") = Utils.FixTimespan(Bass.BASS_ChannelBytes2Seconds(chan, Bass.BASS_ChannelGetLength(chan)), "MMSS")
+                    Bass.BASS_StreamFree(chan)
 
                     ' The year keeps its original text only when it parses to an integer below
                     ' 3000. Otherwise it is stored as an empty string.
