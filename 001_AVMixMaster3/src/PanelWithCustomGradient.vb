@@ -10,7 +10,7 @@ Public Class PanelWithCustomGradient
     End Sub
 
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
-        MyBase.OnPaint(e)
+        MyBase.OnPaintBackground(e)
         Dim p As Form = Me.FindForm
         If (p IsNot Nothing) Then
             Dim pt As Point = p.PointToClient(Me.PointToScreen( _
@@ -50,6 +50,5 @@ Public Class PanelWithGradient
         e.Graphics.FillRectangle(gb, Me.ClientRectangle)
         gb.Dispose()
         MyBase.OnPaint(e)
-        e.Dispose()
     End Sub
 End Class
