@@ -460,7 +460,7 @@ Partial Public Class PlayerControl
 
             ' The displayed count adds manual and automatic plays together.
             If mTags.PlayCount > 0 Or mTags.AutoPlayCount > 0 Then
-                .panelSearchInfo_General.Text = mTags.PlayCount + mTags.AutoPlayCount & " times played, last play date: " & _
+                .panelSearchInfo_General.Text = mTags.PlayCount + Math.Max(mTags.AutoPlayCount, 0) & " times played, last play date: " & _
                                                              mTags.LastPlayDate
             Else
                 .panelSearchInfo_General.Text = "Not played yet"
@@ -752,8 +752,11 @@ Partial Public Class PlayerControl
                     ' cleanups
                     If Not (p Is Nothing) Then p.Dispose()
                     If Not (g Is Nothing) Then g.Dispose()
+                    f.Dispose()
                     ' and show it
+                    Dim oldImg As Image = PictureBoxWave.Image
                     PictureBoxWave.Image = newImg
+                    If Not (oldImg Is Nothing) Then oldImg.Dispose()
 
                 Catch ex As Exception
                     'happens if the user pressed Stop
