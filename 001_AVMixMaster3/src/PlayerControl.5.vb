@@ -452,24 +452,25 @@ Partial Public Class PlayerControl
             mGainMode = My.Settings.Player2DynamicGainMode
         End If
 
+        If ad <> 0 Then Bass.BASS_ChannelRemoveFX(strm, ad)
         Select Case mGainMode
             Case Enumeration.GainMode.off
                 If ad <> 0 Then Bass.BASS_ChannelRemoveFX(strm, ad)
             Case Enumeration.GainMode.soft
                 _damp.Preset_Soft()
                 ad = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
-                Bass.BASS_FXSetParameters(strm, _damp)
+                Bass.BASS_FXSetParameters(ad, _damp)
 
             Case Enumeration.GainMode.medium
                 _damp.Preset_Medium()
                 ad = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
-                Bass.BASS_FXSetParameters(strm, _damp)
+                Bass.BASS_FXSetParameters(ad, _damp)
 
 
             Case Enumeration.GainMode.hard
                 _damp.Preset_Hard()
                 ad = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
-                Bass.BASS_FXSetParameters(strm, _damp)
+                Bass.BASS_FXSetParameters(ad, _damp)
         End Select
 
         ' Keeps the menu check marks in step with the stored mode.
@@ -495,22 +496,22 @@ Partial Public Class PlayerControl
             Case Enumeration.Compressor.SoftHigh
                 _comp.Preset_SoftHigh()
                 ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(strm, _comp)
+                Bass.BASS_FXSetParameters(ae, _comp)
 
             Case Enumeration.Compressor.Soft
                 _comp.Preset_Soft()
                 ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(strm, _comp)
+                Bass.BASS_FXSetParameters(ae, _comp)
 
 
             Case Enumeration.Compressor.Medium
                 _comp.Preset_Medium()
                 ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(strm, _comp)
+                Bass.BASS_FXSetParameters(ae, _comp)
             Case Enumeration.Compressor.Hard
                 _comp.Preset_Hard()
                 ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(strm, _comp)
+                Bass.BASS_FXSetParameters(ae, _comp)
 
 
         End Select
@@ -574,8 +575,8 @@ Partial Public Class PlayerControl
 
     Private Sub Flanger(ByVal bOn As Boolean)
         If bOn Then
-            Bass.BASS_FXSetParameters(strm, _flanger)
             af = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_FLANGER, 1)
+            Bass.BASS_FXSetParameters(af, _flanger)
 
         Else
             Bass.BASS_ChannelRemoveFX(strm, af)
@@ -614,7 +615,7 @@ Partial Public Class PlayerControl
         If bOn Then
             Bass.BASS_FXSetParameters(strm, _flanger)
             ah = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_MIX, 0)
-            Bass.BASS_FXSetParameters(strm, _swap)
+            Bass.BASS_FXSetParameters(ah, _swap)
         Else
             Bass.BASS_ChannelRemoveFX(strm, ah)
         End If
@@ -639,8 +640,8 @@ Partial Public Class PlayerControl
             btnGainReset.Visible = False
         End If
 
-        ' The waveform is drawn with the same gain factor, including 0 when gain is removed.
-        WF.GainFactor = fVol
+        ' The waveform is drawn with the same gain factor, or 1 when gain is removed.
+        WF.GainFactor = If(fVol = 0, 1.0F, fVol)
     End Sub
 
     Private Sub Echo(ByVal bOn As Boolean)
