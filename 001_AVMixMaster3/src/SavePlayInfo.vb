@@ -26,6 +26,7 @@ Public Class SavePlayInfo
         dsAdapter = New OleDb.OleDbDataAdapter
         strConn = GeneralFunctions.strConn
         conn.ConnectionString = strConn
+        Try
         conn.Open()
 
         Dim dr As DataRow
@@ -98,10 +99,12 @@ Public Class SavePlayInfo
             End Try
         End If
 
-        conn.Close()
-        conn.Dispose()
-        daAdapter.Dispose()
-        dsAdapter.Dispose()
+        Finally
+            conn.Close()
+            conn.Dispose()
+            daAdapter.Dispose()
+            dsAdapter.Dispose()
+        End Try
 
     End Sub
 
