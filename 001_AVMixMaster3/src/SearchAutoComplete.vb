@@ -20,7 +20,7 @@ Public Class SearchAutoComplete
 
         Try
 
-            Dim conn As New OleDb.OleDbConnection()
+            Using conn As New OleDb.OleDbConnection()
             conn.ConnectionString = GeneralFunctions.strConn
             Dim sSQL As New OleDb.OleDbCommand()
             sSQL.Connection = conn
@@ -43,6 +43,7 @@ Public Class SearchAutoComplete
                 End While
             End If
             Reader.Close()
+            End Using
 
         Catch ex As Exception
             Results = ex.Message
