@@ -10,7 +10,7 @@ Public Class SplitContainerWithCustomGradient
     End Sub
 
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
-        MyBase.OnPaint(e)
+        MyBase.OnPaintBackground(e)
         Dim p As Form = Me.FindForm
         If (p IsNot Nothing) Then
             ' Offset of this control inside the form's client area. Translating by its
