@@ -10,7 +10,7 @@ Public Class SplitContainerWithTopFormBackground
     End Sub
 
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
-        MyBase.OnPaint(e)
+        MyBase.OnPaintBackground(e)
         Dim pt As Point = frmMain.PointToClient(Me.PointToScreen( _
                                                             New Point(0, 0)))
         e.Graphics.TranslateTransform( _
