@@ -56,11 +56,11 @@ Public Class WMP_FillTreeViewNodes
 
                 Next
                 ' The callback runs only when the library has playlists. If none match, NodeNames
-                ' is Nothing. Exceptions are dropped without a callback.
+                ' is Nothing. Exceptions are traced without a callback.
                 pCallBackMethod.Invoke(NodeNames, sNode)
             End If
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Sub
 End Class
