@@ -147,6 +147,7 @@ Public Class frmInternetSuggestions
         Dim SQL As String = CriteriaSB.ToString & ";"
         ' Removes the " OR " left after the last term.
         SQL = SQL.Replace(" OR ;", ";")
+        If SQL.EndsWith(" WHERE ;") Then Exit Sub
         frmMain.MediaPanel.SearchSQL(SQL)
     End Sub
 
@@ -410,6 +411,7 @@ Public Class frmInternetSuggestions
     End Sub
 
     Private Sub SearchArtistTitleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchArtistTitleToolStripMenuItem.Click
+        If lvPlayList.SelectedItems.Count = 0 Then Exit Sub
         IsBusy(True)
         btnCancel.Text = "Cancel"
         btnCancel.Visible = True
@@ -424,6 +426,7 @@ Public Class frmInternetSuggestions
     End Sub
 
     Private Sub SearchTitleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchTitleToolStripMenuItem.Click
+        If lvPlayList.SelectedItems.Count = 0 Then Exit Sub
         IsBusy(True)
         btnCancel.Text = "Cancel"
         btnCancel.Visible = True
