@@ -73,6 +73,9 @@ Partial Public Class frmMain
             cmdMedia.CommandText = "SELECT Count([ID]) FROM Tracks;"
             ' ExecuteScalar returns an Object holding the row count, converted here to Integer.
             iMediaID = cmdMedia.ExecuteScalar
+            cmdMedia.Dispose()
+            cnnMedia.Close()
+            cnnMedia.Dispose()
             Return iMediaID
         Catch ex As Exception
             ShowErrorMessage("Initialization error", "Error reading database", True)
@@ -413,7 +416,7 @@ Partial Public Class frmMain
                         MediaPanel.SearchAlbum(li.Tag, True)
                     Else
                         For Each item In li.ListView.SelectedItems
-                            .Items.Add(item)
+                            .Items.Add(item.Clone)
                             dropIndex += 1
                         Next
                         CountSongTime()
@@ -443,7 +446,7 @@ Partial Public Class frmMain
                     Else
                         dropIndex = DragToItem.Index
                         For Each item In li.ListView.SelectedItems
-                            .Items.Insert(dropIndex, item)
+                            .Items.Insert(dropIndex, item.Clone)
                             dropIndex += 1
                         Next
                         CountSongTime()
