@@ -383,7 +383,7 @@ Partial Public Class frmMain
         If bAnyhow Then
             lvItem = MakeLvItem(mTag)
             If bSecondIfPossible And lvPlayList.Items.Count > 1 Then
-                lvPlayList.Items.Insert(0, lvItem)
+                lvPlayList.Items.Insert(1, lvItem)
             Else
                 lvPlayList.Items.Insert(0, lvItem)
             End If
@@ -653,6 +653,7 @@ Partial Public Class frmMain
         lblAutoFillGenre.Text = AutoFillCurrentTitle
         ' The playlist is emptied before the new fill arrives.
         lvPlayList.Items.Clear()
+        iCountSongs = -1
         ' A non-empty SQL queries the library; otherwise tracks are looked up online by title.
         If AutoFillCurrentSQL IsNot Nothing AndAlso AutoFillCurrentSQL.Length > 0 Then
             'It's an AutoFill Favourite or a dynamic playlist
@@ -695,6 +696,7 @@ Partial Public Class frmMain
             Loop
             .EndUpdate()
         End With
+        CountSongTime()
 
     End Sub
 

@@ -211,7 +211,7 @@ Public Class PlaylistTests
     End Sub
 
     <Fact>
-    Public Sub PlayNextLoadsTheRowOnTheWaitingDeckAndPutsTheReplacedTrackBackOnTop()
+    Public Sub PlayNextLoadsTheRowOnTheWaitingDeckAndPutsTheReplacedTrackBackSecond()
         OnUiThread(Sub()
                        Dim Main As frmMain = MainWithPlaylist("playnext", "One", "Two", "Three")
                        Dim Waiting As PlayerControl = If(Main.WMP1.IsActive, Main.WMP2, Main.WMP1)
@@ -219,7 +219,7 @@ Public Class PlaylistTests
                        SelectRows(Main.lvPlayList, 1)
                        Main.tsPLPlayAsNext.PerformClick()
                        Assert.Equal("Three", Waiting.MediaTags.Title)
-                       Assert.Equal({"One", "Two"}, Titles(Main.lvPlayList))
+                       Assert.Equal({"Two", "One"}, Titles(Main.lvPlayList))
                    End Sub)
     End Sub
 
