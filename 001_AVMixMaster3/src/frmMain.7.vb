@@ -130,7 +130,9 @@ Partial Public Class frmMain
                 Else
                     ' A selected row is repainted with the list back colour when the list has no
                     ' focus, which hides the selection in this column.
-                    e.Graphics.FillRectangle(New SolidBrush(lvPlayList.BackColor), e.Bounds)
+                    Using brBack As New SolidBrush(lvPlayList.BackColor)
+                        e.Graphics.FillRectangle(brBack, e.Bounds)
+                    End Using
                 End If
             End If
 
@@ -364,6 +366,7 @@ Partial Public Class frmMain
                 .lblCountDown.Text = "ERROR"
                 lvItem.Remove()
                 .Eject()
+                Exit Sub
             End If
 
             If GeneralFunctions.bAutoFillActive Then
@@ -756,7 +759,7 @@ Partial Public Class frmMain
         End If
 
         ' ********** MEDIA CODE **********
-        If (iSeconds = 30) And (bMediaDiscoveryStarted = False) Then
+        If (iSeconds >= 30) And (bMediaDiscoveryStarted = False) Then
             bMediaDiscoveryStarted = True
             If MediaFilesManager1.Visible = False AndAlso My.MySettings.Default.AutoStartMediaDiscovery = True Then
 
@@ -849,8 +852,9 @@ Partial Public Class frmMain
 
             If bAnyHow = True Then
                 bShow = True
-                If iElapsedMs < iShortestMs Then
+                If (iCounter = 0) Or (iElapsedMs < iShortestMs) Then
                     iShortestCounter = iCounter
+                    iShortestMs = iElapsedMs
                 End If
             Else
                 ' either startup or sql changed
@@ -863,10 +867,8 @@ Partial Public Class frmMain
                     bShow = True
                 End If
             End If
-            ' iShortestMs always holds the previous entry's value, so with bAnyHow each entry is
-            ' compared with the one before it, and the first entry is compared with 0. When
-            ' several entries match, the last one wins.
-            iShortestMs = iElapsedMs
+            ' With bAnyHow, iShortestMs holds the smallest value seen so far and iShortestCounter
+            ' its entry. Without it, when several entries match, the last one wins.
             iCounter += 1
         Next
 
