@@ -109,6 +109,7 @@ Partial Public Class frmMain
         Else
             ShowGeneralInfoTimed("Settings", "You have cancelled the settings dialog.")
         End If
+        fOptions.Dispose()
         ' The options panel is hidden whichever way the dialog closed.
         panelOptions.Hide()
     End Sub
@@ -495,6 +496,7 @@ Partial Public Class frmMain
         Dim img As Image = GeneralFunctions.GetBitMap(sender.Image)
         ' The drag cursor is built before DoDragDrop so SetCursorFeedback has it ready.
         DrawPictureCursor(img)
+        If img IsNot sender.Image Then img.Dispose()
 
         Dim dropEffect As DragDropEffects
 
@@ -520,6 +522,9 @@ Partial Public Class frmMain
         myBitmap.Dispose()
     End Sub
 
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
+    Private moveCursorHandle As IntPtr = IntPtr.Zero
+
     Private Sub MakeMoveCursor(ByVal baseImage As Bitmap)
         ' For a 100 by 100 thumbnail this is 50, so the arrow's top-left corner sits at the
         ' centre.
@@ -530,9 +535,13 @@ Partial Public Class frmMain
         Dim G As Graphics = Graphics.FromImage(baseImage)   ' Create the new graphics context
         ' Draw the move cursor at the Center of the Base Image
         G.DrawImage(MoveCursorImage, baseCenterX, baseCenterY)
+        MoveCursorImage.Dispose()
         ' The cursor is built from the icon handle before the bitmap is disposed, since GetHicon
         ' needs the bitmap alive.
-        moveCursor = New Cursor(baseImage.GetHicon)
+        If moveCursor IsNot Nothing Then moveCursor.Dispose()
+        If moveCursorHandle <> IntPtr.Zero AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(moveCursorHandle)
+        moveCursorHandle = baseImage.GetHicon
+        moveCursor = New Cursor(moveCursorHandle)
         G.Dispose()                                         ' Release the graphics context
         baseImage.Dispose()
     End Sub
