@@ -266,9 +266,11 @@ Partial Public Class frmMediaListView
 
             'Set the background color if the column header is selected
             If e.State = ListViewItemStates.Selected Then
-                e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(New RectangleF(0.0F, 0.0F, Me.Width - 1, Me.Height),
+                Using lgbrSel As New Drawing2D.LinearGradientBrush(New RectangleF(0.0F, 0.0F, Me.Width - 1, Me.Height),
                                                  Color.Gray, cBackColor2,
-                                                Drawing2D.LinearGradientMode.ForwardDiagonal), e.Bounds)
+                                                Drawing2D.LinearGradientMode.ForwardDiagonal)
+                    e.Graphics.FillRectangle(lgbrSel, e.Bounds)
+                End Using
             Else
                 e.Graphics.FillRectangle(lgbr, e.Bounds)
             End If
@@ -324,7 +326,9 @@ Partial Public Class frmMediaListView
                 If lvSearch.Focused Then
                     e.Graphics.FillRectangle(SystemBrushes.MenuHighlight, e.Bounds)
                 Else
-                    e.Graphics.FillRectangle(New SolidBrush(lvSearch.BackColor), e.Bounds)
+                    Using brBack As New SolidBrush(lvSearch.BackColor)
+                        e.Graphics.FillRectangle(brBack, e.Bounds)
+                    End Using
                 End If
 
 
@@ -579,7 +583,7 @@ Partial Public Class frmMediaListView
         ' search.
         If searchText.StartsWith("youtube") Then
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
+            If searchText.IndexOfAny(cDelim) = 7 Then
 
                 YoutubeView(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim))
                 Return
@@ -587,14 +591,14 @@ Partial Public Class frmMediaListView
 
         ElseIf searchText.StartsWith("genre") Then
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
+            If searchText.IndexOfAny(cDelim) = 5 Then
 
                 SearchGenre(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim))
                 Return
             End If
         ElseIf searchText.StartsWith("album") Then
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
+            If searchText.IndexOfAny(cDelim) = 5 Then
 
                 SearchAlbumName(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim))
                 Return
@@ -602,7 +606,7 @@ Partial Public Class frmMediaListView
         ElseIf searchText.StartsWith("year") Then
 
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
+            If searchText.IndexOfAny(cDelim) = 4 Then
 
                 SearchYear(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim))
                 Return
@@ -610,23 +614,23 @@ Partial Public Class frmMediaListView
         ElseIf searchText.StartsWith("artist") Then
 
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
+            If searchText.IndexOfAny(cDelim) = 6 Then
 
                 SearchArtist(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim))
                 Return
             End If
         ElseIf searchText.StartsWith("bpm") Then
 
+            Dim iBpm As Integer
+            If searchText.IndexOfAny(cDelim) = 3 AndAlso Integer.TryParse(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim), iBpm) Then
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
-
-                SearchBPM(CInt(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim)))
+                SearchBPM(iBpm)
                 Return
             End If
         ElseIf searchText.StartsWith("title") Then
 
 
-            If searchText.IndexOfAny(cDelim) > 0 Then
+            If searchText.IndexOfAny(cDelim) = 5 Then
 
                 SearchTitle(searchText.Substring(searchText.IndexOfAny(cDelim)).Trim(cDelim))
                 Return
