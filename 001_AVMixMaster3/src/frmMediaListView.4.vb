@@ -46,8 +46,12 @@ Partial Public Class frmMediaListView
             End If
 
             If sSQL.Length > 0 Then
-                ' Holds only the filter part, without ORDER BY.
-                sWHEREClause = "WHERE [Title] Like ""%" & QuoteSQLText(sTitleTitle) & "%"" AND [Artist] Like ""%" & QuoteSQLText(sArtist) & "%"" AND [Album] Like ""%" & QuoteSQLText(sAlbumAlbum) & "%"""
+                ' Holds only the filter part, without ORDER BY; a favorite's filter is its own rows, by ID.
+                If frmSearchForm.lstQueries.SelectedNode IsNot Nothing Then
+                    sWHEREClause = "WHERE [ID] IN (SELECT [ID] FROM (" & sSQL & "))"
+                Else
+                    sWHEREClause = "WHERE [Title] Like ""%" & QuoteSQLText(sTitleTitle) & "%"" AND [Artist] Like ""%" & QuoteSQLText(sArtist) & "%"" AND [Album] Like ""%" & QuoteSQLText(sAlbumAlbum) & "%"""
+                End If
                 sLastSortOrder = "UserRating DESC"
                 NewSearch.AddQueryAttributes(sSQL)
                 ' Must run before the thread below is created, because it aborts whatever
@@ -254,7 +258,7 @@ Partial Public Class frmMediaListView
 
         NewSearch.AddQueryAttributes(sSQL)
         SearchThread = New System.Threading.Thread(AddressOf NewSearch.BasicSearch)
-        SearchThread.Name = "Search for Favorites"
+        SearchThread.Name = "Suggest Search"
         SearchThread.Priority = ThreadPriority.AboveNormal
         SearchThread.Start()
     End Sub
@@ -395,8 +399,10 @@ Partial Public Class frmMediaListView
         ' already joined. Example: "Greatest Hits" and "Various" give "Greatest HitsVarious".
         sSQL = sSQL & "WHERE [Album] & [AlbumArtist]= """ & QuoteSQLText(sAlbum) & """"
         sSQL &= " ORDER BY [TrackNum]"
-        sLastSortOrder = "TrackNum"
-        sWHEREClause = "WHERE [Album] & [AlbumArtist]=""" & QuoteSQLText(sAlbum) & """"
+        If bNoShow = False Then
+            sLastSortOrder = "TrackNum"
+            sWHEREClause = "WHERE [Album] & [AlbumArtist]=""" & QuoteSQLText(sAlbum) & """"
+        End If
 
         NewSearch.AddQueryAttributes(sSQL)
         SearchThread = New System.Threading.Thread(AddressOf NewSearch.BasicSearch)
@@ -413,7 +419,7 @@ Partial Public Class frmMediaListView
         sSQL = sSQL & "WHERE [Album] Like ""%" & QuoteSQLText(sAlbum) & "%"""
         sSQL &= " ORDER BY [UserEffectiveRating] DESC, [PlayCount] DESC"
         sLastSortOrder = "UserRating DESC"
-        sWHEREClause = "WHERE [Album] = """ & QuoteSQLText(sAlbum) & """"
+        sWHEREClause = "WHERE [Album] Like ""%" & QuoteSQLText(sAlbum) & "%"""
 
         NewSearch.AddQueryAttributes(sSQL)
         SearchThread = New System.Threading.Thread(AddressOf NewSearch.BasicSearch)
@@ -598,7 +604,7 @@ Partial Public Class frmMediaListView
         icount = mCurSearchPlaylist.Tables("Tracks").Rows.Count()
         lvRandomList = Nothing
 
-        ReDim lvRandomList(0 To mCurSearchPlaylist.Tables("Tracks").Rows.Count())
+        ReDim lvRandomList(0 To mCurSearchPlaylist.Tables("Tracks").Rows.Count() - 1)
         For icount = 0 To mCurSearchPlaylist.Tables("Tracks").Rows.Count() - 1
             lvRandomList(icount) = icount
         Next
@@ -619,7 +625,7 @@ Partial Public Class frmMediaListView
         UpperBound = UBound(ArrayIn)
         ' Walks from the top index down, swapping each element with one picked at random.
         For i = UpperBound To LowerBound Step -1
-            r = Rand.Next(LowerBound, UpperBound)
+            r = Rand.Next(LowerBound, i + 1)
             intTemp = ArrayIn(r)
             ArrayIn(r) = ArrayIn(i)
             ArrayIn(i) = intTemp
