@@ -218,10 +218,10 @@ Partial Public Class frmMediaListView
 
     Private Sub SortDescendingToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SortDescendingToolStripMenuItem.Click
         If sLastSortOrder.EndsWith(" DESC") Then
-            ' Replace removes every " DESC", not only the last one. For example, "FileType, Album
-            ' DESC" toggles to "FileType, Album".
-            sLastSortOrder = sLastSortOrder.Replace(" DESC", "")
-        Else
+            ' Only the trailing " DESC" goes. For example, "FileType DESC, Album DESC" toggles to
+            ' "FileType DESC, Album".
+            sLastSortOrder = sLastSortOrder.Substring(0, sLastSortOrder.Length - 5)
+        ElseIf sLastSortOrder <> "Random" Then
             sLastSortOrder += " DESC"
         End If
         SearchSortOn(sLastSortOrder)
@@ -244,14 +244,9 @@ Partial Public Class frmMediaListView
             data_view.Sort = ""
             sLastSortOrder = "Random"
         Else
-            ' Every " DESC" is removed and only a trailing one is put back. A multi-key order such
-            ' as "FileType DESC, Album" is therefore applied as "FileType, Album".
-            Dim sSO As String = sSearchOrder.Replace(" DESC", "")
-            If sSearchOrder.EndsWith(" DESC") Then
-                data_view.Sort = sSO & " DESC"
-            Else
-                data_view.Sort = sSO
-            End If
+            ' The order is applied as given, so a multi-key order such as "FileType DESC, Album"
+            ' keeps the direction of each key.
+            data_view.Sort = sSearchOrder
             sLastSortOrder = data_view.Sort
         End If
 
@@ -596,6 +591,7 @@ Partial Public Class frmMediaListView
     Private Sub SelectFileInExplorerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectFileInExplorerToolStripMenuItem.Click
         ' "/select," makes Explorer open the containing folder with the file highlighted. The path
         ' from the first selected item's Tag is quoted so that spaces survive.
+        If lvSearch.SelectedIndices.Count = 0 Then Exit Sub
         Dim sFileLoc As String = "/select,""" & lvSearch.Items(lvSearch.SelectedIndices(0)).Tag & """"
         System.Diagnostics.Process.Start("explorer.exe", sFileLoc)
     End Sub
