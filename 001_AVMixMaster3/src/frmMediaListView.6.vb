@@ -126,7 +126,7 @@ Partial Public Class frmMediaListView
 				lvAlbums.Visible = True
 				lvSearch.Visible = False
 			End If
-			tsSearchAlbumView.Checked = True
+			tsSearchAlbumView.Checked = lvAlbums.Visible
 		Else
 			UndoAlbumsearch()
 		End If
@@ -276,6 +276,7 @@ Partial Public Class frmMediaListView
 			' moveCursor must be built before DoDragDrop, because GiveFeedback starts firing as
 			' soon as the drag begins.
 			DrawPictureCursor(pImg)
+			pImg.Dispose()
 			' DoDragDrop does not return until the drag ends. sender is late bound, so it must be
 			' a control that has DoDragDrop and AllowDrop.
 			Dim dropEffect As DragDropEffects = sender.DoDragDrop(e.Item, DragDropEffects.Move)
@@ -303,6 +304,9 @@ Partial Public Class frmMediaListView
 
 	End Sub
 
+	Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
+	Private moveCursorHandle As IntPtr = IntPtr.Zero
+
 	Private Sub MakeMoveCursor(ByVal baseImage As System.Drawing.Bitmap)
 
 		' These offsets place the arrow's top-left corner at the image centre. On the 100x100
@@ -316,9 +320,13 @@ Partial Public Class frmMediaListView
 
 		' GetHicon creates a separate icon handle, so the cursor stays usable after baseImage is
 		' disposed below.
-		moveCursor = New Cursor(baseImage.GetHicon())
+		If moveCursor IsNot Nothing Then moveCursor.Dispose()
+		If moveCursorHandle <> IntPtr.Zero AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(moveCursorHandle)
+		moveCursorHandle = baseImage.GetHicon()
+		moveCursor = New Cursor(moveCursorHandle)
 
 		graphics1.Dispose()
+		moveCursorImage.Dispose()
 		baseImage.Dispose()
 	End Sub
 
