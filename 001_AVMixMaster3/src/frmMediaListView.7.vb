@@ -278,7 +278,7 @@ Partial Public Class frmMediaListView
             Dim myRefresh As New ExpandDelegate(AddressOf TreeNodeExpandCompleted)
             Me.Invoke(myRefresh, New Object() {tvArray, tNode})
         Else
-            If tvArray.Length > 0 Then
+            If tvArray IsNot Nothing AndAlso tvArray.Length > 0 Then
                 Me.tvMedia.BeginUpdate()
                 ' Clearing removes the "Working..." placeholder before the real children go in.
                 tNode.Nodes.Clear()
@@ -288,7 +288,7 @@ Partial Public Class frmMediaListView
                 tNode.Text = tNode.Text & " (" & CStr(tNode.GetNodeCount(False)) & ")"
                 Me.tvMedia.EndUpdate()
             Else
-                MsgBox("DEBUG: No subnodes")
+                System.Diagnostics.Debug.WriteLine("DEBUG: No subnodes")
             End If
 
         End If
