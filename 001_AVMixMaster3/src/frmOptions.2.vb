@@ -74,8 +74,8 @@ Partial Public Class frmOptions
 
 #Region "AutoFill Panel"
     Private Sub LoadAutoFillGenres()
+        Dim cnConnect As New System.Data.OleDb.OleDbConnection
         Try
-            Dim cnConnect As New System.Data.OleDb.OleDbConnection
             Dim cmdToExecute As New System.Data.OleDb.OleDbCommand
             Dim sqlQuery As String
             daAutoFillGenres = New OleDb.OleDbDataAdapter
@@ -106,6 +106,8 @@ Partial Public Class frmOptions
             SuperGenreSelect(0)
         Catch ex As Exception
 
+        Finally
+            cnConnect.Close()
         End Try
     End Sub
     Private Sub panelAutoFillStartup()
@@ -118,12 +120,12 @@ Partial Public Class frmOptions
         ' This loads the AutoFill rows before the genre list is rebuilt, so dsAutoFillGenres
         ' exists when SuperGenreSelect runs below.
         LoadAutoFillGenres()
+        Dim cnConnect As New System.Data.OleDb.OleDbConnection
+        Dim dtreader As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             ''Get all our genres
-            Dim cnConnect As New System.Data.OleDb.OleDbConnection
             Dim cmdToExecute As New System.Data.OleDb.OleDbCommand
-            Dim dtreader As System.Data.OleDb.OleDbDataReader
             Dim daMusicFolder As New OleDb.OleDbDataAdapter
             Dim sfolderName As String
 
@@ -160,6 +162,8 @@ Partial Public Class frmOptions
         Catch ex As Exception
             lblMediaInformation.Text = ex.Message
         Finally
+            If dtreader IsNot Nothing Then dtreader.Close()
+            cnConnect.Close()
             lstGenres.EndUpdate()
             Me.Cursor = Cursors.Default
         End Try
@@ -228,8 +232,8 @@ Partial Public Class frmOptions
         Me.lblMediaInformation.Text = "Media Information is being retrieved. Please wait."
         ' The wait message is painted before the queries block the UI thread.
         Application.DoEvents()
+        Dim cnConnect As New System.Data.OleDb.OleDbConnection
         Try
-            Dim cnConnect As New System.Data.OleDb.OleDbConnection
             Dim cmdToExecute As New System.Data.OleDb.OleDbCommand
             Dim daTitles As New OleDb.OleDbDataAdapter
             Dim dsTitles As New DataSet
@@ -267,6 +271,7 @@ Partial Public Class frmOptions
         Catch ex As Exception
             lblMediaInformation.Text = ex.Message
         Finally
+            cnConnect.Close()
         End Try
     End Sub
 #End Region
@@ -341,9 +346,9 @@ Partial Public Class frmOptions
             Me.cmbPreListenSoundDevice.Items.Add(Un4seen.Bass.Bass.BASS_GetDeviceInfo(iCountItems).name)
         Next
         chkInactivePlayerChangeDevice.Checked = My.Settings.InActivePlayerSoundRedirect
-        cmbPlayer1SoundDevice.SelectedIndex = My.Settings.Player1AudioDevice
-        cmbPlayer2SoundDevice.SelectedIndex = My.Settings.Player2AudioDevice
-        cmbPreListenSoundDevice.SelectedIndex = My.Settings.PreListenAudioDevice
+        If My.Settings.Player1AudioDevice < cmbPlayer1SoundDevice.Items.Count Then cmbPlayer1SoundDevice.SelectedIndex = My.Settings.Player1AudioDevice
+        If My.Settings.Player2AudioDevice < cmbPlayer2SoundDevice.Items.Count Then cmbPlayer2SoundDevice.SelectedIndex = My.Settings.Player2AudioDevice
+        If My.Settings.PreListenAudioDevice < cmbPreListenSoundDevice.Items.Count Then cmbPreListenSoundDevice.SelectedIndex = My.Settings.PreListenAudioDevice
         chkCalculateSilences.Checked = My.Settings.GetSilence
         chkRenderWaveForm.Checked = My.Settings.RenderWaveForm
 
@@ -419,9 +424,9 @@ Partial Public Class frmOptions
         'Add-ins
         Me.lstAddins.Items.Clear()
         Dim sDirectory As String = Path.Combine(My.Application.Info.DirectoryPath, "Add-ins")
-        ' This searches the Add-ins folder beside the executable, including subfolders. GetFiles
-        ' throws if that folder does not exist.
-        Dim lFiles As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(sDirectory, FileIO.SearchOption.SearchAllSubDirectories, "*.exe")
+        ' This searches the Add-ins folder beside the executable, including subfolders. If that
+        ' folder does not exist, the list stays empty.
+        Dim lFiles As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = If(My.Computer.FileSystem.DirectoryExists(sDirectory), My.Computer.FileSystem.GetFiles(sDirectory, FileIO.SearchOption.SearchAllSubDirectories, "*.exe"), New System.Collections.ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
         For Each sFile As String In lFiles
             Dim sAddinName As String = Path.GetFileNameWithoutExtension(sFile)
             iCountItems = Me.lstAddins.Items.Add(sAddinName)
