@@ -45,9 +45,11 @@ Partial Public Class frmOptions
             My.Settings.InternetPostSongInfo = chkInternetPosting.Checked
             My.Settings.InternetPostURL = txtInternetPostURL.Text
             My.Settings.RunWebServer = chkInternetServer.Checked
-            ' CInt throws if the port text is not numeric. The remaining settings are then not
-            ' applied or saved.
-            My.Settings.WebserverPort = CInt(txtInternetWebServerPort.Text)
+            ' If the port text is not numeric, the previous port is kept.
+            Dim intPort As Integer
+            If Integer.TryParse(txtInternetWebServerPort.Text, intPort) Then
+                My.Settings.WebserverPort = intPort
+            End If
             WebServerStart()
         End If
 
@@ -304,18 +306,22 @@ Partial Public Class frmOptions
 
         dR = Nothing
 
-        objConn.ConnectionString = strConn
-        objConn.Open()
-        objCommand.Connection = objConn
-        objCommand.CommandText = sSQL
-        ' ExecuteScalar returns an Object, which is converted here to Integer.
-        iNumResults = objCommand.ExecuteScalar
-        objCommand.Dispose()
-        objConn.Close()
+        Try
+            objConn.ConnectionString = strConn
+            objConn.Open()
+            objCommand.Connection = objConn
+            objCommand.CommandText = sSQL
+            ' ExecuteScalar returns an Object, which is converted here to Integer.
+            iNumResults = objCommand.ExecuteScalar
 
-        lblCheckResults.Text = "Your query results in " & iNumResults.ToString & " item(s)"
-        btnCheckPlayList.Text = "Check Results"
-        btnCheckPlayList.Enabled = True
+            lblCheckResults.Text = "Your query results in " & iNumResults.ToString & " item(s)"
+        Finally
+            objCommand.Dispose()
+            objConn.Close()
+            objConn.Dispose()
+            btnCheckPlayList.Text = "Check Results"
+            btnCheckPlayList.Enabled = True
+        End Try
 
     End Sub
 
