@@ -328,6 +328,7 @@ Partial Public Class frmOptions
 		Dim y12 As Integer = borderpixels + CInt(((xa * (numFaderInSpan.Value / h)))) - 2
 		Dim x22 As Integer = (fadestartbit.Height) - borderpixels
 		Dim y22 As Integer = borderpixels
+		p.Dispose()
 		p = New Pen(Color.LightBlue, 2)
 		' x22 is passed as a y value here. The line rises from the bottom-left corner to (y12, top
 		' border), then runs flat to the right edge.
@@ -340,6 +341,7 @@ Partial Public Class frmOptions
 		Dim y1b As Integer = CInt(xa - borderpixels)
 		Dim x2b As Integer = borderpixels
 		Dim y2b As Integer = CInt((fadestartbit.Height) - borderpixels)
+		p.Dispose()
 		p = New Pen(Color.OrangeRed, 2)
 		' The line runs flat along the top border up to x1b, then drops to the bottom-right
 		' corner.
@@ -352,7 +354,11 @@ Partial Public Class frmOptions
 		If g IsNot Nothing Then
 			g.Dispose()
 		End If
+		Dim oldImage As Image = picFader.Image
 		picFader.Image = fadestartbit
+		If oldImage IsNot Nothing Then
+			oldImage.Dispose()
+		End If
 	End Sub
 
 	Private Sub btnXMLPathFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXMLPathFolder.Click
@@ -409,8 +415,9 @@ Partial Public Class frmOptions
 			Catch ex As Exception
 				MsgBox("Error copying database")
 			End Try
+		Else
+			GeneralFunctions.sMediaLibDB = txtDBLocation.Text
 		End If
-		GeneralFunctions.sMediaLibDB = txtDBLocation.Text
 	End Sub
 #End Region
 
