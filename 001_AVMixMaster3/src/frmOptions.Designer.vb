@@ -1484,7 +1484,7 @@ Partial Class frmOptions
         'btnXMLPathFolder
         '
         Me.btnXMLPathFolder.BackColor = System.Drawing.Color.Transparent
-        Me.btnXMLPathFolder.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btnXMLPathFolder.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnXMLPathFolder.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.btnXMLPathFolder.Location = New System.Drawing.Point(505, 385)
         Me.btnXMLPathFolder.Name = "btnXMLPathFolder"
