@@ -170,8 +170,8 @@ Public Class frmPreview
                 If bDirtyAlbum = True Then
                     Dim sImageName As String
                     ' The image is saved next to the track as Album followed by AlbumArtist with a
-                    ' .jpg extension.
-                    sImageName = IO.Path.Combine(IO.Path.GetDirectoryName(mTag.URL), mTag.Album & mTag.AlbumArtist & ".jpg")
+                    ' .jpg extension, without slashes and quotes, as GetAlbumArt looks it up.
+                    sImageName = IO.Path.Combine(IO.Path.GetDirectoryName(mTag.URL), (mTag.Album & mTag.AlbumArtist).Replace("/", "").Replace("\", "").Replace("""", "") & ".jpg")
                     picAlbum.Image.Save(sImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
             Catch ex As Exception
@@ -352,6 +352,9 @@ Public Class frmPreview
             Me.Invoke(scb, New Object() {iSearchResults, sErrorMessage, mPlaylist, lvRand, threadName})
             Exit Sub
         End If
+        If SearchThread IsNot Nothing AndAlso threadName <> SearchThread.Name Then
+            Exit Sub
+        End If
         ' The handler is detached while the combo is refilled so Clear and Add do not load and
         ' play a track. Removing a handler that is not attached does nothing, so the first fill
         ' works too.
@@ -360,6 +363,7 @@ Public Class frmPreview
         Dim sPreArtist As String
         Dim R As DataRow
         sPreArtist = ""
+        bVariousArtists = False
 
         mPL = mPlaylist
         cmbTrack.Items.Clear()
@@ -386,6 +390,7 @@ Public Class frmPreview
         ' Playing state is read before PlayFile replaces the media. With the tag panel open
         ' PlayFile does not auto-start, so playback is resumed here.
         Dim bPlaying As Boolean = PlayerControl1.IsPlaying
+        SaveTags()
         Dim sURL As String = CStr(mPL.Tables("Tracks").Rows(cmbTrack.SelectedIndex).Item("URL"))
         PlayFile(sURL)
         If bPlaying = True Then
