@@ -37,8 +37,13 @@ Public Class frmRemoteControlCommands
         Dim alignformat As New StringFormat With {.Alignment = StringAlignment.Far}
         ' Far alignment right-justifies the text so it sits against the screen edge the form is
         ' placed on.
-        MyGraphics.DrawString(sCommand, New Font("Trebuchet MS", 60), Brushes.GreenYellow, New Rectangle(0, 0, Width, Height), alignformat)
+        Dim textFont As New Font("Trebuchet MS", 60)
+        MyGraphics.DrawString(sCommand, textFont, Brushes.GreenYellow, New Rectangle(0, 0, Width, Height), alignformat)
+        textFont.Dispose()
+        alignformat.Dispose()
+        Dim oldImage As Image = BackgroundImage
         BackgroundImage = MyimageText
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         BackgroundImageLayout = ImageLayout.None
         MyGraphics.Dispose() 'Dispose the Graphics object
         ShowTimed()
