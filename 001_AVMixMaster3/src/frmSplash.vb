@@ -216,9 +216,9 @@ Public NotInheritable Class frmSplash
         Me.lblMediaInformation.Text = "Media Information is being retrieved. Please wait."
         System.Windows.Forms.Application.DoEvents()
 
+        Dim objConnection As OleDbConnection = New OleDbConnection()
+        Dim objCommand As OleDbCommand = New OleDbCommand()
         Try
-            Dim objConnection As OleDbConnection = New OleDbConnection()
-            Dim objCommand As OleDbCommand = New OleDbCommand()
             Dim objDataAdapter As OleDbDataAdapter = New OleDbDataAdapter()
             Dim objDataSet As DataSet = New DataSet()
 
@@ -254,6 +254,9 @@ Public NotInheritable Class frmSplash
             ' Any failure while counting or converting a result shows this message.
             Me.lblMediaInformation.Text = "Database is not yet filled. Please fill your music library using the Settings button in the top left corner of your screen."
         Finally
+            objCommand.Dispose()
+            objConnection.Close()
+            objConnection.Dispose()
 
         End Try
 
