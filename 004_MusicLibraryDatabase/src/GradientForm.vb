@@ -20,8 +20,6 @@ Public Class GradientForm
             ' Transfer control to base class for render
             Call MyBase.OnPaint(e)
 
-            e.Dispose()
-
             br.Dispose()
 
         Catch ex As Exception
