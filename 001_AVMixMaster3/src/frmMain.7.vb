@@ -84,7 +84,9 @@ Partial Public Class frmMain
             ' Draw the header background.
 
             If e.State = ListViewItemStates.Selected Then
-                e.Graphics.FillRectangle(New LinearGradientBrush(New RectangleF(0, 0, (Me.Width - 1), (Me.Height)), Color.Gray, GeneralFunctions.cBackColor, LinearGradientMode.Vertical), e.Bounds)
+                Using lgbrSel As New LinearGradientBrush(New RectangleF(0, 0, (Me.Width - 1), (Me.Height)), Color.Gray, GeneralFunctions.cBackColor, LinearGradientMode.Vertical)
+                    e.Graphics.FillRectangle(lgbrSel, e.Bounds)
+                End Using
             Else
                 e.Graphics.FillRectangle(gradflavor, e.Bounds)
             End If
