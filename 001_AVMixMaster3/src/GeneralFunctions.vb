@@ -919,7 +919,7 @@ Public Module GeneralFunctions
         End If
 
         ' Shows user plus auto plays, e.g. 3 + 5 = 8. The split is spelled out in the last column.
-        mItem.SubItems.Add(iPlayCount + iAutoPlayCount)
+        mItem.SubItems.Add(iPlayCount + Math.Max(iAutoPlayCount, 0))
         mItem.SubItems.Add("User PlayCount: " & iPlayCount & "; Auto PlayCount: " & iAutoPlayCount & "; Date Added: " & mMedia.Item("AcquisitionTime"))
         Return mItem
     End Function

@@ -179,7 +179,7 @@ Partial Public Class frmMain
                     ' and 2 auto plays show "5 times played". If LastPlayDate does not convert,
                     ' the Catch below leaves the previous text in place.
                     If .PlayCount > 0 Or .AutoPlayCount > 0 Then
-                        panelSearchInfo_General.Text = .PlayCount + .AutoPlayCount & " times played, last play date: " & CDate(.LastPlayDate).ToLongDateString & " " & CDate(.LastPlayDate).ToShortTimeString
+                        panelSearchInfo_General.Text = .PlayCount + Math.Max(.AutoPlayCount, 0) & " times played, last play date: " & CDate(.LastPlayDate).ToLongDateString & " " & CDate(.LastPlayDate).ToShortTimeString
                     Else
                         panelSearchInfo_General.Text = "Not played yet"
                     End If
