@@ -312,8 +312,8 @@ Public Class MediaFilesManager
                     RecursiveSearch(fsi.FullName, urlList, dv, bNewOnly)
                 Else
                     ' This is a substring test against the settings string, so any extension that
-                    ' appears anywhere in that string matches.
-                    If sExts.Contains(fsi.Extension.ToLower()) Then
+                    ' appears anywhere in that string matches; a file without one does not.
+                    If fsi.Extension <> "" AndAlso sExts.Contains(fsi.Extension.ToLower()) Then
                         If bNewOnly Then
                             ' Only files created after the last enumeration time are considered,
                             ' so older files are never checked for changed tags here. The string

@@ -1107,7 +1107,7 @@ Skip:
                 Else
 
                     'Add files
-                    If fileExtensions.Contains(fileInfoFileSystem.Extension.ToLower) Then
+                    If fileInfoFileSystem.Extension <> "" AndAlso fileExtensions.Contains(fileInfoFileSystem.Extension.ToLower) Then
                         If bNewOnly Then
                             ' The comparison is strict, so a file created exactly at the cutoff is
                             ' not collected.
