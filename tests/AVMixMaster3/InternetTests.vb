@@ -148,6 +148,14 @@ Public Class InternetTests
                            WaitFor(Function() Prompt IsNot Nothing, 10000)
                            Assert.Equal("Update available", Prompt)
                        Next
+                       ' a version part of more digits than the program's (10 against 1) is newer too
+                       Dim Offered As String = Nothing
+                       Answer(Sub(Box)
+                                  Offered = Box.Text
+                                  Box.DialogResult = DialogResult.No
+                              End Sub)
+                       GeneralFunctions.GetVersionNumberUpgrade("10.0.0.0")
+                       Assert.Equal("Update available", Offered)
                    End Sub)
     End Sub
 

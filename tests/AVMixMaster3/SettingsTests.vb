@@ -15,12 +15,19 @@ Public Class SettingsTests
     <Fact>
     Public Sub OptionChangedAndConfirmedIsKept()
         OnUiThread(Sub()
+                       ' a sound device saved that is no longer there (the 10th of 2) is left unselected, the rest loaded
+                       Dim Device As Integer = AV_Mix_Master_3.My.MySettings.Default.Player1AudioDevice
+                       AV_Mix_Master_3.My.MySettings.Default.Player1AudioDevice = 9
                        Dim Dialog As frmOptions = Options("options")
+                       Assert.Equal(-1, Dialog.cmbPlayer1SoundDevice.SelectedIndex)
+                       Assert.Equal(AV_Mix_Master_3.My.MySettings.Default.Player2AudioDevice, Dialog.cmbPlayer2SoundDevice.SelectedIndex)
                        Dim Seconds As Integer = AV_Mix_Master_3.My.MySettings.Default.KioskShowTimeInSeconds + 7
                        Dialog.numKioskSeconds.Value = Seconds
                        Dialog.btnOK.PerformClick()
                        AV_Mix_Master_3.My.MySettings.Default.Reload()
                        Assert.Equal(Seconds, AV_Mix_Master_3.My.MySettings.Default.KioskShowTimeInSeconds)
+                       AV_Mix_Master_3.My.MySettings.Default.Player1AudioDevice = Device
+                       AV_Mix_Master_3.My.MySettings.Default.Save()
                    End Sub)
     End Sub
 
