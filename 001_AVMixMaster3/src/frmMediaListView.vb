@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.Threading
 Imports System.Text.RegularExpressions
 Imports System.Data.OleDb
+Imports MRG.Controls.UI
 Imports System.Runtime.InteropServices
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
