@@ -452,25 +452,25 @@ Partial Public Class PlayerControl
             mGainMode = My.Settings.Player2DynamicGainMode
         End If
 
-        If ad <> 0 Then Bass.BASS_ChannelRemoveFX(strm, ad)
+        If _dampFx <> 0 Then Bass.BASS_ChannelRemoveFX(strm, _dampFx)
         Select Case mGainMode
             Case Enumeration.GainMode.off
-                If ad <> 0 Then Bass.BASS_ChannelRemoveFX(strm, ad)
+                If _dampFx <> 0 Then Bass.BASS_ChannelRemoveFX(strm, _dampFx)
             Case Enumeration.GainMode.soft
                 _damp.Preset_Soft()
-                ad = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
-                Bass.BASS_FXSetParameters(ad, _damp)
+                _dampFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
+                Bass.BASS_FXSetParameters(_dampFx, _damp)
 
             Case Enumeration.GainMode.medium
                 _damp.Preset_Medium()
-                ad = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
-                Bass.BASS_FXSetParameters(ad, _damp)
+                _dampFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
+                Bass.BASS_FXSetParameters(_dampFx, _damp)
 
 
             Case Enumeration.GainMode.hard
                 _damp.Preset_Hard()
-                ad = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
-                Bass.BASS_FXSetParameters(ad, _damp)
+                _dampFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
+                Bass.BASS_FXSetParameters(_dampFx, _damp)
         End Select
 
         ' Keeps the menu check marks in step with the stored mode.
@@ -492,26 +492,26 @@ Partial Public Class PlayerControl
 
         Select Case mCompressor
             Case Enumeration.Compressor.Off
-                If ae <> 0 Then Bass.BASS_ChannelRemoveFX(strm, ae)
+                If _compFx <> 0 Then Bass.BASS_ChannelRemoveFX(strm, _compFx)
             Case Enumeration.Compressor.SoftHigh
                 _comp.Preset_SoftHigh()
-                ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(ae, _comp)
+                _compFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
+                Bass.BASS_FXSetParameters(_compFx, _comp)
 
             Case Enumeration.Compressor.Soft
                 _comp.Preset_Soft()
-                ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(ae, _comp)
+                _compFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
+                Bass.BASS_FXSetParameters(_compFx, _comp)
 
 
             Case Enumeration.Compressor.Medium
                 _comp.Preset_Medium()
-                ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(ae, _comp)
+                _compFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
+                Bass.BASS_FXSetParameters(_compFx, _comp)
             Case Enumeration.Compressor.Hard
                 _comp.Preset_Hard()
-                ae = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
-                Bass.BASS_FXSetParameters(ae, _comp)
+                _compFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_COMPRESSOR, _compPrio)
+                Bass.BASS_FXSetParameters(_compFx, _comp)
 
 
         End Select
@@ -575,11 +575,11 @@ Partial Public Class PlayerControl
 
     Private Sub Flanger(ByVal bOn As Boolean)
         If bOn Then
-            af = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_FLANGER, 1)
-            Bass.BASS_FXSetParameters(af, _flanger)
+            _flangerFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_FLANGER, 1)
+            Bass.BASS_FXSetParameters(_flangerFx, _flanger)
 
         Else
-            Bass.BASS_ChannelRemoveFX(strm, af)
+            Bass.BASS_ChannelRemoveFX(strm, _flangerFx)
 
         End If
     End Sub
@@ -601,10 +601,10 @@ Partial Public Class PlayerControl
     Private Sub Rotate(ByVal bOn As Boolean)
         If bOn Then
             Bass.BASS_FXSetParameters(strm, _flanger)
-            ag = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_ROTATE, 1)
+            _rotateFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_ROTATE, 1)
 
         Else
-            Bass.BASS_ChannelRemoveFX(strm, ag)
+            Bass.BASS_ChannelRemoveFX(strm, _rotateFx)
         End If
     End Sub
 
@@ -614,10 +614,10 @@ Partial Public Class PlayerControl
         _swap = New BASS_BFX_MIX(mix)
         If bOn Then
             Bass.BASS_FXSetParameters(strm, _flanger)
-            ah = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_MIX, 0)
-            Bass.BASS_FXSetParameters(ah, _swap)
+            _swapFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_MIX, 0)
+            Bass.BASS_FXSetParameters(_swapFx, _swap)
         Else
-            Bass.BASS_ChannelRemoveFX(strm, ah)
+            Bass.BASS_ChannelRemoveFX(strm, _swapFx)
         End If
     End Sub
     Private Sub VolumeGain(ByVal fVol As Single)
@@ -627,15 +627,15 @@ Partial Public Class PlayerControl
         ' A Single converts to True when nonzero, so 0 removes the gain instead.
         If fVol Then
             ' The previous volume effect is removed first so only one is on the channel.
-            Bass.BASS_ChannelRemoveFX(strm, ai)
-            ai = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_VOLUME, 0)
-            Bass.BASS_FXSetParameters(ai, _gain)
+            Bass.BASS_ChannelRemoveFX(strm, _gainFx)
+            _gainFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_VOLUME, 0)
+            Bass.BASS_FXSetParameters(_gainFx, _gain)
             ' The slider is scaled by 1000. For example, a gain of 1.5 shows as 1500 and 1.0 as
             ' 1000.
             tbGain.Value = fVol * 1000
             btnGainReset.Visible = True
         Else
-            Bass.BASS_ChannelRemoveFX(strm, ai)
+            Bass.BASS_ChannelRemoveFX(strm, _gainFx)
             tbGain.Value = 1000
             btnGainReset.Visible = False
         End If
@@ -649,10 +649,10 @@ Partial Public Class PlayerControl
 
         If bOn Then
             _echo = New BASS_BFX_ECHO(1, 10)
-            aj = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_ECHO, 0)
-            Bass.BASS_FXSetParameters(aj, _echo)
+            _echoFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_ECHO, 0)
+            Bass.BASS_FXSetParameters(_echoFx, _echo)
         Else
-            Bass.BASS_ChannelRemoveFX(strm, aj)
+            Bass.BASS_ChannelRemoveFX(strm, _echoFx)
         End If
     End Sub
     Private Sub chkEcho_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEcho.CheckedChanged

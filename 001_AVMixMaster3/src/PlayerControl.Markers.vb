@@ -317,11 +317,11 @@ Partial Public Class PlayerControl
         If WF IsNot Nothing Then
             ' The placeholder's position is read, the placeholder is removed, and a named marker
             ' is added at the same byte position.
-            Dim test As Long = WF.GetMarker("New Marker")
+            Dim newMarkerPos As Long = WF.GetMarker("New Marker")
             WF.RemoveMarker("New Marker")
-            WF.AddMarker("Fade-Out", test)
+            WF.AddMarker("Fade-Out", newMarkerPos)
             ' A fade-out marker also becomes the end position used for fades.
-            endpos = test
+            endpos = newMarkerPos
             DrawWaveNOW(True)
             RecalcFaders()
 
@@ -330,13 +330,13 @@ Partial Public Class PlayerControl
 
     Private Sub InsertCueMarkerMenuItem_Click(sender As Object, e As EventArgs) Handles InsertCueMarkerMenuItem.MouseDown
         If WF IsNot Nothing Then
-            Dim test As Long = WF.GetMarker("New Marker")
+            Dim newMarkerPos As Long = WF.GetMarker("New Marker")
             WF.RemoveMarker("New Marker")
             ' A cue at or after endpos is ignored. The placeholder is still removed, so nothing is
             ' added. An accepted cue also moves the playhead there.
-            If test < endpos Then
-                WF.AddMarker("Cue", test)
-                cuepos = test
+            If newMarkerPos < endpos Then
+                WF.AddMarker("Cue", newMarkerPos)
+                cuepos = newMarkerPos
                 Bass.BASS_ChannelSetPosition(strm, cuepos)
                 'Redraw the markers
                 DrawAndSaveWave()
@@ -349,11 +349,11 @@ Partial Public Class PlayerControl
 
     Private Sub InsertEndMarkerPermanentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InsertEndMarkerPermanentToolStripMenuItem.MouseDown
         If WF IsNot Nothing Then
-            Dim test As Long = WF.GetMarker("New Marker")
+            Dim newMarkerPos As Long = WF.GetMarker("New Marker")
             WF.RemoveMarker("New Marker")
-            WF.AddMarker("End", test)
+            WF.AddMarker("End", newMarkerPos)
             ' The end marker updates endpos without comparing it with cuepos.
-            endpos = test
+            endpos = newMarkerPos
 
             'Redraw the markers
             DrawAndSaveWave()
@@ -364,10 +364,10 @@ Partial Public Class PlayerControl
 
     Private Sub InsertMixInMarkerPermanentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InsertMixInMarkerPermanentToolStripMenuItem.MouseDown
         If WF IsNot Nothing Then
-            Dim test As Long = WF.GetMarker("New Marker")
+            Dim newMarkerPos As Long = WF.GetMarker("New Marker")
             WF.RemoveMarker("New Marker")
             ' Mix markers change no position fields; they only affect drawing and fader timing.
-            WF.AddMarker("Mix-In", test)
+            WF.AddMarker("Mix-In", newMarkerPos)
 
             'Redraw the markers
             DrawAndSaveWave()
@@ -378,9 +378,9 @@ Partial Public Class PlayerControl
 
     Private Sub InsertMixOutMarkerPermanentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InsertMixOutMarkerPermanentToolStripMenuItem.MouseDown
         If WF IsNot Nothing Then
-            Dim test As Long = WF.GetMarker("New Marker")
+            Dim newMarkerPos As Long = WF.GetMarker("New Marker")
             WF.RemoveMarker("New Marker")
-            WF.AddMarker("Mix-Out", test)
+            WF.AddMarker("Mix-Out", newMarkerPos)
 
             'Redraw the markers
             DrawAndSaveWave()

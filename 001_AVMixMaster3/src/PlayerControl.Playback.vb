@@ -875,18 +875,18 @@ Partial Public Class PlayerControl
 
 
         ' Past 90% of the full length, not of endpos, the countdown turns red and FillNextPlayer
-        ' is raised once. The ak latch stops repeats until the position drops below that mark
+        ' is raised once. The bFillNextRaised latch stops repeats until the position drops below that mark
         ' again. Example: len 1,000,000 triggers above 900,000.
         If pos > ((len / 10) * 9) Then
-            If Not ak Then
+            If Not bFillNextRaised Then
                 lblCountDown.ForeColor = Color.Red
-                ak = True
+                bFillNextRaised = True
                 RaiseEvent FillNextPlayer()
             End If
         Else
-            If ak Then
+            If bFillNextRaised Then
                 lblCountDown.ForeColor = Color.White
-                ak = False
+                bFillNextRaised = False
             End If
         End If
 
@@ -1027,7 +1027,7 @@ Partial Public Class PlayerControl
 
         Dim g As Graphics = Nothing
         Dim p As Pen = Nothing
-        Dim ms As Double = 0
+        Dim dBytesPerPixel As Double = 0
 
         iCurPosInSeconds = CInt(tElapsed)
 
@@ -1084,13 +1084,13 @@ Partial Public Class PlayerControl
 
                 ' Positions become relative to the window start.
                 pos = pos - _zoomStartBytes
-                ' ms is bytes per pixel. Example: len 4,000,000 on a 400 px box gives 10,000, so
+                ' Example: len 4,000,000 on a 400 px box gives 10,000, so
                 ' pos 2,500,000 draws at x 250.
-                ms = CDbl(len) / CDbl(PictureBoxWave.Width)
+                dBytesPerPixel = CDbl(len) / CDbl(PictureBoxWave.Width)
 
             Else
 
-                ms = CDbl(len) / CDbl(PictureBoxWave.Width)
+                dBytesPerPixel = CDbl(len) / CDbl(PictureBoxWave.Width)
 
             End If
 
@@ -1120,7 +1120,7 @@ Partial Public Class PlayerControl
             g = Graphics.FromImage(pic)
 
 
-            Dim xx As Integer = pos / ms
+            Dim xx As Integer = pos / dBytesPerPixel
 
 
             g.DrawLine(p, xx, 0, xx, PictureBoxWave.Height - 1)

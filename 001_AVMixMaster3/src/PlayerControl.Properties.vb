@@ -119,7 +119,7 @@ Partial Public Class PlayerControl
             ' stalled and stopped channels fall through to the video check below.
             retVal = Bass.BASS_ChannelIsActive(strm)
 
-            If retVal = 1 Then
+            If retVal = BASSActive.BASS_ACTIVE_PLAYING Then
                 Return True
             Else
                 If Not mTag Is Nothing Then
@@ -147,7 +147,7 @@ Partial Public Class PlayerControl
 
                 retVal = Bass.BASS_ChannelIsActive(strm)
 
-                If retVal = 1 Then
+                If retVal = BASSActive.BASS_ACTIVE_PLAYING Then
                     Return iCurPosInSeconds
                 Else
                     Return 0
@@ -157,7 +157,7 @@ Partial Public Class PlayerControl
 
                 retVal = Bass.BASS_ChannelIsActive(strm)
 
-                If retVal = 1 Then
+                If retVal = BASSActive.BASS_ACTIVE_PLAYING Then
                     Return iCurPosInSeconds
                 Else
                     Return 0
@@ -248,17 +248,16 @@ Partial Public Class PlayerControl
         End Try
     End Sub
 
-    Public Sub FFWD(ByVal iMilliSecs As Double)
+    Public Sub FFWD(ByVal dSeconds As Double)
         Try
 
             Dim pos As Long = Bass.BASS_ChannelGetPosition(strm) ' position in bytes
             Dim len As Long = Bass.BASS_ChannelGetLength(strm) ' length in bytes
 
-            ' The amount is passed to BASS_ChannelSeconds2Bytes, so it is converted as a number of
-            ' seconds. For 44.1 kHz 16-bit stereo, 1 gives 176400 bytes.
-            Dim byteSecs As Long = Bass.BASS_ChannelSeconds2Bytes(strm, iMilliSecs)
+            ' For 44.1 kHz 16-bit stereo, 1 second gives 176400 bytes.
+            Dim skipBytes As Long = Bass.BASS_ChannelSeconds2Bytes(strm, dSeconds)
 
-            Dim curPos As Long = byteSecs + pos
+            Dim curPos As Long = skipBytes + pos
 
             ' Seeking is clamped to the stream length. For example, pos 1000000 plus 176400
             ' against len 1100000 seeks to 1100000.
@@ -272,13 +271,13 @@ Partial Public Class PlayerControl
         End Try
     End Sub
 
-    Public Sub RWD(ByVal iMilliSecs As Double)
+    Public Sub RWD(ByVal dSeconds As Double)
         Try
 
             Dim pos As Long = Bass.BASS_ChannelGetPosition(strm) ' position in bytes
             Dim len As Long = Bass.BASS_ChannelGetLength(strm) ' length in bytes
 
-            Dim curPos As Long = pos - Bass.BASS_ChannelSeconds2Bytes(strm, iMilliSecs)
+            Dim curPos As Long = pos - Bass.BASS_ChannelSeconds2Bytes(strm, dSeconds)
 
             ' A result of 0 or below jumps to cuepos rather than to the start of the stream.
             If curPos > 0 Then

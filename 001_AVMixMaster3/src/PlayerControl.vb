@@ -188,8 +188,8 @@ Partial Public Class PlayerControl
     ''' </summary>
     Dim _dampPrio As Integer = 3
     Dim _compPrio As Integer = 2
-    Dim ad, ae, af, ag, ah, ai, aj As Integer
-    Dim ak As Boolean = False
+    Dim _dampFx, _compFx, _flangerFx, _rotateFx, _swapFx, _gainFx, _echoFx As Integer
+    Dim bFillNextRaised As Boolean = False
 
     Dim _visModified As New Visuals
     ''' <summary>
