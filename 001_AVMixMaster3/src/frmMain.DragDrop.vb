@@ -64,7 +64,7 @@ Partial Public Class frmMain
             Dim cnnMedia As New OleDbConnection
             Dim cmdMedia As New OleDbCommand
             Dim dsMedia As New DataSet
-            Dim iMediaID As Integer = 0
+            Dim iTrackCount As Integer = 0
 
             cnnMedia.ConnectionString = strConn
             cnnMedia.Open()
@@ -72,11 +72,11 @@ Partial Public Class frmMain
 
             cmdMedia.CommandText = "SELECT Count([ID]) FROM Tracks;"
             ' ExecuteScalar returns an Object holding the row count, converted here to Integer.
-            iMediaID = cmdMedia.ExecuteScalar
+            iTrackCount = cmdMedia.ExecuteScalar
             cmdMedia.Dispose()
             cnnMedia.Close()
             cnnMedia.Dispose()
-            Return iMediaID
+            Return iTrackCount
         Catch ex As Exception
             ShowErrorMessage("Initialization error", "Error reading database", True)
         Finally

@@ -223,7 +223,7 @@ Partial Public Class frmMain
     Public Sub FaderPaint()
         Dim iLeftMargin As Integer = 3
         Dim FaderImage As Bitmap
-        Dim iMilliseconds As Integer = 0
+        Dim iLongestFadeSeconds As Integer = 0
         Dim g As Graphics = Nothing
         Dim p As Pen = Nothing
         Dim x1 As Integer, x2 As Integer, y1 As Integer, y2 As Integer, i As Integer
@@ -233,15 +233,15 @@ Partial Public Class frmMain
 
         ' The grid scale follows the longest of the three fader settings, with 10 used when all
         ' are 0.
-        If My.Settings.FaderInTime > iMilliseconds Then iMilliseconds = My.Settings.FaderInTime
-        If My.Settings.FaderOutTime > iMilliseconds Then iMilliseconds = My.Settings.FaderOutTime
-        If My.Settings.FaderTotalTime > iMilliseconds Then iMilliseconds = My.Settings.FaderTotalTime
-        If iMilliseconds = 0 Then iMilliseconds = 10
+        If My.Settings.FaderInTime > iLongestFadeSeconds Then iLongestFadeSeconds = My.Settings.FaderInTime
+        If My.Settings.FaderOutTime > iLongestFadeSeconds Then iLongestFadeSeconds = My.Settings.FaderOutTime
+        If My.Settings.FaderTotalTime > iLongestFadeSeconds Then iLongestFadeSeconds = My.Settings.FaderTotalTime
+        If iLongestFadeSeconds = 0 Then iLongestFadeSeconds = 10
 
         p = New Pen(Color.FromArgb(180, 0, 166, 0))
         ' One vertical line per unit of that setting. Width 200 with a longest setting of 10 gives
         ' a step of 20 and 11 lines.
-        For i = 0 To FaderImage.Width Step (FaderImage.Width / iMilliseconds)
+        For i = 0 To FaderImage.Width Step (FaderImage.Width / iLongestFadeSeconds)
             x1 = i
             y1 = 0
             x2 = i
@@ -305,7 +305,7 @@ Partial Public Class frmMain
             x1 = iLeftMargin
             ' End of player 1's ramp. Width 200, FaderInTime 3 and a longest setting of 10 give 3 + 60 -
             ' 2 = 61.
-            x2 = iLeftMargin + CInt(b * (My.Settings.FaderInTime / iMilliseconds)) - 2 'wifth
+            x2 = iLeftMargin + CInt(b * (My.Settings.FaderInTime / iLongestFadeSeconds)) - 2 'wifth
             y1 = FaderImage.Height - iLeftMargin
             y2 = iLeftMargin
             p = New Pen(c1, 2)
@@ -313,7 +313,7 @@ Partial Public Class frmMain
             g.DrawLine(p, x2, y2, FaderImage.Width - iLeftMargin, y2) 'top line (player 1 is full volume)
             ' Start of player 2's ramp down. Width 200, FaderOutTime 4 and longest 10 give 200 - 80
             ' - 3 = 117.
-            x1 = b - CInt(b * (My.Settings.FaderOutTime / iMilliseconds)) - iLeftMargin 'wifth
+            x1 = b - CInt(b * (My.Settings.FaderOutTime / iLongestFadeSeconds)) - iLeftMargin 'wifth
             x2 = b - iLeftMargin
             y1 = iLeftMargin
             y2 = FaderImage.Height - iLeftMargin

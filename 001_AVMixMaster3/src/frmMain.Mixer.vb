@@ -574,11 +574,11 @@ Partial Public Class frmMain
         Dim cursorOrig As Color = cursorImage.GetPixel _
     (0, 0)
         Dim rcOutput As Rectangle       ' Holds the cropped output
-        ' Bounds start at the opposite edges so the first differing pixel sets them. r and t fall
-        ' to the smallest x and y, while l and b rise to the largest.
+        ' Bounds start at the opposite edges so the first differing pixel sets them. l and t fall
+        ' to the smallest x and y, while r and b rise to the largest.
         Dim t As Integer = cursorImage.Height
-        Dim l As Integer = 0
-        Dim r As Integer = cursorImage.Width
+        Dim r As Integer = 0
+        Dim l As Integer = cursorImage.Width
         Dim b As Integer = 0
         Dim x As Integer
         Dim y As Integer
@@ -590,8 +590,8 @@ Partial Public Class frmMain
                 ' See if the current pixel is the transparent base color
                 If Not mycolor.Equals(cursorOrig) Then   ' If it's not
                     ' set the outside boundaries of the cropped rectangle
-                    If x < r Then r = x
-                    If x > l Then l = x
+                    If x < l Then l = x
+                    If x > r Then r = x
                     If y < t Then t = y
                     If y > b Then b = y
                 End If
@@ -600,9 +600,9 @@ Partial Public Class frmMain
 
         Const Adjust As Integer = 0    ' no adjustment factors
         ' Bounds are inclusive, so pixels from x 0 to 11 give a width of 12. If no pixel differs,
-        ' r stays at the width and l at 0, so xWidth is not positive and New Bitmap throws
+        ' l stays at the width and r at 0, so xWidth is not positive and New Bitmap throws
         ' ArgumentException.
-        Dim xWidth As Integer = l - r + 1       ' width of the cropped image
+        Dim xWidth As Integer = r - l + 1       ' width of the cropped image
         Dim xHeight As Integer = b - t + 1    ' height of the cropped image
         rcOutput = New Rectangle(0 - Adjust, 0 - _
                                  Adjust, xWidth, xHeight) 'rectangle to hold cropped cursor
@@ -610,9 +610,9 @@ Partial Public Class frmMain
          = New Bitmap(xWidth, xHeight)      ' create the Output bitmap
         Dim pOutput As Graphics = Graphics.FromImage _
                                    (bmpOutput)       ' Context for cropped image
-        ' Copies the source rectangle starting at (r, t) to the origin of bmpOutput, cropping away
+        ' Copies the source rectangle starting at (l, t) to the origin of bmpOutput, cropping away
         ' the background.
-        pOutput.DrawImage(cursorImage, rcOutput, r, t, xWidth, _
+        pOutput.DrawImage(cursorImage, rcOutput, l, t, xWidth, _
          xHeight, GraphicsUnit.Pixel)        ' draw the result into the output bitmap
         pOutput.Dispose()               ' release resources
         G.Dispose()                     ' release resources

@@ -238,7 +238,7 @@ Partial Public Class frmMain
         With Player
             iActivePlayer = .ID
             .IsActive = True
-            If .PlayMode = 1 Then
+            If .PlayMode = XPPlayMode.pmCrossFader Then
                 ' A player whose track has ended, or that never held one, has nothing to play.
                 If Not (.bMediaEnded Or .URL Is Nothing) Then .PlayNow()
                 If (bFadeInProgress = False) Then
@@ -454,9 +454,9 @@ Partial Public Class frmMain
                 Me.WMP2.IsActive = True
                 Me.WMP1.IsActive = False
 
-                ' PlayMode 1 continues straight into the other player. Any other mode pauses the
+                ' The cross-fader mode continues straight into the other player. Any other mode pauses the
                 ' other player and waits for the user.
-                If Me.WMP1.PlayMode = 1 Then
+                If Me.WMP1.PlayMode = XPPlayMode.pmCrossFader Then
                     ActivatePlayer(WMP2)
                 Else
                     btnMixerStopPlay.Image = My.Resources.ResourcesImages.PauseDisabled
@@ -483,7 +483,7 @@ Partial Public Class frmMain
                 Me.WMP1.IsActive = True
                 Me.WMP2.IsActive = False
 
-                If Me.WMP2.PlayMode = 1 Then
+                If Me.WMP2.PlayMode = XPPlayMode.pmCrossFader Then
                     ActivatePlayer(WMP1)
                 Else
                     btnMixerStopPlay.Image = My.Resources.ResourcesImages.PauseDisabled
@@ -548,14 +548,14 @@ Partial Public Class frmMain
 
     Private Sub StartPlayingHandler(ByVal mTag As GeneralFunctions.Tags) Handles WMP1.PlayerIsPlaying, WMP2.PlayerIsPlaying
 
-        Static sPrevTitle As String = ""
+        Static sPrevURL As String = ""
 
         ' Repeats are filtered by URL across both players, so the same track starting twice in a
         ' row is published only once.
-        If mTag.URL = sPrevTitle Then
+        If mTag.URL = sPrevURL Then
             Exit Sub
         End If
-        sPrevTitle = mTag.URL
+        sPrevURL = mTag.URL
 
 
         If My.MySettings.Default.SerializeXML Then
@@ -834,8 +834,8 @@ Partial Public Class frmMain
 
     Public Sub CheckAutoFillStartTimes(Optional ByVal bAnyHow As Boolean = False)
 
-        Dim iElapsedMs As Int32 = 0
-        Dim iShortestMs As Int32 = 0
+        Dim iElapsedMinutes As Int32 = 0
+        Dim iShortestMinutes As Int32 = 0
         Dim iElapsedT As TimeSpan
         Dim iCounter As Int32 = 0
         Dim iShortestCounter As Int32 = 0
@@ -845,31 +845,31 @@ Partial Public Class frmMain
         For Each s As GeneralFunctions.ShowTimeEntry In ShowTimes
 
             iElapsedT = (DateTime.Now.Subtract(s.dShowTime))
-            ' These values are minutes since midnight, not milliseconds. Example: a show at 14:30
+            ' These values are minutes since midnight. Example: a show at 14:30
             ' gives 870; at 14:31 now is 871, the difference is 1 and the show matches. Only
             ' differences of 0 or 1 match, so a tick that misses that two-minute window skips the
             ' show until the next call with bAnyHow. A show at 23:59 seen at 00:00 gives -1439 and
             ' does not match.
-            iElapsedMs = iElapsedT.Hours * 60 + iElapsedT.Minutes
+            iElapsedMinutes = iElapsedT.Hours * 60 + iElapsedT.Minutes
 
             If bAnyHow = True Then
                 bShow = True
-                If (iCounter = 0) Or (iElapsedMs < iShortestMs) Then
+                If (iCounter = 0) Or (iElapsedMinutes < iShortestMinutes) Then
                     iShortestCounter = iCounter
-                    iShortestMs = iElapsedMs
+                    iShortestMinutes = iElapsedMinutes
                 End If
             Else
                 ' either startup or sql changed
-                iElapsedMs = s.dShowTime.Hour * 60 + s.dShowTime.Minute
-                Dim iNowMs As Int32 = (Now.Hour * 60 + Now.Minute)
+                iElapsedMinutes = s.dShowTime.Hour * 60 + s.dShowTime.Minute
+                Dim iNowMinutes As Int32 = (Now.Hour * 60 + Now.Minute)
                 ' autofill seems to have started between 0 and 2 minutes ago
-                If ((iNowMs - iElapsedMs) < 2) And ((iNowMs - iElapsedMs) >= 0) Then
+                If ((iNowMinutes - iElapsedMinutes) < 2) And ((iNowMinutes - iElapsedMinutes) >= 0) Then
                     ' show new autofill & start it
                     iShortestCounter = iCounter
                     bShow = True
                 End If
             End If
-            ' With bAnyHow, iShortestMs holds the smallest value seen so far and iShortestCounter
+            ' With bAnyHow, iShortestMinutes holds the smallest value seen so far and iShortestCounter
             ' its entry. Without it, when several entries match, the last one wins.
             iCounter += 1
         Next
