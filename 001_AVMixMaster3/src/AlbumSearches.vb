@@ -46,7 +46,7 @@ Public Class AlbumSearches
     Sub RetrieveAlbumsFromDataSet()
         'Use multi-threading to do the search so prevent form from becoming unresponsive
         Dim ds As New Data.DataSet
-        Dim bVariousArtists As Boolean = False
+        Dim bSkipRow As Boolean = False
         Dim iAlbumCount As Integer = 0
         Dim strError As String = ""
         Dim mLI As ListViewItem
@@ -87,21 +87,21 @@ Public Class AlbumSearches
                 Else
                     strAAr = ""
                 End If
-                ' bVariousArtists acts as a skip flag here. A row is skipped when both fields are
+                ' A row is skipped when both fields are
                 ' empty or when its album name is already in dicAlbums, so only the first row per
                 ' album name is kept, whatever its artist.
                 If strAAr = "" And strAl = "" Then
-                    bVariousArtists = True
+                    bSkipRow = True
                 Else
-                    bVariousArtists = False
+                    bSkipRow = False
                 End If
                 ' Check if album is already in dictionary
                 For Each sKey In dicAlbums.Keys
                     If strAl = sKey Then
-                        bVariousArtists = True
+                        bSkipRow = True
                     End If
                 Next
-                If bVariousArtists = False Then
+                If bSkipRow = False Then
 
                     iAlbumCount += 1
                     ' The arrays grow by one for each kept album. ImageIndex equals the array

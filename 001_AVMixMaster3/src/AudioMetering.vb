@@ -27,7 +27,7 @@ Public Class AudioMetering
         Dim len, n As Integer
         Dim i, ii As Integer
         Dim start As Integer = 0
-        Dim endlevel As Integer
+        Dim iSoundEnd As Integer
         Dim st As Integer
 
         Try
@@ -61,8 +61,8 @@ Public Class AudioMetering
             Loop While Bass.BASS_ChannelIsActive(st) <> 0
 
             Dim blank As Integer
-            ' ex keeps the leading point because start is reused for the trailing search.
-            Dim ex As Integer = start
+            ' iSoundStart keeps the leading point because start is reused for the trailing search.
+            Dim iSoundStart As Integer = start
 
             'get file length
             ii = Bass.BASS_ChannelGetLength(st)
@@ -91,16 +91,16 @@ Public Class AudioMetering
 
             Loop While ii > start
 
-            endlevel = start
+            iSoundEnd = start
 
             'add up the silence time
             Bass.BASS_StreamFree(st)
             'put some overflow logic here just in case we don't calculate properly
-            If endlevel < (llen * 0.75) Then endlevel = llen
+            If iSoundEnd < (llen * 0.75) Then iSoundEnd = llen
 
             ' The arguments are the leading end, the trailing start and the total length, all in
             ' bytes.
-            pCallback.Invoke(ex, endlevel, llen)
+            pCallback.Invoke(iSoundStart, iSoundEnd, llen)
 
 
         Catch ex As Exception
@@ -120,7 +120,7 @@ Public Class AudioMetering
         Dim len, n As Integer
         Dim i, ii As Integer
         Dim start As Integer = 0
-        Dim endlevel As Integer
+        Dim iSoundEnd As Integer
         Dim st As Integer
 
         If st = 0 Then Exit Sub
@@ -150,7 +150,7 @@ Public Class AudioMetering
         Loop While Bass.BASS_ChannelIsActive(st) <> 0
 
         Dim blank As Integer
-        Dim ex As Integer = start
+        Dim iSoundStart As Integer = start
 
         'get file length
         ii = BassVideo.BASS_Video_GetLength(st)
@@ -178,14 +178,14 @@ Public Class AudioMetering
 
         Loop While ii > start
 
-        endlevel = start
+        iSoundEnd = start
 
         'add up the silence time
         BassVideo.BASS_Video_StreamFree(st)
         'put some overflow logic here just in case we don't calculate properly
-        If endlevel < (llen * 0.75) Then endlevel = llen
+        If iSoundEnd < (llen * 0.75) Then iSoundEnd = llen
 
-        pCallback.Invoke(ex, endlevel, llen)
+        pCallback.Invoke(iSoundStart, iSoundEnd, llen)
 
 
     End Sub

@@ -364,21 +364,20 @@ Partial Public Class frmMediaListView
 		' counts as part of the cursor shape.
 		Dim transparentColor As System.Drawing.Color = baseImage.GetPixel(0, 0)
 
-		Dim x As Integer = 0
-		' The outer counter x walks rows and the inner y walks columns, so GetPixel takes (y, x)
-		' in column, row order. Swapping them breaks cursors that are not square.
-		While x < cursorSize.Height
-			Dim y As Integer = 0
-			While y < cursorSize.Width
-				If (Not baseImage.GetPixel(y, x).Equals(transparentColor)) Then
-					If (y < leftEdge) Then leftEdge = y
-					If (y > rightEdge) Then rightEdge = y
-					If (x < upper) Then upper = x
-					If (x > lower) Then lower = x
+		Dim y As Integer = 0
+		' The outer counter y walks rows and the inner x walks columns; GetPixel takes (x, y).
+		While y < cursorSize.Height
+			Dim x As Integer = 0
+			While x < cursorSize.Width
+				If (Not baseImage.GetPixel(x, y).Equals(transparentColor)) Then
+					If (x < leftEdge) Then leftEdge = x
+					If (x > rightEdge) Then rightEdge = x
+					If (y < upper) Then upper = y
+					If (y > lower) Then lower = y
 				End If
-				y += 1
+				x += 1
 			End While
-			x += 1
+			y += 1
 		End While
 
 		' create a new bitmap and copy the bounding rectangle from the original

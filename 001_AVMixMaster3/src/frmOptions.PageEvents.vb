@@ -325,28 +325,28 @@ Partial Public Class frmOptions
 		' This is where the fade-in reaches full level: the picture width times InSpan/h,
 		' inset by the border. For example, width 200, InSpan 2 and h 10 give 10 + 40 -
 		' 2 = 48.
-		Dim y12 As Integer = borderpixels + CInt(((xa * (numFaderInSpan.Value / h)))) - 2
-		Dim x22 As Integer = (fadestartbit.Height) - borderpixels
+		Dim x22 As Integer = borderpixels + CInt(((xa * (numFaderInSpan.Value / h)))) - 2
+		Dim y12 As Integer = (fadestartbit.Height) - borderpixels
 		Dim y22 As Integer = borderpixels
 		p.Dispose()
 		p = New Pen(Color.LightBlue, 2)
-		' x22 is passed as a y value here. The line rises from the bottom-left corner to (y12, top
+		' The line rises from the bottom-left corner to (x22, top
 		' border), then runs flat to the right edge.
-		g.DrawLine(p, X12, x22, y12, y22)
-		g.DrawLine(p, y12, y22, fadestartbit.Width - borderpixels, y22)
+		g.DrawLine(p, X12, y12, x22, y22)
+		g.DrawLine(p, x22, y22, fadestartbit.Width - borderpixels, y22)
 
 		' This is where the fade-out begins: width minus width times Span/h, minus the border.
 		' For example, width 200, Span 5 and h 10 give 200 - 100 - 10 = 90.
 		Dim x1b As Integer = xa - CInt(xa * (numFaderSpan.Value / h)) - borderpixels
-		Dim y1b As Integer = CInt(xa - borderpixels)
-		Dim x2b As Integer = borderpixels
+		Dim x2b As Integer = CInt(xa - borderpixels)
+		Dim y1b As Integer = borderpixels
 		Dim y2b As Integer = CInt((fadestartbit.Height) - borderpixels)
 		p.Dispose()
 		p = New Pen(Color.OrangeRed, 2)
 		' The line runs flat along the top border up to x1b, then drops to the bottom-right
 		' corner.
-		g.DrawLine(p, borderpixels, x2b, x1b, x2b)
-		g.DrawLine(p, x1b, x2b, (y1b), y2b)
+		g.DrawLine(p, borderpixels, y1b, x1b, y1b)
+		g.DrawLine(p, x1b, y1b, (x2b), y2b)
 
 		If p IsNot Nothing Then
 			p.Dispose()
