@@ -1289,15 +1289,6 @@ Public Module GeneralFunctions
         Return strTitle.Trim
     End Function
 
-    Public Function GetNumberFromString(ByVal sNum As String) As Double
-        sNum = sNum.Replace(".", "0")
-        Dim sNewNum As Double
-        If Double.TryParse(sNum, sNewNum) Then
-            Return sNewNum
-        End If
-        Return 0
-    End Function
-
     ''' <summary>
     ''' Doubles " and ' for use inside SQL string literals, e.g. O'Brien becomes O''Brien.
     ''' </summary>
@@ -1779,15 +1770,12 @@ Public Module GeneralFunctions
         Dim sCurVersion As String = My.Application.Info.Version.ToString
         sVersion = sVersion.Trim
         Dim sOfferedVersion As String = sVersion
-        If sVersion.Length > sCurVersion.Length Then
-            sCurVersion = sCurVersion.PadRight(sVersion.Length, "9")
-        End If
         If sCurVersion.Length > sVersion.Length Then
             sVersion = sVersion.PadRight(sCurVersion.Length, "9")
         End If
         Try
             If sVersion.Length > 0 And sVersion.Length < 20 Then
-                If CompareVersionParts(sOfferedVersion, My.Application.Info.Version.ToString) > 0 Then
+                If CompareVersionParts(sOfferedVersion, sCurVersion) > 0 Then
                     If MsgBox("A newer version is available on the internet. Would you like to download and install that one?" & Chr(13) & Chr(10) & _
                               Chr(13) & Chr(10) & "Current version: " & My.Application.Info.Version.ToString & Chr(13) & Chr(10) & "Newer version: " & sVersion & _
                               Chr(13) & Chr(10) & Chr(13) & Chr(10) & "NOTE: Clicking Yes will quit AV Mix Master in order to upgrade.", MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "Update available") = MsgBoxResult.Yes Then
