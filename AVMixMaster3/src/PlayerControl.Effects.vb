@@ -452,10 +452,10 @@ Partial Public Class PlayerControl
             mGainMode = My.Settings.Player2DynamicGainMode
         End If
 
+        ' The damp effect in place goes first, so switching modes leaves one and off leaves none.
         If _dampFx <> 0 Then Bass.BASS_ChannelRemoveFX(strm, _dampFx)
         Select Case mGainMode
             Case Enumeration.GainMode.off
-                If _dampFx <> 0 Then Bass.BASS_ChannelRemoveFX(strm, _dampFx)
             Case Enumeration.GainMode.soft
                 _damp.Preset_Soft()
                 _dampFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_DAMP, _dampPrio)
