@@ -1005,6 +1005,17 @@ Public Module GeneralFunctions
             Return Nothing
         End Try
     End Function
+    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
+    ''' <summary>
+    ''' Makes mCursor a cursor from baseImage's icon handle, disposing the cursor it held and, on Windows (user32 is
+    ''' not there under Mono), destroying the icon handle that one was made from.
+    ''' </summary>
+    Public Sub ReplaceCursor(ByRef mCursor As Cursor, ByRef hIcon As IntPtr, ByVal baseImage As Bitmap)
+        If mCursor IsNot Nothing Then mCursor.Dispose()
+        If hIcon <> IntPtr.Zero AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        hIcon = baseImage.GetHicon
+        mCursor = New Cursor(hIcon)
+    End Sub
     ''' <summary>
     ''' Scaled to the PictureBox size. Returns Nothing when the box has no image.
     ''' </summary>

@@ -496,7 +496,7 @@ Partial Public Class frmMain
         Dim img As Image = GeneralFunctions.GetBitMap(sender.Image)
         ' The drag cursor is built before DoDragDrop so SetCursorFeedback has it ready.
         DrawPictureCursor(img)
-        If img IsNot sender.Image Then img.Dispose()
+        img.Dispose()
 
         Dim dropEffect As DragDropEffects
 
@@ -522,7 +522,6 @@ Partial Public Class frmMain
         myBitmap.Dispose()
     End Sub
 
-    Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
     Private moveCursorHandle As IntPtr = IntPtr.Zero
 
     Private Sub MakeMoveCursor(ByVal baseImage As Bitmap)
@@ -538,10 +537,7 @@ Partial Public Class frmMain
         MoveCursorImage.Dispose()
         ' The cursor is built from the icon handle before the bitmap is disposed, since GetHicon
         ' needs the bitmap alive.
-        If moveCursor IsNot Nothing Then moveCursor.Dispose()
-        If moveCursorHandle <> IntPtr.Zero AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(moveCursorHandle)
-        moveCursorHandle = baseImage.GetHicon
-        moveCursor = New Cursor(moveCursorHandle)
+        GeneralFunctions.ReplaceCursor(moveCursor, moveCursorHandle, baseImage)
         G.Dispose()                                         ' Release the graphics context
         baseImage.Dispose()
     End Sub

@@ -304,7 +304,6 @@ Partial Public Class frmMediaListView
 
 	End Sub
 
-	Private Declare Function DestroyIcon Lib "user32" (ByVal hIcon As IntPtr) As Boolean
 	Private moveCursorHandle As IntPtr = IntPtr.Zero
 
 	Private Sub MakeMoveCursor(ByVal baseImage As System.Drawing.Bitmap)
@@ -320,10 +319,7 @@ Partial Public Class frmMediaListView
 
 		' GetHicon creates a separate icon handle, so the cursor stays usable after baseImage is
 		' disposed below.
-		If moveCursor IsNot Nothing Then moveCursor.Dispose()
-		If moveCursorHandle <> IntPtr.Zero AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(moveCursorHandle)
-		moveCursorHandle = baseImage.GetHicon()
-		moveCursor = New Cursor(moveCursorHandle)
+		GeneralFunctions.ReplaceCursor(moveCursor, moveCursorHandle, baseImage)
 
 		graphics1.Dispose()
 		moveCursorImage.Dispose()
