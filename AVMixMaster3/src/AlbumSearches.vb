@@ -87,9 +87,8 @@ Public Class AlbumSearches
                 Else
                     strAAr = ""
                 End If
-                ' A row is skipped when both fields are
-                ' empty or when its album name is already in dicAlbums, so only the first row per
-                ' album name is kept, whatever its artist.
+                ' A row is skipped when both fields are empty or when its album name is already in
+                ' dicAlbums, so only the first row per album name is kept, whatever its artist.
                 If strAAr = "" And strAl = "" Then
                     bSkipRow = True
                 Else

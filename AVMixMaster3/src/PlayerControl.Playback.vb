@@ -875,8 +875,8 @@ Partial Public Class PlayerControl
 
 
         ' Past 90% of the full length, not of endpos, the countdown turns red and FillNextPlayer
-        ' is raised once. The bFillNextRaised latch stops repeats until the position drops below that mark
-        ' again. Example: len 1,000,000 triggers above 900,000.
+        ' is raised once. The bFillNextRaised latch stops repeats until the position drops below
+        ' that mark again. Example: len 1,000,000 triggers above 900,000.
         If pos > ((len / 10) * 9) Then
             If Not bFillNextRaised Then
                 lblCountDown.ForeColor = Color.Red

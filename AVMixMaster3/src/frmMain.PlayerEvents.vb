@@ -845,8 +845,8 @@ Partial Public Class frmMain
         For Each s As GeneralFunctions.ShowTimeEntry In ShowTimes
 
             iElapsedT = (DateTime.Now.Subtract(s.dShowTime))
-            ' These values are minutes since midnight. Example: a show at 14:30
-            ' gives 870; at 14:31 now is 871, the difference is 1 and the show matches. Only
+            ' These values are minutes since midnight. Example: a show at 14:30 gives 870; at
+            ' 14:31 now is 871, the difference is 1 and the show matches. Only
             ' differences of 0 or 1 match, so a tick that misses that two-minute window skips the
             ' show until the next call with bAnyHow. A show at 23:59 seen at 00:00 gives -1439 and
             ' does not match.

@@ -330,8 +330,8 @@ Partial Public Class frmOptions
 		Dim y22 As Integer = borderpixels
 		p.Dispose()
 		p = New Pen(Color.LightBlue, 2)
-		' The line rises from the bottom-left corner to (x22, top
-		' border), then runs flat to the right edge.
+		' The line rises from the bottom-left corner to (x22, top border), then runs flat to the
+		' right edge.
 		g.DrawLine(p, X12, y12, x22, y22)
 		g.DrawLine(p, x22, y22, fadestartbit.Width - borderpixels, y22)
 
