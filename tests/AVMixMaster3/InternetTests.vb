@@ -137,25 +137,18 @@ Public Class InternetTests
     <Fact>
     Public Sub NewerVersionOnTheUpdateServerBringsTheUpdatePromptAtEachCheck()
         OnUiThread(Sub()
-                       ' three checks, as at start and then twice from the Options dialog's Check Now
-                       For iCheck As Integer = 1 To 3
+                       ' three checks, as at start and then twice from the Options dialog's Check Now; then an offered version
+                       ' with a part of more digits than the program's (10 against 1), which is newer too
+                       For iCheck As Integer = 1 To 4
                            Dim Prompt As String = Nothing
                            Answer(Sub(Box)
                                       Prompt = Box.Text
                                       Box.DialogResult = DialogResult.No
                                   End Sub)
-                           GeneralFunctions.CheckForUpdates()
+                           If iCheck < 4 Then GeneralFunctions.CheckForUpdates() Else GeneralFunctions.GetVersionNumberUpgrade("10.0.0.0")
                            WaitFor(Function() Prompt IsNot Nothing, 10000)
                            Assert.Equal("Update available", Prompt)
                        Next
-                       ' a version part of more digits than the program's (10 against 1) is newer too
-                       Dim Offered As String = Nothing
-                       Answer(Sub(Box)
-                                  Offered = Box.Text
-                                  Box.DialogResult = DialogResult.No
-                              End Sub)
-                       GeneralFunctions.GetVersionNumberUpgrade("10.0.0.0")
-                       Assert.Equal("Update available", Offered)
                    End Sub)
     End Sub
 
