@@ -138,15 +138,15 @@ Public Class Form1
 
             sFromAddress = "0" & oSMS.SMS.Substring(2, 9)
             sMessage = oSMS.SMS.Substring(11)
-            If sMessage.StartsWith("/") Then
-                ExecuteCommand(sMessage)
-                Exit Sub
-            End If
 
             ' check if this message is older than the hours set to ignore
             ' if so: ignore it
             If System.DateTime.Now.Subtract(oSMS.TimeReceived).TotalHours > iIgnoreHours Then
                 WriteSMSText("Ignored old SMS: " & sMessage)
+                Exit Sub
+            End If
+            If sMessage.StartsWith("/") Then
+                If IsPhoneAllowed(sFromAddress) Then ExecuteCommand(sMessage)
                 Exit Sub
             End If
 

@@ -85,6 +85,10 @@ Public Class SMSReaderTests
     Public Sub SlashMessageIsPassedOnAsCommand()
         sAppLoc = "/bin/true"
         Using Reader As Form1 = NewReader(UsersDatabase())
+            ' from a number not allowed in the users database, and an old one from an allowed number
+            Reader.DecodeSMS(Pdu("1386674523F1", Date.UtcNow, SlashNext))
+            Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow.AddHours(-5), SlashNext))
+            Assert.DoesNotContain("Send to AVMM", Reader.txtSMS.Text)
             Reader.DecodeSMS(Pdu("1316325476F8", Date.UtcNow, SlashNext))
             Assert.Empty(Reader.sSearchItems)
             Assert.Contains("Send to AVMM: /next", Reader.txtSMS.Text)
