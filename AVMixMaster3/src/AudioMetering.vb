@@ -123,18 +123,19 @@ Public Class AudioMetering
         Dim iSoundEnd As Integer
         Dim st As Integer
 
-        If st = 0 Then Exit Sub
+        st = BassVideo.BASS_Video_StreamCreateFile(sFile, BASSFlag.BASS_STREAM_DECODE, Nothing, IntPtr.Zero)
+        If st = 0 Then pCallback.Invoke(0, 0, 0) : Exit Sub
 
 
         ' Get start silence
         Do
             'read a chunk of data
-            len = Bass.BASS_ChannelGetData(st, buffer(0), 20000) / 2
+            len = Bass.BASS_ChannelGetData(st, buffer, 20000) / 2
             'loop through the buffer
             n = 0
             Do
                 n += 1
-            Loop While n < len And Math.Abs(buffer(n)) <= threshold
+            Loop While n < len And Math.Abs(CInt(buffer(n))) <= threshold
             ' Get bytes position
             start += n * 2
 
@@ -143,7 +144,7 @@ Public Class AudioMetering
                 Do
                     n -= 1
                     start -= 2
-                Loop While n And Math.Abs(buffer(n)) > (threshold / 4)
+                Loop While n And Math.Abs(CInt(buffer(n))) > (threshold / 4)
 
                 Exit Do
             End If
@@ -162,12 +163,12 @@ Public Class AudioMetering
             BassVideo.BASS_Video_SetPosition(st, ii)
 
             'read a chunk of data
-            len = Bass.BASS_ChannelGetData(st, buffer(0), 100000) / 2
+            len = Bass.BASS_ChannelGetData(st, buffer, 100000) / 2
             'loop through the buffer
             i = len
             Do
                 i -= 1
-            Loop While i >= 0 AndAlso Math.Abs(buffer(i)) <= (threshold / 2)
+            Loop While i >= 0 AndAlso Math.Abs(CInt(buffer(i))) <= (threshold / 2)
 
             If i > 0 Then
                 ' found sound -> search again

@@ -340,12 +340,14 @@ Public Class frmSamples
         len = Bass.BASS_ChannelGetLength(istream)
         pos = Bass.BASS_ChannelGetPosition(istream)
         ' The timer ticks every 200 ms, so the end point can be overshot by up to one tick. For
-        ' 44.1 kHz 16-bit stereo (176,400 bytes/s) that is about 35,280 bytes past endpos.
-        If pos >= endpos Then
-            ' Looping jumps back to curSample.CuePos. Without looping, both the channel and the
-            ' timer stop.
+        ' 44.1 kHz 16-bit stereo (176,400 bytes/s) that is about 35,280 bytes past endpos. An
+        ' unset end point (-1), as a dropped sample has, is the stream's end.
+        If pos >= If(endpos > 0, endpos, len) Then
+            ' Looping jumps back to curSample.CuePos (0 when unset) and plays on, also after the
+            ' stream has ended. Without looping, both the channel and the timer stop.
             If curSample.LoopEnabled Then
-                Bass.BASS_ChannelSetPosition(istream, curSample.CuePos)
+                Bass.BASS_ChannelSetPosition(istream, Math.Max(curSample.CuePos, 0))
+                Bass.BASS_ChannelPlay(istream, False)
             Else
                 Bass.BASS_ChannelStop(istream)
                 PlayerTimer.Stop()
@@ -555,6 +557,9 @@ Public Class frmSamples
                         prevSampleControl.BackColor = Color.Transparent
                     End If
                 End If
+                ' The record is the one played last when dropped on that slot again, so the
+                ' waveform is rendered anew for its new file.
+                prevSample = Nothing
                 PlaySample(cSample)
                 If Not cSample.AutoStop Then
                     sender.image = My.Resources.ResourcesImages.PauseNormal

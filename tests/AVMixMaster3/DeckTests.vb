@@ -52,6 +52,21 @@ Public Class DeckTests
         Assert.Equal("Sample 3", Slot.Text)
         Assert.Equal(Color.OrangeRed, Slot.BackColor)
         Assert.Equal(-1D, Sampler.txtEnd.Value)
+        ' with no end point it loops from its cue over its whole length, also once the stream has ended
+        Dim Stream As Integer = CInt(GetType(frmSamples).GetField("istream", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Sampler))
+        Dim Furthest As Long = 0
+        WaitFor(Function()
+                    Furthest = Math.Max(Furthest, Un4seen.Bass.Bass.BASS_ChannelGetPosition(Stream))
+                    Return False
+                End Function, 1500)
+        Assert.InRange(Un4seen.Bass.Bass.BASS_ChannelBytes2Seconds(Stream, Furthest), 0.35, 0.6)
+        Assert.Equal(Un4seen.Bass.BASSActive.BASS_ACTIVE_PLAYING, Un4seen.Bass.Bass.BASS_ChannelIsActive(Stream))
+        ' another file dropped on the slot just played gets its own waveform
+        WaitFor(Function() Sampler.pictureBoxWave.BackgroundImage IsNot Nothing)
+        Dim Wave As Image = Sampler.pictureBoxWave.BackgroundImage
+        Raise(Slot, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {SilentMp3(Folder(), "other sample.mp3", 30)}), 0, At.X, At.Y, DragDropEffects.All, DragDropEffects.All))
+        WaitFor(Function() Sampler.pictureBoxWave.BackgroundImage IsNot Nothing AndAlso Sampler.pictureBoxWave.BackgroundImage IsNot Wave)
+        Assert.NotSame(Wave, Sampler.pictureBoxWave.BackgroundImage)
 
         Raise(Sampler.tsSamples.Items(4), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Assert.Equal("", Sampler.txtURL.Text)
@@ -85,6 +100,13 @@ Public Class DeckTests
         Deck.btnPlay.PerformClick()
         Assert.InRange(Position(), 0, CuePoint + 20000)
         Host.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VideoSilenceScanReportsTheLengthThroughItsCallback()
+        Dim Length As Long = -1
+        Call New AudioMetering(SilentMp3(Folder(), "video sound.mp3", 40), 100, Sub(iStart, iEnd, iLength) Length = iLength).VideoGetSilenceLength()
+        Assert.True(Length > 0)
     End Sub
 
     Private Sub Raise(ByVal Item As ToolStripItem, ByVal sMethod As String, ByVal e As EventArgs)
