@@ -30,15 +30,19 @@ Public Class MediaFilesManager
 
     Public Sub AddFilesToQueue(ByVal file As MediaFileEntry)
         ' Skips an entry already in the queue by List.Contains equality.
-        If _curFilesToDo.Contains(file) Then
-            Exit Sub
-        End If
+        SyncLock _curFilesToDo
+            If _curFilesToDo.Contains(file) Then
+                Exit Sub
+            End If
 
-        _curFilesToDo.Add(file)
+            _curFilesToDo.Add(file)
+        End SyncLock
     End Sub
     Public Sub AddFilesToQueue(ByVal files As List(Of MediaFileEntry))
         ' No duplicate check here, unlike the single-entry overload.
-        _curFilesToDo.AddRange(files)
+        SyncLock _curFilesToDo
+            _curFilesToDo.AddRange(files)
+        End SyncLock
     End Sub
 
     Public Sub SearchForNewFiles()
@@ -79,7 +83,9 @@ Public Class MediaFilesManager
         _IsIntegrityStarted = False
         If bgIntegrity.IsBusy Then bgIntegrity.CancelAsync()
 
-        _curFilesToDo.Clear()
+        SyncLock _curFilesToDo
+            _curFilesToDo.Clear()
+        End SyncLock
 
         _iCount = 0
         _iUpdateCount = 0
@@ -164,8 +170,11 @@ Public Class MediaFilesManager
 
         ' Entries are taken from the front, so they are processed in queue order.
         While _curFilesToDo.Count > 0
-            _curFile = _curFilesToDo(0)
-            _curFilesToDo.RemoveAt(0)
+            SyncLock _curFilesToDo
+                If _curFilesToDo.Count = 0 Then Exit While
+                _curFile = _curFilesToDo(0)
+                _curFilesToDo.RemoveAt(0)
+            End SyncLock
 
             iCnt += 1
             iTotCnt = _curFilesToDo.Count + iCnt
@@ -305,7 +314,7 @@ Public Class MediaFilesManager
             dirInfo = New DirectoryInfo(path)
             ' If search get cancelled
             For Each fsi As FileSystemInfo In dirInfo.GetFileSystemInfos()
-                If _bCancel Then
+                If bgFileSearch.CancellationPending Then
                     Return False
                 End If
                 If (fsi.Attributes And FileAttributes.Directory) Then
@@ -322,27 +331,31 @@ Public Class MediaFilesManager
                                 iIndex = dv.Find(fsi.FullName.ToString())
                                 If iIndex = -1 Then 'New Track found
                                     Dim k As New MediaFileEntry(fsi.FullName.ToString(), "", MediaFileEntry.Operations.Add)
-                                    If urlList.Contains(k) = False Then
-                                        urlList.Add(k)
-                                        _iCount += 1
-                                        _msg = "New files found: " & _iCount.ToString() & ", Files needing update: " & _iUpdateCount.ToString()
-                                        ' The percentage is unused in search mode. The text
-                                        ' travels through _msg, so the label shows whatever was
-                                        ' written last when the UI thread handles the event.
-                                        bgFileSearch.ReportProgress(0)
-                                    End If
+                                    SyncLock urlList
+                                        If urlList.Contains(k) = False Then
+                                            urlList.Add(k)
+                                            _iCount += 1
+                                            _msg = "New files found: " & _iCount.ToString() & ", Files needing update: " & _iUpdateCount.ToString()
+                                            ' The percentage is unused in search mode. The text
+                                            ' travels through _msg, so the label shows whatever was
+                                            ' written last when the UI thread handles the event.
+                                            bgFileSearch.ReportProgress(0)
+                                        End If
+                                    End SyncLock
                                 Else  'Check if the file needs to be updated
                                     dAccessTimeUTC = File.GetLastWriteTime(fsi.FullName.ToString())
                                     ' An existing track is queued as an update when its file was
                                     ' written after the stored LastModified, or none is stored.
                                     If IsDBNull(dv.Item(iIndex)("LastModified")) OrElse dAccessTimeUTC > dv.Item(iIndex)("LastModified") Then
                                         Dim k As New MediaFileEntry(fsi.FullName.ToString(), "", MediaFileEntry.Operations.Update)
-                                        If urlList.Contains(k) = False Then
-                                            urlList.Add(k)
-                                            _iUpdateCount += 1
-                                            _msg = "New files found: " & _iCount.ToString() & ", Files needing update: " & _iUpdateCount.ToString()
-                                            bgFileSearch.ReportProgress(0)
-                                        End If
+                                        SyncLock urlList
+                                            If urlList.Contains(k) = False Then
+                                                urlList.Add(k)
+                                                _iUpdateCount += 1
+                                                _msg = "New files found: " & _iCount.ToString() & ", Files needing update: " & _iUpdateCount.ToString()
+                                                bgFileSearch.ReportProgress(0)
+                                            End If
+                                        End SyncLock
                                     End If
                                 End If
                             End If
@@ -408,11 +421,13 @@ Public Class MediaFilesManager
             If bgIntegrity.CancellationPending Then
                 _bCancel = False
                 e.Cancel = True
+                Exit For
             End If
         Next
         _msg = lOKFiles.ToString & " item(s) correct; " & iBadFiles.ToString & " item(s) incorrect."
-        ' Marked rows are written to the database in one batch here, after the scan.
-        adapterEntries.Update(dsTracks, "Tracks")
+        ' Marked rows are written to the database in one batch here, after a scan that was not
+        ' cancelled.
+        If Not e.Cancel Then adapterEntries.Update(dsTracks, "Tracks")
         dsTracks.AcceptChanges()
 
         cnEntries.Close()

@@ -110,6 +110,11 @@ Public Class LibraryTests
                        Dim Files As String() = NewLibrary("integrity", "Here", "Gone")
                        File.Delete(Files(1))
                        Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
+                       ' stopped at once (as the Media Manager button stops it), it deletes nothing
+                       Main.IntegrityCheckToolStripMenuItem.PerformClick()
+                       Main.MediaFilesManager1.StopProcessing()
+                       WaitFor(Function() Main.MediaFilesManager1.lblInfo.Text = "Media Integrity Check was cancelled...", 10000)
+                       Assert.Equal(2L, CLng(Query("SELECT COUNT(*) FROM Tracks", Library())))
                        Main.IntegrityCheckToolStripMenuItem.PerformClick()
                        WaitFor(Function() CLng(Query("SELECT COUNT(*) FROM Tracks", Library())) = 1, 10000)
                        Assert.Equal("Here", Query("SELECT group_concat(Title) FROM Tracks", Library()))
