@@ -275,9 +275,10 @@ Public Class frmUpdateMediaLib
             ProgressBar1.PerformStep()
             lblItemNum.Text = iCorrect.ToString & " item(s) correct; " & iIncorrect.ToString & " item(s) incorrect."
             Application.DoEvents()
+            If bCancel Then Exit Sub
         Next
 
-        ' All deletions are written in one Update after the scan.
+        ' All deletions are written in one Update after a scan that was not cancelled.
         ad1.Update(ds1, "Tracks")
 
         ds1.AcceptChanges()

@@ -137,6 +137,16 @@ Public Class MusicLibraryDatabaseTests
         MakeMp3(Path.Combine(Music, "02 Gone.mp3"), "Beta Crew", "Gone", "B", "Beta Crew", "Jazz", 2, 2004)
         Run(Music).Dispose()
         File.Delete(Path.Combine(Music, "02 Gone.mp3"))
+        ' Cancel pressed while it runs: nothing is deleted
+        Using Clicker As New Windows.Forms.Timer With {.Interval = 1}
+            AddHandler Clicker.Tick, Sub()
+                                         Clicker.Stop()
+                                         Windows.Forms.Application.OpenForms.OfType(Of frmUpdateMediaLib).Last().btnCancel.PerformClick()
+                                     End Sub
+            Clicker.Start()
+            Run("/integritycheck").Dispose()
+        End Using
+        Assert.Equal(2, Query("SELECT Title FROM Tracks").Rows.Count)
         Using Window As frmUpdateMediaLib = Run("/integritycheck")
             Assert.StartsWith("Finished adding files to media library. 0 files were added", Window.lblDescription.Text)
         End Using
