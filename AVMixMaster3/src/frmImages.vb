@@ -74,7 +74,8 @@ Public Class frmImages
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Dim ImagePathAndImage As Dictionary(Of String, Image) = e.Result
+        ' After an uncaught error the thumbnails that arrived before it are listed.
+        Dim ImagePathAndImage As Dictionary(Of String, Image) = If(e.Error Is Nothing, e.Result, UrlAndImage)
         For Each key As String In ImagePathAndImage.Keys
             lowresImageList.Images.Add(key, ImagePathAndImage(key))
             ' URL serves as both item text and image key, tying the item to its thumbnail.
@@ -118,9 +119,15 @@ Public Class frmImages
         Catch ex As Exception
 
         End Try
+        e.Cancel = googleBackGroundWorker.CancellationPending
     End Sub
 
     Private Sub googleBackGroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles googleBackGroundWorker.RunWorkerCompleted
+        ' A download overtaken by a new selection is dropped, and the selected item's is started.
+        If e.Cancelled Then
+            If googlePicturesListView.SelectedItems.Count > 0 Then googleBackGroundWorker.RunWorkerAsync(googlePicturesListView.SelectedItems(0).Text)
+            Exit Sub
+        End If
         tsProgress.Visible = False
         If e.Result Is Nothing Then
             lblInfo.Text = "Image does not exist"
@@ -139,9 +146,8 @@ Public Class frmImages
             picOrignal.Image = lowresImageList.Images(e.ItemIndex)
             tsProgress.Visible = True
             lblInfo.Text = "Retrieving image..."
-            ' While a download runs, a new selection only requests cancellation and starts
-            ' nothing; DoWork never checks CancellationPending, so the running download finishes
-            ' and its picture is shown.
+            ' While a download runs, a new selection requests cancellation; the running download
+            ' finishes, is dropped, and the completion handler starts the selected item's.
             If googleBackGroundWorker.IsBusy Then
                 googleBackGroundWorker.CancelAsync()
             Else

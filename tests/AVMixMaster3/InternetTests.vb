@@ -105,6 +105,15 @@ Public Class InternetTests
             WaitFor(Function() Images.tsSearchGo.Enabled, 15000)
             Assert.Equal("3 items found", Images.lblInfo.Text)
             Assert.Equal(3, Images.lowresImageList.Images.Count)
+            ' another picture chosen while the first one downloads is the one shown
+            Dim Items As ListView.ListViewItemCollection = Images.googlePicturesListView.Items
+            Items(0).Selected = True
+            Items(0).Selected = False
+            Items(1).Selected = True
+            WaitFor(Function() Images.lblInfo.Text = "Image retrieved", 15000)
+            Using Chosen As New Drawing.Bitmap(Path.Combine("InternetData", "images", Uri.UnescapeDataString(Items(1).Text.Split("/"c).Last())))
+                Assert.Equal(Chosen.GetPixel(10, 10), CType(Images.picOrignal.Image, Drawing.Bitmap).GetPixel(10, 10))
+            End Using
         End Using
     End Sub
 
