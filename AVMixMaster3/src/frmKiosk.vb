@@ -469,9 +469,6 @@ GetOut:
         WMP1Block = Nothing
         WMP2BLock = Nothing
 
-        WMP1Block.Dispose()
-        WMP2BLock.Dispose()
-
     End Function
 
     Private Sub HideExtWeb()
@@ -872,8 +869,9 @@ GetOut:
 
     ''' <summary>
     ''' Showing the browser hides the cover and moves the rating under the browser's right corner.
-    ''' Hiding it marks the page as muted once a page has loaded, restores the cover, hides every
-    ''' overlay button and leaves full screen.
+    ''' Hiding it mutes a loaded page that was unmuted, which gives the players their sound back,
+    ''' marks the page as muted, restores the cover, hides every overlay button and leaves full
+    ''' screen.
     ''' </summary>
     Private Sub ExtWeb_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExtWeb.VisibleChanged
 
@@ -884,6 +882,7 @@ GetOut:
 
         Else
             If ExtWeb.DocumentText.Length > 0 Then
+                If Not bYouTubeMuted Then MuteYouTube()
                 bYouTubeMuted = True
                 btnYouTubeVolume.Image = My.Resources.ResourcesImages.Volume1
             End If
@@ -939,7 +938,7 @@ GetOut:
     ''' <summary>
     ''' This does nothing while the playing track is itself a YouTube video. Muting the page calls
     ''' MutePlayers(False) and unmuting calls MutePlayers(True), so sound switches between the main
-    ''' players and the page. A missing document is ignored here.
+    ''' players and the page. A missing document is ignored by both.
     ''' </summary>
     Private Sub MuteYouTube()
         If IsYoutube Then
@@ -957,6 +956,7 @@ GetOut:
     End Sub
 
     Private Sub UnMuteYouTube()
+        If ExtWeb.Document Is Nothing Then Exit Sub
         ExtWeb.Document.InvokeScript("unMute")
         btnYouTubeVolume.Image = My.Resources.ResourcesImages.Volume1Muted
 
