@@ -600,8 +600,8 @@ Partial Public Class PlayerControl
 
     Private Sub Rotate(ByVal bOn As Boolean)
         If bOn Then
-            Bass.BASS_FXSetParameters(strm, _flanger)
             _rotateFx = Bass.BASS_ChannelSetFX(strm, BASSFXType.BASS_FX_BFX_ROTATE, 1)
+            Bass.BASS_FXSetParameters(_rotateFx, New BASS_BFX_ROTATE())
 
         Else
             Bass.BASS_ChannelRemoveFX(strm, _rotateFx)

@@ -111,6 +111,12 @@ Namespace Global.Un4seen.Bass.AddOn.Fx
         End Sub
     End Class
 
+    ' Rotation between the channels: its rate in Hz, on every channel unless set.
+    Public Class BASS_BFX_ROTATE
+        Public fRate As Single = 1.0F
+        Public lChannel As BASSFXChan = BASSFXChan.BASS_BFX_CHANALL
+    End Class
+
     Public Class BASS_BFX_MIX
         Public lChannel As BASSFXChan()
 
