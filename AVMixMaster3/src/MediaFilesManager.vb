@@ -14,7 +14,6 @@ Public Class MediaFilesManager
     Private _IsAddingStarted As Boolean = False
     Private _IsSearchStarted As Boolean = False
     Private _IsIntegrityStarted As Boolean = False
-    Private _bCancel As Boolean = False
     Private _msg As String = ""
 
     Private _iCount As Integer = 0
@@ -290,7 +289,6 @@ Public Class MediaFilesManager
         End If
 
         If bgFileSearch.CancellationPending Then
-            _bCancel = False
             e.Cancel = True
         End If
         ds1.Clear()
@@ -419,7 +417,6 @@ Public Class MediaFilesManager
             _msg = "Integrity Check: " & lOKFiles.ToString & " item(s) correct; " & iBadFiles.ToString & " item(s) incorrect."
             bgIntegrity.ReportProgress(0)
             If bgIntegrity.CancellationPending Then
-                _bCancel = False
                 e.Cancel = True
                 Exit For
             End If
