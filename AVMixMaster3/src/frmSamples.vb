@@ -54,9 +54,9 @@ Public Class frmSamples
         txtBegin.Maximum = endpos
         PlayerTimer.Start()
         sURL = cSample.URL
-        ' This is a reference comparison. Pressing the same slot again keeps the existing
-        ' waveform; only a different record starts a new render.
-        If prevSample IsNot cSample Then
+        ' Pressing the same slot again keeps the existing waveform; a different record, or a
+        ' new file in the same one (dropped on it or typed), starts a new render.
+        If prevSample IsNot cSample OrElse WF.FileName <> cSample.URL Then
             ' The old waveform is cleared so the progress text from WaveFormCallback is not drawn
             ' over the previous sample.
             pictureBoxWave.BackgroundImage = Nothing
@@ -557,9 +557,6 @@ Public Class frmSamples
                         prevSampleControl.BackColor = Color.Transparent
                     End If
                 End If
-                ' The record is the one played last when dropped on that slot again, so the
-                ' waveform is rendered anew for its new file.
-                prevSample = Nothing
                 PlaySample(cSample)
                 If Not cSample.AutoStop Then
                     sender.image = My.Resources.ResourcesImages.PauseNormal

@@ -33,7 +33,7 @@ Namespace Global.Un4seen.Bass.Misc
             Public data As Short()        ' peak level of each frame
         End Class
 
-        Private ReadOnly FileName As String
+        Public ReadOnly FileName As String
         Private ReadOnly Callback As WAVEFORMPROC
         Private ReadOnly WinControl As Control
         Private ReadOnly Markers As New Dictionary(Of String, Long)
