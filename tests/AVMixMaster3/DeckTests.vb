@@ -60,6 +60,8 @@ Public Class DeckTests
                     Return False
                 End Function, 1500)
         Assert.InRange(Un4seen.Bass.Bass.BASS_ChannelBytes2Seconds(Stream, Furthest), 0.35, 0.6)
+        ' an ended stream plays again at the sampler's next tick (200 ms)
+        WaitFor(Function() Un4seen.Bass.Bass.BASS_ChannelIsActive(Stream) = Un4seen.Bass.BASSActive.BASS_ACTIVE_PLAYING, 500)
         Assert.Equal(Un4seen.Bass.BASSActive.BASS_ACTIVE_PLAYING, Un4seen.Bass.Bass.BASS_ChannelIsActive(Stream))
         ' another file dropped on the slot just played gets its own waveform
         WaitFor(Function() Sampler.pictureBoxWave.BackgroundImage IsNot Nothing)

@@ -109,12 +109,15 @@ Public Class LibraryTests
         OnUiThread(Sub()
                        Dim Files As String() = NewLibrary("integrity", "Here", "Gone")
                        File.Delete(Files(1))
+                       ' 5000 more rows of the file that is there, so the stop below comes while the check still scans
+                       Query("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 5000) INSERT INTO Tracks (URL, Title) SELECT '" & Files(0) & "', 'Extra' FROM n", Library())
                        Dim Main As frmMain = AV_Mix_Master_3.My.MyProject.Forms.frmMain
                        ' stopped at once (as the Media Manager button stops it), it deletes nothing
                        Main.IntegrityCheckToolStripMenuItem.PerformClick()
                        Main.MediaFilesManager1.StopProcessing()
                        WaitFor(Function() Main.MediaFilesManager1.lblInfo.Text = "Media Integrity Check was cancelled...", 10000)
-                       Assert.Equal(2L, CLng(Query("SELECT COUNT(*) FROM Tracks", Library())))
+                       Assert.Equal(5002L, CLng(Query("SELECT COUNT(*) FROM Tracks", Library())))
+                       Query("DELETE FROM Tracks WHERE Title = 'Extra'", Library())
                        Main.IntegrityCheckToolStripMenuItem.PerformClick()
                        WaitFor(Function() CLng(Query("SELECT COUNT(*) FROM Tracks", Library())) = 1, 10000)
                        Assert.Equal("Here", Query("SELECT group_concat(Title) FROM Tracks", Library()))
